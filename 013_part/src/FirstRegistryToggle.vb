@@ -1,0 +1,44 @@
+''' <summary>
+''' Disables sending computer details in Windows Error Reporting
+''' </summary>
+Public Class FirstRegistryToggle
+Inherits RegistryHelper
+Implements Interfaces.IBooleanTweaker
+
+#Region "IBooleanTweaker Members"
+
+    ''' <summary>
+    ''' Name of the tweak
+    ''' </summary>
+    Private ReadOnly Property Name() As String Implements Interfaces.IBooleanTweaker.Name
+        Get
+            Return Localizator.SG.Get(2267, "Disable Windows Error Reporting Details [Optimzer]")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Description of the tweak
+    ''' </summary>
+    Private ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.Description
+        Get
+            Return Nothing
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets whether or not the tweak is enabled
+    ''' </summary>
+    Private Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
+        Get
+            BaseKey = Microsoft.Win32.Registry.CurrentUser
+            Return RegistryFlags.ReadFlag("Software\Microsoft\Windows\Windows Error Reporting", "ForceQueue")
+        End Get
+        Set(ByVal v As Boolean)
+            BaseKey = Microsoft.Win32.Registry.CurrentUser
+            RegistryFlags.WriteFlag("Software\Microsoft\Windows\Windows Error Reporting", "ForceQueue", v)
+        End Set
+    End Property
+
+#End Region
+
+End Class

@@ -1,0 +1,15 @@
+Partial Class ProgramLauncherButton
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container()
+    End Sub
+End Class
