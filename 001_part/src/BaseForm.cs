@@ -16,6 +16,15 @@ public class BaseForm : Form
 
 	protected Panel FramePanel;
 
+	/// <summary>The names the dialogs built on this form use for its content panel.</summary>
+	protected Panel b { get { return FramePanel; } }
+
+	protected Panel contentPanel { get { return FramePanel; } }
+
+	protected Panel PanelControl { get { return FramePanel; } }
+
+	protected Panel BaseViewSideUpper { get { return FramePanel; } }
+
 	protected HoverLabel closeButton;
 
 	protected HoverLabel minimizeButton;

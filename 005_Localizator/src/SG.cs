@@ -101,6 +101,11 @@ namespace Localizator {
             }
         }
 
+        /// <summary>The same call as Get, with the default text first.</summary>
+        public static string Tr(string defaultString, int id, params object[] args) {
+            return Get(id, defaultString, args);
+        }
+
         private static string Format(string str, params object[] args) {
             try {
                 // With no args the text is returned as is, so braces in it need no escaping.
@@ -111,6 +116,20 @@ namespace Localizator {
             } catch {
                 return str;
             }
+        }
+    }
+
+    /// <summary>The spelling some parts use for SG.Tr.</summary>
+    public static class Translations {
+        public static string Tr(string defaultString, int id, params object[] args) {
+            return SG.Tr(defaultString, id, args);
+        }
+    }
+
+    /// <summary>The spelling some parts use for SG.Tr.</summary>
+    public static class Translator {
+        public static string Tr(string defaultString, int id, params object[] args) {
+            return SG.Tr(defaultString, id, args);
         }
     }
 }

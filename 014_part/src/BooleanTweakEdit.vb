@@ -46,6 +46,8 @@ Public Class BooleanTweakEdit
 
 #Region " Properties "
 
+    Public Property DontProcessContainer As Boolean
+
     Public WriteOnly Property ModuleEnabled As Boolean
         Set(ByVal value As Boolean)
         End Set

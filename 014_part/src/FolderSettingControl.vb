@@ -72,7 +72,7 @@ Public Class FolderSettingControl
         _modified = False
     End Sub
 
-    Public Sub RefreshValue()
+    Public Sub RefreshValue() Implements IRestorable.RefreshValue
         If _tweaker Is Nothing Then Return
         CurrentValue = _tweaker.Value
     End Sub

@@ -42,7 +42,7 @@ Public Module TweakControlFactory
 
     Public Function CreateSelectTweak(ByVal tweaker As Interfaces.ISelectTweaker) As System.Windows.Forms.Control
         Dim radioButtonTweaker As New SelectTweakerPanel()
-        radioButtonTweaker.LoadTweaker(tweaker)
+        radioButtonTweaker.LoadTweaker = tweaker
 
         Return radioButtonTweaker
     End Function

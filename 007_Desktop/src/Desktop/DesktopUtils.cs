@@ -6,6 +6,7 @@ using Localizator;
 
 namespace Desktop
 {
+	// Launch (running the action each class is named for) is not written yet: issue 5.
 	//------------------------------------------------------------------------//
 
 	public class CreateLockComputer : IProgramsLauncher
@@ -20,6 +21,7 @@ namespace Desktop
 		/// explanatory text.
 		/// </summary>
 		public virtual string Description { get { return string.Empty; } }
+		public virtual void Launch() { throw new System.NotImplementedException(); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -28,6 +30,7 @@ namespace Desktop
 	{
 		public virtual string Name { get { return SG.Get(1905, "Log Off Computer"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual void Launch() { throw new System.NotImplementedException(); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -36,6 +39,7 @@ namespace Desktop
 	{
 		public virtual string Name { get { return SG.Get(1906, "Restart Computer"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual void Launch() { throw new System.NotImplementedException(); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -48,6 +52,7 @@ namespace Desktop
 		/// </summary>
 		public virtual string Name { get { return SG.Get(1907, "Turn Off Computer"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual void Launch() { throw new System.NotImplementedException(); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -56,6 +61,7 @@ namespace Desktop
 	{
 		public virtual string Name { get { return SG.Get(1908, "System Properties"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual void Launch() { throw new System.NotImplementedException(); }
 	}
 
 	//------------------------------------------------------------------------//

@@ -7,6 +7,7 @@ using Localizator;
 
 namespace DesktopTweaks
 {
+	// Value (reading and writing the setting each class is named for) is not written yet: issue 4.
 	//------------------------------------------------------------------------//
 
 	public class DisablePropertiesMyComputer : IBooleanTweaker
@@ -22,6 +23,7 @@ namespace DesktopTweaks
 		/// rather than null.
 		/// </summary>
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -34,6 +36,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(1997, "Display 'Recycle Bin'"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -46,6 +49,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(2017, "Hide all desktop icons"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -54,6 +58,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2085, "Prohibit changes to desktop toolbars"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -66,6 +71,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(2086, "Disable 'My Documents' Properties menu"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -74,6 +80,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2087, "Disable 'Recycle Bin' Properties menu"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -82,6 +89,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2145, "Remove 'Shared Documents' folder"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -94,6 +102,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(2153, "Display 'My Documents'"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -102,6 +111,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2154, "Display 'My Network Places'"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -110,6 +120,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2160, "Display 'Internet Explorer'"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -118,6 +129,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2161, "Show 'My Computer'"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -130,6 +142,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(1909, "Deactivate desktop Quick Info Tips"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -138,6 +151,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(1934, "Disable 'Desktop Cleanup Wizard'"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -150,6 +164,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(2084, "Show window content while dragging"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -158,6 +173,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2088, "Disable Right-Click menu on shortcuts"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -166,6 +182,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2135, "Remove arrows from shortcut icons"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -174,6 +191,7 @@ namespace DesktopTweaks
 	{
 		public virtual string Name { get { return SG.Get(2142, "Remove 'Shortcut to...' from shortcuts"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//
@@ -186,6 +204,7 @@ namespace DesktopTweaks
 		/// </summary>
 		public virtual string Name { get { return SG.Get(2177, "Inverse windows 3D effect"); } }
 		public virtual string Description { get { return string.Empty; } }
+		public virtual bool Value { get { throw new System.NotImplementedException(); } set { throw new System.NotImplementedException(); } }
 	}
 
 	//------------------------------------------------------------------------//

@@ -1,0 +1,21 @@
+Imports System.IO
+
+''' <summary>
+''' The program's pictures: a file beside the program under the name asked for; where there is none,
+''' a blank placeholder of the same kind.
+''' </summary>
+Public Module ImageLoader
+
+    Public Function Load(ByVal path As String) As Image
+        Dim file As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, If(path, ""))
+        If Not String.IsNullOrEmpty(path) AndAlso IO.File.Exists(file) Then
+            Return Image.FromFile(file)
+        End If
+        Return New Bitmap(16, 16)
+    End Function
+
+    Public Function GetImage(ByVal name As String) As Image
+        Return Load(name)
+    End Function
+
+End Module

@@ -1,0 +1,34 @@
+''' <summary>
+''' The program's colours and the facts about this machine that the screens pick them by.
+''' </summary>
+Public Module Theme
+
+    Public ReadOnly IsWin7 As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version >= New Version(6, 1)
+    Public ReadOnly IS_64_BIT_OS As Boolean = Environment.Is64BitOperatingSystem
+
+    Public ReadOnly DefaultBackColor As Color = Color.White
+    Public ReadOnly BackgroundColor As Color = Color.White
+    Public ReadOnly HeaderColorDefault As Color = Color.FromArgb(221, 231, 245)
+    Public ReadOnly HeaderColorHot As Color = Color.FromArgb(196, 214, 240)
+    Public ReadOnly HeaderColorPressed As Color = Color.FromArgb(168, 194, 232)
+    Public ReadOnly HeaderTextColor As Color = Color.FromArgb(21, 66, 139)
+    Public ReadOnly HeaderColor As Color = HeaderTextColor
+    Public ReadOnly PanelTitleBackColor As Color = HeaderColorDefault
+    Public ReadOnly PanelTitleForeColor As Color = HeaderTextColor
+    Public ReadOnly LightGrayDark As Color = Color.FromArgb(160, 160, 160)
+    Public ReadOnly OptionColor As Color = Color.Black
+    Public ReadOnly ActiveColor As Color = Color.FromArgb(0, 102, 204)
+    Public ReadOnly InactiveColor As Color = Color.Black
+    Public ReadOnly LabelForeground As Color = HeaderTextColor
+    Public ReadOnly TypeLink As Color = ActiveColor
+
+    ''' <summary>Text colour of a ticked tweak.</summary>
+    Public ReadOnly i As Color = ActiveColor
+    ''' <summary>Text colour of a tweak and the blue of the panels.</summary>
+    Public ReadOnly j As Color = HeaderTextColor
+    ''' <summary>Back colour of the panels' controls.</summary>
+    Public ReadOnly l As Color = Color.White
+    ''' <summary>Fore colour of the panels' controls.</summary>
+    Public ReadOnly o As Color = Color.Black
+
+End Module

@@ -1,0 +1,55 @@
+// Stand-in for the DevExpress WinForms suite (XtraTab): a TabControl whose pages are TabPages.
+using System;
+using System.ComponentModel;
+using System.Windows.Forms;
+using DevExpress.LookAndFeel;
+using DevExpress.Utils;
+
+namespace DevExpress.XtraTab
+{
+    public class XtraTabPage : TabPage
+    {
+        public XtraTabPage() { UseVisualStyleBackColor = true; }
+    }
+
+    public delegate void TabPageChangedEventHandler(object sender, TabPageChangedEventArgs e);
+
+    public class TabPageChangedEventArgs : EventArgs
+    {
+        public TabPageChangedEventArgs(XtraTabPage prevPage, XtraTabPage page) { PrevPage = prevPage; Page = page; }
+        public XtraTabPage PrevPage { get; private set; }
+        public XtraTabPage Page { get; private set; }
+    }
+
+    public class XtraTabControl : TabControl, ISupportInitialize
+    {
+        private XtraTabPage _previous;
+
+        public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
+
+        public event TabPageChangedEventHandler SelectedPageChanged;
+
+        public new DefaultBoolean Multiline
+        {
+            get { return base.Multiline ? DefaultBoolean.True : DefaultBoolean.False; }
+            set { base.Multiline = value == DefaultBoolean.True; }
+        }
+
+        public XtraTabPage SelectedTabPage
+        {
+            get { return SelectedTab as XtraTabPage; }
+            set { SelectedTab = value; }
+        }
+
+        protected override void OnSelectedIndexChanged(EventArgs e)
+        {
+            base.OnSelectedIndexChanged(e);
+            var page = SelectedTabPage;
+            SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs(_previous, page));
+            _previous = page;
+        }
+
+        public void BeginInit() { }
+        public void EndInit() { _previous = SelectedTabPage; }
+    }
+}
