@@ -36,7 +36,7 @@ Partial Class MainForm
     Private m_dockingManager As DevExpress.XtraBars.Docking.DockManager
     Private m_progressDockPanel As DevExpress.XtraBars.Docking.DockPanel
     Private m_dockPanel_Container As DevExpress.XtraBars.Docking.ControlContainer
-    Private m_progressTabControl As ProgressTabControl
+    Private m_progressTabControl As ItemQueuePanel
     Private m_progressDockingController As DevExpress.XtraBars.BarAndDockingController
     Private m_autoHideContainerBottom As DevExpress.XtraBars.Docking.AutoHideContainer
     Private m_helpInfoMenuItem As DevExpress.XtraBars.BarButtonItem
@@ -76,7 +76,7 @@ Partial Class MainForm
         Me.m_autoHideContainerBottom = New DevExpress.XtraBars.Docking.AutoHideContainer()
         Me.m_progressDockPanel = New DevExpress.XtraBars.Docking.DockPanel()
         Me.m_dockPanel_Container = New DevExpress.XtraBars.Docking.ControlContainer()
-        Me.m_progressTabControl = New ProgressTabControl()
+        Me.m_progressTabControl = New ItemQueuePanel()
         Me.m_progressDockingController = New DevExpress.XtraBars.BarAndDockingController(Me.m_components)
         Me.m_contextMenu = New DevExpress.XtraBars.PopupMenu(Me.m_components)
         Me.panelControlHost = New System.Windows.Forms.Panel()
@@ -97,7 +97,7 @@ Partial Class MainForm
         '
         Me.m_ribbon.ApplicationButtonDropDownControl = Me.m_applicationMenu
         Me.m_ribbon.ApplicationIcon = Nothing
-        Me.m_ribbon.Categories.AddRange(New DevExpress.XtraBars.BarManagerCategory() {New DevExpress.XtraBars.BarManagerCategory("Tools", New System.Guid("Tools")), New DevExpress.XtraBars.BarManagerCategory(Localizator.SG.Tr("MainEnRUS", 1011), New System.Guid(Localizator.SG.Tr("Tools", 1067)))})
+        Me.m_ribbon.Categories.AddRange(New DevExpress.XtraBars.BarManagerCategory() {New DevExpress.XtraBars.BarManagerCategory("Tools", New System.Guid()), New DevExpress.XtraBars.BarManagerCategory(Localizator.SG.Tr("MainEnRUS", 1011), New System.Guid())})
         Me.m_ribbon.Controller = Me.m_dockingController
         Me.m_ribbon.Images = Me.m_imageCollection
         Me.m_ribbon.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.m_openBasketMenuItem, Me.m_clearBasketMenuItem, Me.m_myComputerMenuItem, Me.m_eventLogMenuItem, Me.tabContainer, Me.m_logFileMenuItem, Me.m_appDataMenuItem, Me.m_programFilesMenuItem, Me.m_regEditMenuItem, Me.m_quitMenuItem, Me.m_hddSeparator, Me.m_helpInfoMenuItem})
@@ -343,7 +343,7 @@ Partial Class MainForm
         Me.m_progressDockPanel.FloatSize = New System.Drawing.Size(600, 168)
         Me.m_progressDockPanel.FloatVertical = True
         Me.m_progressDockPanel.ForeColor = System.Drawing.Color.White
-        Me.m_progressDockPanel.ID = New System.Guid("Tools")
+        Me.m_progressDockPanel.ID = New System.Guid()
         Me.m_progressDockPanel.Location = New System.Drawing.Point(0, 0)
         Me.m_progressDockPanel.Name = "Tools"
         Me.m_progressDockPanel.Options.AllowDockFill = False

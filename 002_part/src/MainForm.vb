@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class MainForm
     Private ReadOnly m_tabs As CategoryPage()
     Private ReadOnly m_splashScreenForm As StartupContext
     Private m_selectedItem As Item
-    Private m_viewTools As DeviceMonitor
+    Private m_viewTools As ItemCatalog
     Private m_initializeViewTools As Thread
 #End Region
 
@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class MainForm
 
         m_tabs = pages
         InitializeRibbon()
-        m_ribbon.ApplicationIcon = New Bitmap(AssemblyRegistration.GetImage("Main"))
+        m_ribbon.ApplicationIcon = New Bitmap(ImageLoader.GetImage("Main"))
 
         Me.HelpButton = False
         Me.m_helpInfoMenuItem.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
@@ -54,7 +54,7 @@ Partial Friend NotInheritable Class MainForm
     End Sub
 
     Public Sub Save() Implements Interfaces.ISaveable.Save
-        m_progressTabControl.SaveState(AppInfo.GetProgressFile())
+        m_progressTabControl.SaveEntries(AppInfo.GetProgressFile())
     End Sub
 
     Private Sub UpdateTranslation()
@@ -78,9 +78,9 @@ Partial Friend NotInheritable Class MainForm
 
     Private Sub InitializeRibbon()
         Me.m_dockingController.LookAndFeel.SkinName = ""
-        m_progressTabControl.AddTaskCountChangedHandler(AddressOf OnTasksChanged)
-        m_progressTabControl.LoadState(AppInfo.GetProgressFile())
-        ProgressReporter.Attach(m_progressTabControl)
+        AddHandler m_progressTabControl.ItemsChanged, AddressOf OnTasksChanged
+        m_progressTabControl.LoadEntries(AppInfo.GetProgressFile())
+        ConfigStore.Attach(m_progressTabControl)
         m_progressDockPanel.HideImmediately()
         Me.Text = String.Format("", "", "", "")
         UndoHistory.Load(AppInfo.GetDataFile())
@@ -108,14 +108,14 @@ Partial Friend NotInheritable Class MainForm
         UpdateLicenseItems()
         m_ribbonStatusBar.AutoSize = False
         m_ribbonStatusBar.Height = 50
-        NavigationService.Start()
+        CacheMaintenance.StartBackgroundWorker()
         LoadDockPanelSize()
-        NavigationService.AddNavigateRequestedHandler(AddressOf OnNavigateRequested)
+        AddHandler CacheMaintenance.Refreshed, AddressOf OnNavigateRequested
     End Sub
 
 #Region "Лента"
     Private Sub PopulateRibbon()
-        m_viewTools = New DeviceMonitor()
+        m_viewTools = New ItemCatalog()
         m_viewTools.Initialize()
         m_viewTools.Refresh()
         Me.Invoke(New MethodInvoker(AddressOf AddSmartValues))
@@ -162,21 +162,21 @@ Partial Friend NotInheritable Class MainForm
                     For i As Integer = 0 To reader.HddCount - 1
                         Dim driveIndex As Integer = i
                         Dim smartCommandsGroup As Item = New Item(New ValueProvider(
-                            Function() New Value(True, New ViewerBase() {New SmartDriveViewer(reader, driveIndex)})
+                            Function() New ItemStackPanel(True, New CollapsiblePanel() {New SmartDetailPanel(reader, driveIndex)})
                         ), "Tools", String.Format(Localizator.SG.Tr("Tools", 1045), driveIndex + 1), Localizator.SG.Tr("Tools", 1046))
                         Dim page As CategoryPage = DirectCast(m_ribbon.Pages(0), CategoryPage)
                         page.AddItem(smartCommandsGroup)
                         m_ribbon.Items.Add(page.Buttons(page.Buttons.Count - 1))
                     Next
                 Catch ex As Exception
-                    Logger.Warning(ex)
+                    ErrorLogger.LogWarning(ex)
                 End Try
             End Sub
             ))
     End Sub
 
     Private Sub OnTasksChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim count As Integer = m_progressTabControl.GetTaskCount()
+        Dim count As Integer = m_progressTabControl.ItemCount
         Select Case count
             Case 0
                 m_progressDockPanel.Text = Localizator.SG.Tr("Tools", 1047)
@@ -198,7 +198,7 @@ Partial Friend NotInheritable Class MainForm
                     End If
 
                     Application.DoEvents()
-                    Dim runable As Interfaces.IRunable = TryCast(pageItem.GetView().GetViewers()(0), Interfaces.IRunable)
+                    Dim runable As Interfaces.IRunable = TryCast(pageItem.GetView().Items(0), Interfaces.IRunable)
                     If runable IsNot Nothing AndAlso pageItem.GetView().Enabled Then
                         runable.StartRun()
                     End If
@@ -216,7 +216,7 @@ Partial Friend NotInheritable Class MainForm
             Dim height As Integer = ComRegistration.GetValue(Of Integer)(c_mainDockPanelHeight, 170)
             m_progressDockPanel.Size = New Size(width, height)
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class MainForm
 
         s_visibleSplashScreen = ComRegistration.GetValue(Of Boolean)("", False)
         If Not s_visibleSplashScreen Then
-            DialogService.ShowInformation(Localizator.SG.Tr("Tools", 1052))
+            Notifier.c(Localizator.SG.Tr("Tools", 1052))
             ShowWelcomePage()
             ComRegistration.SetValue(Of Boolean)("", True)
         End If
@@ -262,7 +262,7 @@ Partial Friend NotInheritable Class MainForm
         Using graphics As Graphics = Me.CreateGraphics()
             Dim dpi As Single = graphics.DpiX
             If dpi > 96.0F AndAlso Not ComRegistration.GetValue(Of Boolean)("", False) Then
-                If DialogService.Confirm(String.Format(Localizator.SG.Tr("Tools", 2580), "")) = DialogResult.Yes Then
+                If Notifier.AskQuestion(String.Format(Localizator.SG.Tr("Tools", 2580), "")) = DialogResult.Yes Then
                     Dim startInfo As ProcessStartInfo = New ProcessStartInfo("", "")
                     startInfo.UseShellExecute = True
                     Process.Start(startInfo)
@@ -275,9 +275,9 @@ Partial Friend NotInheritable Class MainForm
     Private Shared Sub ShowWelcomePage()
         Try
             Dim message As String = Localizator.SG.Tr("Tools", 1053)
-            AppState.RunWithProgress(Nothing, message, AddressOf OpenWebPageAfterEvents)
+            WaitDialog.ShowWaitDialog(Nothing, message, AddressOf OpenWebPageAfterEvents)
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
         End Try
     End Sub
 
@@ -293,13 +293,13 @@ Partial Friend NotInheritable Class MainForm
         Me.Activate()
         Application.DoEvents()
 
-        If DialogService.Confirm(Localizator.SG.Tr("Tools", 1056)) <> DialogResult.Yes Then
+        If Notifier.AskQuestion(Localizator.SG.Tr("Tools", 1056)) <> DialogResult.Yes Then
             Me.Close()
             Application.Exit()
             Return True
         End If
 
-        If RegistrationDialog.Show() = DialogResult.OK Then
+        If ChangePasswordDialog.Show() = DialogResult.OK Then
             Return False
         End If
 
@@ -314,20 +314,20 @@ Partial Friend NotInheritable Class MainForm
         Registry.LocalMachine.Close()
         Registry.Users.Close()
         Registry.CurrentConfig.Close()
-        m_progressTabControl.SaveState(AppInfo.GetProgressFile())
-        Scaners.Base.UnselectedItems.Load(AppInfo.GetDataFile()).Save()
+        m_progressTabControl.SaveEntries(AppInfo.GetProgressFile())
+        Scaners.Base.UnselectedItems.GetInstance(AppInfo.GetDataFile()).Save()
         UndoHistory.Save(AppInfo.GetDataFile())
     End Sub
 
     Private Sub OnItemSelected(ByVal sender As Object, ByVal e As ItemSelectedEventArgs)
         Try
-            If Not e.Item.GetView().NeedsLoading() OrElse (e.Item.GetView().IsRestricted() AndAlso AppInfo.IsFreeEdition) Then
+            If e.Item.GetView().IsArranged OrElse (e.Item.GetView().IsRestricted() AndAlso AppInfo.IsFreeEdition) Then
                 ActivateItem(e.Item)
             Else
-                AppState.RunWithProgress(Me, Localizator.SG.Tr("Tools", 1057), Sub() ActivateItem(e.Item))
+                WaitDialog.ShowWaitDialog(Me, Localizator.SG.Tr("Tools", 1057), Sub() ActivateItem(e.Item))
             End If
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
         End Try
     End Sub
 
@@ -345,8 +345,8 @@ Partial Friend NotInheritable Class MainForm
             End If
 
             m_selectedItem = item
-            item.GetView().SetTitle(item.GetCaption() & item.GetDescription())
-            item.GetView().Subtitle = item.GetDescription()
+            item.GetView().Title = item.GetCaption() & item.GetDescription()
+            item.GetView()._note = item.GetDescription()
             UpdateButtonStates()
             Application.DoEvents()
             Me.panelControlHost.Controls.Clear()
@@ -355,10 +355,10 @@ Partial Friend NotInheritable Class MainForm
             item.GetView().Dock = DockStyle.Fill
             Me.panelControlHost.Controls.Add(item.GetView())
             Application.DoEvents()
-            item.GetView().LoadData()
-            item.GetView().OnActivated()
+            item.GetView().ArrangeItems()
+            item.GetView().RefreshAllControls()
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
             Return False
         End Try
 
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class MainForm
     End Sub
 
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-        NavigationService.Stop()
+        CacheMaintenance.Running = False
         Dim skipReminder As Boolean = Not s_visibleSplashScreen
 
         If Not skipReminder AndAlso Not License.IsActivated() AndAlso Not AppInfo.IsFreeEdition Then
@@ -383,8 +383,8 @@ Partial Friend NotInheritable Class MainForm
             closeForm.ShowDialog()
         End If
 
-        If PendingChanges.Exist() Then
-            Dim windowCloseResult As DialogResult = DialogService.Ask(Localizator.SG.Tr("Tools", 1059), MessageBoxButtons.YesNoCancel)
+        If RestorableRegistry.Exist() Then
+            Dim windowCloseResult As DialogResult = Notifier.Ask(Localizator.SG.Tr("Tools", 1059), MessageBoxButtons.YesNoCancel)
 
             If windowCloseResult = DialogResult.Cancel Then
                 e.Cancel = True
@@ -392,14 +392,14 @@ Partial Friend NotInheritable Class MainForm
             End If
 
             If windowCloseResult = DialogResult.No Then
-                PendingChanges.Revert()
-                PendingChanges.Clear()
+                RestorableRegistry.Revert()
+                RestorableRegistry.Clear()
             End If
         End If
 
         m_refreshNeeded = False
         If m_initializeViewTools IsNot Nothing Then
-            AppState.RunWithProgress(Nothing, Localizator.SG.Tr("Tools", 1060), AddressOf JoinRefreshThread)
+            WaitDialog.ShowWaitDialog(Nothing, Localizator.SG.Tr("Tools", 1060), AddressOf JoinRefreshThread)
         End If
 
         SaveFormSize()
@@ -434,7 +434,7 @@ Partial Friend NotInheritable Class MainForm
                 Me.Location = New Point(ComRegistration.GetValue(Of Integer)("", 50), ComRegistration.GetValue(Of Integer)("", 50))
             End If
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
@@ -444,16 +444,16 @@ Partial Friend NotInheritable Class MainForm
     End Sub
 
     Private Sub OnClearBasketClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        If DialogService.Confirm(Localizator.SG.Tr("Tools", 1061)) = DialogResult.Yes Then
+        If Notifier.AskQuestion(Localizator.SG.Tr("Tools", 1061)) = DialogResult.Yes Then
             Dim message As String = ""
-            AppState.RunWithProgress(Nothing, message, AddressOf OpenWebPage)
-            DialogService.ShowWarning(Localizator.SG.Tr("Tools", 1062))
+            WaitDialog.ShowWaitDialog(Nothing, message, AddressOf OpenWebPage)
+            Notifier.c(Localizator.SG.Tr("Tools", 1062))
         End If
     End Sub
 
     Private Sub OnOpenBasketClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        If DialogService.Confirm(Localizator.SG.Tr("Tools", 1063)) = DialogResult.Yes Then
-            PendingChanges.Revert()
+        If Notifier.AskQuestion(Localizator.SG.Tr("Tools", 1063)) = DialogResult.Yes Then
+            RestorableRegistry.Revert()
         End If
     End Sub
 
@@ -482,7 +482,7 @@ Partial Friend NotInheritable Class MainForm
             Return
         End If
 
-        RegistrationDialog.Show()
+        ChangePasswordDialog.Show()
     End Sub
 
     Private Shared Sub OpenProductPage()
@@ -492,7 +492,7 @@ Partial Friend NotInheritable Class MainForm
             Try
                 Process.Start("Tools")
             Catch
-                DialogService.ShowWarning(String.Format(Localizator.SG.Tr("Tools", 1064), "Tools"))
+                Notifier.c(String.Format(Localizator.SG.Tr("Tools", 1064), "Tools"))
             End Try
         End Try
     End Sub
@@ -507,9 +507,9 @@ Partial Friend NotInheritable Class MainForm
 
         Dim image As Image
         If m_blinkState Then
-            image = AssemblyRegistration.GetImage("")
+            image = ImageLoader.GetImage("")
         Else
-            image = AssemblyRegistration.GetImage("")
+            image = ImageLoader.GetImage("")
         End If
         Me.m_hddSeparator.Glyph = image
 
@@ -536,7 +536,7 @@ Partial Friend NotInheritable Class MainForm
             Dim openedDirPath As String = String.Format("Tools", currentExePath)
             Process.Start(openedDirPath)
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
         End Try
     End Sub
 
@@ -546,7 +546,7 @@ Partial Friend NotInheritable Class MainForm
             Dim openedDirPath As String = String.Format("Tools", currentExePath)
             Process.Start(openedDirPath)
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
         End Try
     End Sub
 
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class MainForm
             For i As Integer = 0 To m_viewTools.AttributeMonitors.Length - 1
                 Dim itemIndex As Integer = i
                 Dim observerTab As Item = New Item(New ValueProvider(
-                        Function() New Value(New ViewerBase() {New AttributesViewer(m_viewTools, itemIndex)})
+                        Function() New ItemStackPanel(New CollapsiblePanel() {New TemperatureDisplay(m_viewTools, itemIndex)})
                 ), "Tools", _
                         String.Format(Localizator.SG.Tr("Tools", 1036), If(m_viewTools.AttributeMonitors.Length > 1, "Tools" & (itemIndex + 1), "")), _
                         Localizator.SG.Tr("Tools", 1037))
@@ -568,7 +568,7 @@ Partial Friend NotInheritable Class MainForm
                 m_ribbon.Items.Add(page.Buttons(page.Buttons.Count - 1))
             Next
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
@@ -581,20 +581,20 @@ Partial Friend NotInheritable Class MainForm
             page.AddItem(smartCommandsGroup)
             m_ribbon.Items.Add(page.Buttons(page.Buttons.Count - 1))
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
     Private Sub AddSmartHddInfo()
         Try
             If m_viewTools.Drives.Length > 0 Then
-                Dim drives(m_viewTools.Drives.Length - 1) As DriveViewer
+                Dim drives(m_viewTools.Drives.Length - 1) As RecordDetailPanel
                 For i As Integer = 0 To m_viewTools.Drives.Length - 1
-                    drives(i) = New DriveViewer(m_viewTools, i)
+                    drives(i) = New RecordDetailPanel(m_viewTools, i)
                 Next
 
                 Dim smartCommandsGroup As Item = New Item(New ValueProvider(
-                        Function() New Value(drives)
+                        Function() New ItemStackPanel(drives)
                 ), "Tools", "Tools", _
                         Localizator.SG.Tr("Tools", 1040))
                 Dim page As CategoryPage = DirectCast(m_ribbon.Pages(0), CategoryPage)
@@ -602,7 +602,7 @@ Partial Friend NotInheritable Class MainForm
                 m_ribbon.Items.Add(page.Buttons(page.Buttons.Count - 1))
             End If
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
@@ -610,9 +610,9 @@ Partial Friend NotInheritable Class MainForm
         Try
             If m_viewTools.Entries.Length > 0 Then
                 For i As Integer = 0 To m_viewTools.Entries.Length - 1
-                    Dim entry As EntryViewer = New EntryViewer(m_viewTools, i)
+                    Dim entry As EntryDetailForm = New EntryDetailForm(m_viewTools, i)
                     Dim smartCommandsGroup As Item = New Item(New ValueProvider(
-                            Function() New Value(New ViewerBase() {entry})
+                            Function() New ItemStackPanel(New CollapsiblePanel() {entry})
                     ), "Tools", _
                             String.Format(Localizator.SG.Tr("Tools", 1041), If(m_viewTools.AttributeMonitors.Length <= 1, "", "Tools" & (i + 1))), _
                             Localizator.SG.Tr("Tools", 1042))
@@ -622,7 +622,7 @@ Partial Friend NotInheritable Class MainForm
                 Next
             End If
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
@@ -635,18 +635,18 @@ Partial Friend NotInheritable Class MainForm
             page.AddItem(smartCommandsGroup)
             m_ribbon.Items.Add(page.Buttons(page.Buttons.Count - 1))
         Catch ex As Exception
-            Logger.Warning(ex)
+            ErrorLogger.LogWarning(ex)
         End Try
     End Sub
 
-    Private Function CreateHistoryValue() As Value
-        Dim viewers(0) As ViewerBase
-        viewers(0) = New HistoryViewer(m_viewTools)
-        Return New Value(viewers)
+    Private Function CreateHistoryValue() As ItemStackPanel
+        Dim viewers(0) As CollapsiblePanel
+        viewers(0) = New ChartControl(m_viewTools)
+        Return New ItemStackPanel(viewers)
     End Function
 
-    Private Function CreatePerformanceValue() As Value
-        Return New PerformanceViewer(m_viewTools, False)
+    Private Function CreatePerformanceValue() As ItemStackPanel
+        Return New DataSourcePanel(m_viewTools, False)
     End Function
 #End Region
 
@@ -659,14 +659,14 @@ Partial Friend NotInheritable Class MainForm
         Try
             PopulateRibbon()
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
         End Try
 
         Try
             HardwareInfo.Load()
             AddSmartDriveTabs()
         Catch ex As Exception
-            Logger.Error(ex)
+            ErrorLogger.LogError(ex)
         End Try
     End Sub
 

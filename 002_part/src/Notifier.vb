@@ -19,6 +19,10 @@ Public Module Notifier
         Return MessageBox.Show(question, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
     End Function
 
+    Public Function Ask(ByVal question As String, ByVal buttons As MessageBoxButtons) As DialogResult
+        Return MessageBox.Show(question, Application.ProductName, buttons, MessageBoxIcon.Question)
+    End Function
+
     Public Function AskYesNo(ByVal question As String) As DialogResult
         Return AskQuestion(question)
     End Function

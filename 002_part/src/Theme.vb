@@ -1,10 +1,26 @@
 ''' <summary>
-''' The program's colours and the facts about this machine that the screens pick them by.
+''' The program's colours and the facts about this machine and build that the screens pick them by.
 ''' </summary>
 Public Module Theme
 
     Public ReadOnly IsWin7 As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version >= New Version(6, 1)
     Public ReadOnly IS_64_BIT_OS As Boolean = Environment.Is64BitOperatingSystem
+
+    ''' <summary>The screens show a language other than English, so some texts are translated.</summary>
+    Public ReadOnly Property d As Boolean
+        Get
+            Return Localizator.Localizator.CurrentLanguage <> "English"
+        End Get
+    End Property
+
+    Public ReadOnly ProductVersion As String = Application.ProductVersion
+    Public ReadOnly ProductBuild As String = GetType(Theme).Assembly.GetName().Version.ToString()
+    ''' <summary>The version and the name of the product, as the support links send them.</summary>
+    Public ReadOnly y As String = ProductVersion
+    Public ReadOnly z As String = Application.ProductName
+    Public Const IsOemBuild As Boolean = False
+    Public Const ShowEditionInfo As Boolean = True
+    Public Const HideLicenseOwner As Boolean = False
 
     Public ReadOnly DefaultBackColor As Color = Color.White
     Public ReadOnly BackgroundColor As Color = Color.White
@@ -19,6 +35,7 @@ Public Module Theme
     Public ReadOnly OptionColor As Color = Color.Black
     Public ReadOnly ActiveColor As Color = Color.FromArgb(0, 102, 204)
     Public ReadOnly InactiveColor As Color = Color.Black
+    Public ReadOnly AccentColor As Color = ActiveColor
     Public ReadOnly LabelForeground As Color = HeaderTextColor
     Public ReadOnly TypeLink As Color = ActiveColor
 
@@ -26,6 +43,8 @@ Public Module Theme
     Public ReadOnly i As Color = ActiveColor
     ''' <summary>Text colour of a tweak and the blue of the panels.</summary>
     Public ReadOnly j As Color = HeaderTextColor
+    ''' <summary>Colour of the links.</summary>
+    Public ReadOnly k As Color = ActiveColor
     ''' <summary>Back colour of the panels' controls.</summary>
     Public ReadOnly l As Color = Color.White
     ''' <summary>Fore colour of the panels' controls.</summary>

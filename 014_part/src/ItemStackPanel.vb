@@ -220,6 +220,11 @@ Public Class ItemStackPanel
         Me.IsArranged = True
     End Sub
 
+    ''' <summary>Whether the view is held back in the free edition; none is in this one.</summary>
+    Public Function IsRestricted() As Boolean
+        Return False
+    End Function
+
     Public Sub RefreshAllControls()
         For Each item As CollapsiblePanel In Me._items
             RefreshControl(item)

@@ -40,13 +40,14 @@ namespace DevExpress.XtraBars.Docking
 
         public DockPanel()
         {
-            _caption = new Label { Dock = DockStyle.Top, Height = 20, TextAlign = ContentAlignment.MiddleLeft, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText, Padding = new Padding(4, 0, 0, 0) };
-            _pin = new Button { Dock = DockStyle.Right, Width = 22, Text = "\u25BE", FlatStyle = FlatStyle.Flat, TabStop = false };
-            _pin.FlatAppearance.BorderSize = 0;
+            _caption = new Label { Dock = DockStyle.Fill, TextAlign = ContentAlignment.MiddleLeft, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText, Padding = new Padding(4, 0, 0, 0) };
+            _pin = new Button { Dock = DockStyle.Right, Width = 24, Text = "v", FlatStyle = FlatStyle.Flat, TabStop = false, BackColor = SystemColors.Control };
             _pin.Click += (s, e) => Visibility = _visibility == DockVisibility.AutoHide ? DockVisibility.Visible : DockVisibility.AutoHide;
-            _caption.Controls.Add(_pin);
+            var captionBar = new Panel { Dock = DockStyle.Top, Height = 20 };
+            captionBar.Controls.Add(_caption);
+            captionBar.Controls.Add(_pin);
             _internal = true;
-            Controls.Add(_caption);
+            Controls.Add(captionBar);
             _internal = false;
             base.BorderStyle = BorderStyle.FixedSingle;
         }
@@ -115,7 +116,7 @@ namespace DevExpress.XtraBars.Docking
                 base.Visible = _visibility != DockVisibility.Hidden;
                 return;
             }
-            _pin.Text = _visibility == DockVisibility.AutoHide ? "\u25B4" : "\u25BE";
+            _pin.Text = _visibility == DockVisibility.AutoHide ? "^" : "v";
             host.UpdateTabs();
             var form = host.Parent;
             if (_visibility == DockVisibility.Visible && form != null)

@@ -35,10 +35,24 @@ namespace DevExpress.XtraTab
             set { base.Multiline = value == DefaultBoolean.True; }
         }
 
+        private XtraTabPage _pending;
+
+        /// <summary>The shown page; a page set before it is added is selected once it is added.</summary>
         public XtraTabPage SelectedTabPage
         {
             get { return SelectedTab as XtraTabPage; }
-            set { SelectedTab = value; }
+            set
+            {
+                if (value != null && !TabPages.Contains(value)) { _pending = value; return; }
+                _pending = null;
+                SelectedTab = value;
+            }
+        }
+
+        protected override void OnControlAdded(ControlEventArgs e)
+        {
+            base.OnControlAdded(e);
+            if (_pending != null && e.Control == _pending) SelectedTabPage = _pending;
         }
 
         protected override void OnSelectedIndexChanged(EventArgs e)

@@ -97,6 +97,8 @@ namespace HDDObserver.Implementation.DF
         /// <summary>Runs one job on the calling thread and returns when it is done or stopped.</summary>
         public void Start(string path, int mode, int priority, double weight)
         {
+            // A stop asked for while no job runs has nothing to stop.
+            stopRequested = false;
             idle.Reset();
             worker = Thread.CurrentThread;
             try
@@ -105,8 +107,6 @@ namespace HDDObserver.Implementation.DF
             }
             finally
             {
-                // A stop asked for before or during this job ends it; the flag is cleared for the next one.
-                stopRequested = false;
                 currentItem = null;
                 worker = null;
                 idle.Set();

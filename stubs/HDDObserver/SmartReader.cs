@@ -5,9 +5,8 @@
 //
 //     $HDDOBSERVER_SMART_DIR/<disk>.txt      (disk = the kernel name, e.g. sda, vda, nvme0n1)
 //
-// one attribute a line: "id value worst threshold raw [name]" (decimal numbers, raw may be 0x hex; lines that
-// do not start with a number are skipped). Without the setting or the file a disk has no attributes and
-// SupportsSmart is false. The temperature is read from the disk's hwmon sensor when it has one, else from
+// one attribute a line: "id value worst threshold raw [name]" (decimal numbers, raw may be 0x hex; other lines
+// are skipped). Without the setting or the file a disk has no attributes and SupportsSmart is false. The temperature is read from the disk's hwmon sensor when it has one, else from
 // attribute 194 (or 190) of the table.
 using System;
 using System.Collections.Generic;
@@ -125,16 +124,18 @@ namespace HDDObserver.Implementation
             foreach (string line in File.ReadAllLines(file))
             {
                 string[] fields = line.Split(new[] { ' ', '\t' }, 6, StringSplitOptions.RemoveEmptyEntries);
-                if (fields.Length < 5 || !int.TryParse(fields[0], out int id)) continue;
+                if (fields.Length < 5 || !int.TryParse(fields[0], out int id) || !int.TryParse(fields[1], out int value)
+                    || !int.TryParse(fields[2], out int worst) || !int.TryParse(fields[3], out int threshold)) continue;
+                bool hex = fields[4].StartsWith("0x", StringComparison.OrdinalIgnoreCase);
+                if (!long.TryParse(hex ? fields[4].Substring(2) : fields[4], hex ? NumberStyles.HexNumber : NumberStyles.Integer,
+                    CultureInfo.InvariantCulture, out long raw)) continue;
                 var attribute = new DetailedSmartInfo
                 {
                     ID = id,
-                    Value = int.Parse(fields[1], CultureInfo.InvariantCulture),
-                    WorstValue = int.Parse(fields[2], CultureInfo.InvariantCulture),
-                    Threshold = int.Parse(fields[3], CultureInfo.InvariantCulture),
-                    Raw = fields[4].StartsWith("0x", StringComparison.OrdinalIgnoreCase)
-                        ? long.Parse(fields[4].Substring(2), NumberStyles.HexNumber, CultureInfo.InvariantCulture)
-                        : long.Parse(fields[4], CultureInfo.InvariantCulture),
+                    Value = value,
+                    WorstValue = worst,
+                    Threshold = threshold,
+                    Raw = raw,
                     Name = fields.Length > 5 ? fields[5].Trim() : ""
                 };
                 string key = disks[index] + "/" + id;
