@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-Module CommandPathResolver
+Partial Module CommandPathResolver
     Private ReadOnly TargetPathPattern As String = "(?<=\s|^)(\%[(\w\d)|(\:\\)|\\]{0,512}\%)?([\w\d]{1,80}\:{0,1}\\)?((\w[\d\w\s]{0,512})(\\))((Program Files)(\\))?.{0,512}\.[\w]{1,5}"
 
     Private Function ExtractTargetPath(ByVal commandLine As String) As String
