@@ -54,7 +54,8 @@ namespace DevExpress.XtraBars.Ribbon
         public string Name { get; set; }
         public string Text { get { return _text; } set { _text = value ?? ""; _caption.Text = _text; } }
         public bool ShowCaptionButton { get; set; } = true;
-        public bool Visible { get { return View.Visible; } set { View.Visible = value; } }
+        private bool _visible = true;
+        public bool Visible { get { return _visible; } set { _visible = value; View.Visible = value; } }
         public object Tag { get; set; }
         public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
         public RibbonPage Page { get; internal set; }
@@ -108,7 +109,8 @@ namespace DevExpress.XtraBars.Ribbon
 
         public string Name { get; set; }
         public string Text { get { return _text; } set { _text = value ?? ""; View.Text = _text; } }
-        public bool Visible { get; set; } = true;
+        private bool _visible = true;
+        public bool Visible { get { return _visible; } set { _visible = value; Ribbon?.PagesChanged(); } }
         public object Tag { get; set; }
         public RibbonPageGroupCollection Groups { get; private set; }
         public RibbonControl Ribbon { get; internal set; }

@@ -436,7 +436,7 @@ namespace DevExpress.XtraBars
         {
             LinksPersistInfo = new LinksInfo(ItemLinks);
             ItemLinks.Owner = this;
-            ItemLinks.Changed += (s, e) => BarItem.Fill(Strip.Items, ItemLinks, ViewKind.Toolbar);
+            ItemLinks.Changed += (s, e) => { BarItem.Fill(Strip.Items, ItemLinks, ViewKind.Toolbar); Manager?.LayoutBars(); };
         }
 
         public Bar(BarManager manager, string name) : this() { BarName = name; manager?.Bars.Add(this); }
@@ -451,7 +451,7 @@ namespace DevExpress.XtraBars
         public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
         public LinksInfo LinksPersistInfo { get; private set; }
         public string Text { get { return _text; } set { _text = value ?? ""; Strip.Text = _text; } }
-        public bool Visible { get { return _visible; } set { _visible = value; Strip.Visible = value; Manager?.LayoutBars(); } }
+        public bool Visible { get { return _visible; } set { _visible = value; Manager?.LayoutBars(); } }
 
         public void AddItem(BarItem item) { ItemLinks.Add(item); }
     }
@@ -531,8 +531,11 @@ namespace DevExpress.XtraBars
                 strip.SendToBack();
             }
             foreach (var b in ordered)
-                if (b.Visible && b.Strip.Items.Count > 0) height += b.Strip.PreferredSize.Height;
-                else b.Strip.Visible = false;
+            {
+                bool shown = b.Visible && b.Strip.Items.Count > 0;
+                b.Strip.Visible = shown;
+                if (shown) height += b.Strip.PreferredSize.Height;
+            }
             top.ResumeLayout();
             top.Height = height;
         }

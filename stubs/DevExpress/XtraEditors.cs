@@ -220,6 +220,8 @@ namespace DevExpress.XtraEditors
                     Width = 22,
                     Cursor = Cursors.Default,
                     FlatStyle = FlatStyle.System,
+                    BackColor = SystemColors.Control,
+                    ForeColor = SystemColors.ControlText,
                     TabStop = false
                 };
                 b.Click += (s, e) => OnClick(e);
