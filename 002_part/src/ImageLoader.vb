@@ -14,8 +14,21 @@ Public Module ImageLoader
         Return New Bitmap(16, 16)
     End Function
 
+    Public Function a(ByVal name As String) As Image
+        Return Load(name)
+    End Function
+
     Public Function GetImage(ByVal name As String) As Image
         Return Load(name)
+    End Function
+
+    ''' <summary>The picture embedded in the assembly under that name; else the blank placeholder.</summary>
+    Public Function a(ByVal assembly As Reflection.Assembly, ByVal name As String) As Image
+        Dim stream As Stream = assembly.GetManifestResourceStream(name)
+        If stream IsNot Nothing Then
+            Return Image.FromStream(stream)
+        End If
+        Return Load(Nothing)
     End Function
 
 End Module

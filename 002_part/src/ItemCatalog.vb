@@ -3,15 +3,16 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' The hardware catalogue of this machine (MainForm's hardware monitor): its processors (Entries),
-''' disks with their volumes (Drives) and sensor groups (AttributeMonitors), read from Linux' /proc and
-''' /sys: /proc/cpuinfo and /sys/devices/system/cpu, /proc/stat, /proc/meminfo, /sys/class/hwmon,
-''' /sys/class/thermal, /sys/block, /proc/mounts with System.IO.DriveInfo. Refresh reads the live values
+''' disks with their volumes (Drives) and their performance (Summaries) and sensor groups
+''' (AttributeMonitors), read from Linux' /proc and /sys: /proc/cpuinfo and /sys/devices/system/cpu,
+''' /proc/stat, /proc/meminfo, /proc/diskstats, /sys/class/hwmon,
+''' /sys/class/thermal, the disk layer's SmartReader and System.IO.DriveInfo. Refresh reads the live values
 ''' again and tells the viewers that subscribed; what this machine has no sensor for is not listed.
 ''' </summary>
 Public Class ItemCatalog
 
     Private Const c_cpuRoot As String = "/sys/devices/system/cpu"
-    Private Const c_gigabyte As Double = 1024.0 * 1024.0 * 1024.0
+    Private Const c_gigabyte As Double = 1000000000.0
 
     ''' <summary>Held while the catalogue changes; the viewers hold it while they read.</summary>
     Public ReadOnly j As New Object()
@@ -19,6 +20,7 @@ Public Class ItemCatalog
     Private ReadOnly m_entries As New List(Of Hardware)()
     Private ReadOnly m_drives As New List(Of ItemRecord)()
     Private ReadOnly m_groups As New List(Of MeasurementGroup)()
+    Private ReadOnly m_summaries As New List(Of SummarySource)()
     Private ReadOnly m_sensorFiles As New Dictionary(Of Measurement, KeyValuePair(Of String, Double))()
     Private ReadOnly m_cpuLoads As New Dictionary(Of String, Measurement)()
     Private ReadOnly m_cpuClocks As New Dictionary(Of HardwareCore, Measurement)()
@@ -57,6 +59,15 @@ Public Class ItemCatalog
         End Get
     End Property
 
+    ''' <summary>How hard each disk works.</summary>
+    Public ReadOnly Property Summaries() As SummarySource()
+        Get
+            SyncLock j
+                Return m_summaries.ToArray()
+            End SyncLock
+        End Get
+    End Property
+
     ''' <summary>Calls the handler after every refresh, with the catalogue as sender.</summary>
     Public Sub a(ByVal handler As EventHandler)
         m_updated = DirectCast([Delegate].Combine(m_updated, handler), EventHandler)
@@ -87,6 +98,7 @@ Public Class ItemCatalog
             m_entries.Clear()
             m_drives.Clear()
             m_groups.Clear()
+            m_summaries.Clear()
             m_sensorFiles.Clear()
             m_cpuLoads.Clear()
             m_cpuClocks.Clear()
@@ -110,15 +122,18 @@ Public Class ItemCatalog
             ReadClocks()
             ReadMemory()
             ReadVolumes()
+            ReadDiskCounters()
         End SyncLock
 
-        Dim handler As EventHandler = m_updated
-        If handler IsNot Nothing Then
-            Try
-                handler(Me, EventArgs.Empty)
-            Catch ex As Exception
-                ErrorLogger.Log(ex)
-            End Try
+        Dim handlers As EventHandler = m_updated
+        If handlers IsNot Nothing Then
+            For Each handler As EventHandler In handlers.GetInvocationList()
+                Try
+                    handler(Me, EventArgs.Empty)
+                Catch ex As Exception
+                    ErrorLogger.Log(ex)
+                End Try
+            Next
         End If
     End Sub
 
@@ -503,95 +518,90 @@ Public Class ItemCatalog
         End If
 
         m_memoryLoad.SetValue(CSng(Math.Round(100.0 * (total - available) / total, 1)))
-        m_memoryUsed.SetValue(CSng(Math.Round((total - available) * 1024.0 / c_gigabyte, 2)))
-        m_memoryAvailable.SetValue(CSng(Math.Round(available * 1024.0 / c_gigabyte, 2)))
+        m_memoryUsed.SetValue(CSng(Math.Round((total - available) / 1048576.0, 2)))
+        m_memoryAvailable.SetValue(CSng(Math.Round(available / 1048576.0, 2)))
     End Sub
 
 #End Region
 
 #Region "Disks"
 
-    ' The machine's disks: the block devices of /sys/block that sit on a device (not loop, ram, zram).
+    ' The machine's disks as the disk layer (HDDObserver's SmartReader) lists them, with the places
+    ' their volumes are mounted.
     Private Sub ReadDisks()
-        Dim blockRoot As String = "/sys/block"
-        If Not Directory.Exists(blockRoot) Then
-            Return
-        End If
-
-        Dim disks As String() = Directory.GetDirectories(blockRoot)
-        Array.Sort(disks, New NaturalComparer())
-        For Each disk As String In disks
-            Dim device As String = Path.Combine(disk, "device")
-            If Not Directory.Exists(device) Then
-                Continue For
-            End If
-
+        Dim reader As New HDDObserver.Implementation.SmartReader()
+        reader.Init()
+        For i As Integer = 0 To reader.HddCount - 1
+            reader.Refresh(i)
             Dim record As New ItemRecord()
-            record.Name = "/dev/" & Path.GetFileName(disk)
-            record.CapacityGB = Math.Round(ReadNumber(Path.Combine(disk, "size"), 0) * 512.0 / c_gigabyte, 2)
-            record.Model = ReadLine(Path.Combine(device, "model"), "")
-            record.Firmware = ReadLine(Path.Combine(device, "firmware_rev"), ReadLine(Path.Combine(device, "rev"), ""))
-            record.Serial = ReadLine(Path.Combine(disk, "serial"), ReadLine(Path.Combine(device, "serial"), ""))
-            record.TransferMode = ReadTransport(device)
+            record.Name = reader.HddName
+            Dim capacity As Double
+            Double.TryParse(reader.Capacity.Split(" "c)(0), Globalization.NumberStyles.Float, Globalization.CultureInfo.CurrentCulture, capacity)
+            record.CapacityGB = capacity
+            record.Model = reader.Model
+            record.Firmware = reader.Firmware
+            record.Serial = reader.SerialNumber
+            record.TransferMode = reader.TransferMode
+            For Each mountPoint As String In reader.DriveLettersStr.Split(New String() {", "}, StringSplitOptions.RemoveEmptyEntries)
+                Dim volume As New ItemRecord.ItemSummary()
+                volume.MountPoint = mountPoint
+                record.Volumes.Add(volume)
+            Next
             m_drives.Add(record)
+        Next
+
+        For Each line As String In ReadText("/proc/diskstats").Split(ControlChars.Lf)
+            Dim parts As String() = line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            If parts.Length >= 14 AndAlso Directory.Exists("/sys/block/" & parts(2) & "/device") Then
+                m_summaries.Add(New SummarySource(parts(2)))
+            End If
         Next
     End Sub
 
-    ' The bus the disk is on: the transport the kernel names (NVMe), else the bus of its module alias.
-    Private Shared Function ReadTransport(ByVal device As String) As String
-        Dim transport As String = ReadLine(Path.Combine(device, "transport"), "")
-        If transport.Length > 0 Then
-            Return transport
-        End If
-        Dim modalias As String = ReadLine(Path.Combine(device, "modalias"), "")
-        If modalias.IndexOf(":"c) > 0 Then
-            Return modalias.Substring(0, modalias.IndexOf(":"c))
-        End If
-        Return modalias
-    End Function
+    ' Read and write rates and busy time of each disk since the last refresh, from /proc/diskstats
+    ' (sectors read, sectors written, milliseconds spent doing I/O).
+    Private Sub ReadDiskCounters()
+        Dim now As DateTime = DateTime.Now
+        For Each line As String In ReadText("/proc/diskstats").Split(ControlChars.Lf)
+            Dim parts As String() = line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            If parts.Length < 14 Then
+                Continue For
+            End If
+            Dim source As SummarySource = m_summaries.Find(Function(x) x.Device = parts(2))
+            If source Is Nothing Then
+                Continue For
+            End If
+            Dim counters(2) As Long
+            Long.TryParse(parts(5), counters(0))
+            Long.TryParse(parts(9), counters(1))
+            Long.TryParse(parts(12), counters(2))
+            If source.LastCounters IsNot Nothing Then
+                Dim seconds As Double = (now - source.LastTime).TotalSeconds
+                If seconds > 0 Then
+                    source.ReadRate = CSng(Math.Round((counters(0) - source.LastCounters(0)) * 512.0 / 1000000.0 / seconds, 2))
+                    source.WriteRate = CSng(Math.Round((counters(1) - source.LastCounters(1)) * 512.0 / 1000000.0 / seconds, 2))
+                    source.Busy = CSng(Math.Min(100.0, Math.Round((counters(2) - source.LastCounters(2)) / 10.0 / seconds, 1)))
+                End If
+            End If
+            source.LastCounters = counters
+            source.LastTime = now
+        Next
+    End Sub
 
-    ' The mounted volumes of each disk (from /proc/mounts), their sizes from DriveInfo.
+    ' Size, free space, file system and label of each volume, from DriveInfo.
     Private Sub ReadVolumes()
-        If m_drives.Count = 0 OrElse Not File.Exists("/proc/mounts") Then
-            Return
-        End If
-
-        Dim found As New Dictionary(Of ItemRecord, List(Of ItemRecord.ItemSummary))()
         For Each record As ItemRecord In m_drives
-            found(record) = New List(Of ItemRecord.ItemSummary)()
-        Next
-
-        Dim seen As New List(Of String)()
-        For Each line As String In ReadText("/proc/mounts").Split(ControlChars.Lf)
-            Dim parts As String() = line.Split(" "c)
-            If parts.Length < 3 OrElse Not parts(0).StartsWith("/dev/") OrElse seen.Contains(parts(0)) Then
-                Continue For
-            End If
-            Dim deviceName As String = parts(0).Substring(5)
-            Dim record As ItemRecord = m_drives.Find(Function(r) _
-                r.Name = parts(0) OrElse Directory.Exists(Path.Combine("/sys/block/" & r.Name.Substring(5), deviceName)))
-            If record Is Nothing Then
-                Continue For
-            End If
-            seen.Add(parts(0))
-
-            Dim volume As New ItemRecord.ItemSummary()
-            volume.Device = parts(0)
-            volume.MountPoint = Regex.Replace(parts(1), "\\([0-7]{3})", Function(m) ChrW(Convert.ToInt32(m.Groups(1).Value, 8)).ToString())
-            volume.FileSystem = parts(2)
-            Try
-                Dim info As New DriveInfo(volume.MountPoint)
-                volume.TotalGB = Math.Round(info.TotalSize / c_gigabyte, 2)
-                volume.FreeGB = Math.Round(info.AvailableFreeSpace / c_gigabyte, 2)
-                volume.Label = info.VolumeLabel
-            Catch ex As Exception
-                ErrorLogger.Log(ex)
-            End Try
-            found(record).Add(volume)
-        Next
-
-        For Each record As ItemRecord In m_drives
-            record.Volumes = found(record)
+            For Each volume As ItemRecord.ItemSummary In record.Volumes
+                Try
+                    Dim info As New DriveInfo(volume.MountPoint)
+                    volume.TotalGB = Math.Round(info.TotalSize / c_gigabyte, 2)
+                    volume.FreeGB = Math.Round(info.AvailableFreeSpace / c_gigabyte, 2)
+                    volume.FileSystem = info.DriveFormat
+                    volume.Label = info.VolumeLabel
+                Catch ex As Exception
+                    ErrorLogger.Log(ex)
+                End Try
+            Next
         Next
     End Sub
 

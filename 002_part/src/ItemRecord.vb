@@ -1,6 +1,6 @@
 ''' <summary>
 ''' One disk of this machine with its mounted volumes (RecordDetailPanel shows it). The disk's facts
-''' come from /sys/block, the volumes' sizes from System.IO.DriveInfo over /proc/mounts.
+''' come from the disk layer's SmartReader, the volumes' sizes from System.IO.DriveInfo.
 ''' </summary>
 Public Class ItemRecord
 
@@ -9,7 +9,6 @@ Public Class ItemRecord
     ''' </summary>
     Public Class ItemSummary
 
-        Friend Device As String
         Friend MountPoint As String
         Friend FileSystem As String = ""
         Friend Label As String = ""
@@ -61,7 +60,7 @@ Public Class ItemRecord
     Friend TransferMode As String = ""
     Friend Volumes As New List(Of ItemSummary)()
 
-    ''' <summary>Device name of the disk.</summary>
+    ''' <summary>Name of the disk (maker and model, or the kernel's name).</summary>
     Public Function d() As String
         Return Name
     End Function

@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class MainForm
             For i As Integer = 0 To m_viewTools.AttributeMonitors.Length - 1
                 Dim itemIndex As Integer = i
                 Dim observerTab As Item = New Item(New ValueProvider(
-                        Function() New ItemStackPanel(New CollapsiblePanel() {New TemperatureDisplay(m_viewTools, itemIndex)})
+                        Function() New ItemStackPanel(New CollapsiblePanel() {New AttributesViewer(m_viewTools, itemIndex)})
                 ), "Tools", _
                         String.Format(Localizator.SG.Tr("Tools", 1036), If(m_viewTools.AttributeMonitors.Length > 1, "Tools" & (itemIndex + 1), "")), _
                         Localizator.SG.Tr("Tools", 1037))
@@ -641,7 +641,7 @@ Partial Friend NotInheritable Class MainForm
 
     Private Function CreateHistoryValue() As ItemStackPanel
         Dim viewers(0) As CollapsiblePanel
-        viewers(0) = New ChartControl(m_viewTools)
+        viewers(0) = New HistoryViewer(m_viewTools)
         Return New ItemStackPanel(viewers)
     End Function
 

@@ -151,7 +151,7 @@ Public Class ChartControl
     End Function
 
     Private Sub ChartControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim info As New HardwareDetailsForm()
+        Dim info As New SystemInformationForm()
         info.ShowDialog()
     End Sub
 End Class

@@ -268,24 +268,3 @@ Public Class SectionPanel : Implements IToggleable
     Next
   End Sub
 End Class
-
-Public Class DataSourcePanel : Inherits SectionPanel
-  Private ReadOnly _source As DataSource
-
-  Public Sub New(ByVal source As DataSource, ByVal isCollapsed As Boolean)
-    Collapsed = isCollapsed
-    Highlighted = True
-    Me.Title = Translations.Tr(Module1.Decode("59A975B626C2E0B6D0711C2E01BE8605DF030D641E6BA177C35C374475A6A747", 10), 1043)
-    _source = source
-    AddHandler Me.Load, AddressOf DataSourcePanel_Load
-  End Sub
-
-  Private Sub DataSourcePanel_Load(ByVal sender As Object, ByVal e As EventArgs)
-    Try
-      SetItems(New BaseForm2() {New DataSourceItem(_source)})
-      Highlighted = False
-    Catch ex As Exception
-      ErrorLogger.b(ex)
-    End Try
-  End Sub
-End Class

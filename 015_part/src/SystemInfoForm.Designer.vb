@@ -1,5 +1,5 @@
 Partial Public Class SystemInfoForm
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     'UserControl overrides dispose to clean up the component list.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -138,9 +138,9 @@ Partial Public Class SystemInfoForm
         '
         '_titleLabel
         '
-        Me._titleLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me._titleLabel.Location = New System.Drawing.Point(0, 0)
-        Me._titleLabel.Size = New System.Drawing.Size(888, 18)
+        Me.TitleLabel.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.TitleLabel.Location = New System.Drawing.Point(0, 0)
+        Me.TitleLabel.Size = New System.Drawing.Size(888, 18)
         '
         'pnlMain
         '
@@ -1073,7 +1073,7 @@ Partial Public Class SystemInfoForm
         Me.Name = "SystemInfoForm"
         Me.Size = New System.Drawing.Size(888, 408)
         Me.Controls.SetChildIndex(Me.pnlMain, 0)
-        Me.Controls.SetChildIndex(Me._titleLabel, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         Me.pnlMain.ResumeLayout(False)
         CType(Me.grpMotherboard, System.ComponentModel.ISupportInitialize).EndInit()
         Me.grpMotherboard.ResumeLayout(False)

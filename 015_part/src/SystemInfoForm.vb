@@ -9,18 +9,18 @@ Partial Public Class SystemInfoForm
 
         Preload()
 
-        GroupControl1.Appearance.BackColor = Theme.ag
-        grpVideo.Appearance.BackColor = Theme.ag
-        grpMotherboard.Appearance.BackColor = Theme.ag
-        GroupControl1.Appearance.ForeColor = Theme.aj
-        grpVideo.Appearance.ForeColor = Theme.aj
-        grpMotherboard.Appearance.ForeColor = Theme.aj
+        GroupControl1.Appearance.BackColor = Theme.l
+        grpVideo.Appearance.BackColor = Theme.l
+        grpMotherboard.Appearance.BackColor = Theme.l
+        GroupControl1.Appearance.ForeColor = Theme.o
+        grpVideo.Appearance.ForeColor = Theme.o
+        grpMotherboard.Appearance.ForeColor = Theme.o
         GroupControl1.LookAndFeel.SkinName = ""
         grpVideo.LookAndFeel.SkinName = ""
         grpMotherboard.LookAndFeel.SkinName = ""
         BarAndDockingController.LookAndFeel.SkinName = ""
-        f(False)
-        c(Translations.Tr("", 1481))
+        SetAllowInteraction(False)
+        SetTitle(Translations.Tr("", 1481))
         RefreshCaptions()
     End Sub
 #End Region
@@ -170,7 +170,7 @@ Partial Public Class SystemInfoForm
 
     Private Shared Function CheckNSearch(ByVal s As String) As String
 
-        If Not Theme.y Then
+        If Not Theme.d Then
             Return s
         End If
 

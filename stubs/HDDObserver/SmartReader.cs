@@ -209,3 +209,17 @@ namespace HDDObserver.Implementation
         }
     }
 }
+
+namespace HDDObserver.Implementation
+{
+    /// <summary>
+    /// Loads the device layer before the disks are read. The real layer loads its native driver here;
+    /// this stand-in reads /sys and /proc directly and has nothing to load.
+    /// </summary>
+    public static class HardwareInfo
+    {
+        public static void Load()
+        {
+        }
+    }
+}
