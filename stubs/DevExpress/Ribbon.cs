@@ -15,6 +15,12 @@ namespace DevExpress.XtraBars.Ribbon
 
     public class RibbonForm : XtraForm
     {
+        /// <summary>The form has its window from the start, so work can be passed to its thread while it is built.</summary>
+        public RibbonForm()
+        {
+            CreateHandle();
+        }
+
         public RibbonControl Ribbon { get; set; }
         public RibbonStatusBar StatusBar { get; set; }
     }
