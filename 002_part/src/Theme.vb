@@ -49,5 +49,9 @@ Public Module Theme
     Public ReadOnly l As Color = Color.White
     ''' <summary>Fore colour of the panels' controls.</summary>
     Public ReadOnly o As Color = Color.Black
+    ''' <summary>Colour of the cluster map's grid lines.</summary>
+    Public ReadOnly BorderColor As Color = LightGrayDark
+    ''' <summary>The skin the dialogs' buttons keep (the blank default skin).</summary>
+    Public ReadOnly LockedSkinName As String = ""
 
 End Module

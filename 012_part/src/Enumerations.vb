@@ -1,7 +1,7 @@
 #Region "Enumerations"
 
 ''' <summary>
-''' Eight slider positions, numbered 0 to 7.
+''' The eight kinds of clusters in the defrag engine's map, numbered 0 to 7: free, file in one piece, fragmented, being moved, unmovable, system (MFT), excluded (directory), cluster.
 ''' </summary>
 Public Enum SliderStep
     Step0 = 0
@@ -15,7 +15,7 @@ Public Enum SliderStep
 End Enum
 
 ''' <summary>
-''' Four levels, numbered 0 to 3.
+''' The defrag engine's four modes, numbered 0 to 3: analyse; analyse and defragment; analyse, defragment and optimise; analyse and optimise.
 ''' </summary>
 Public Enum SliderLevel
     Level0 = 0

@@ -25,7 +25,7 @@ Partial Class DefragForm
     Private Label5 As System.Windows.Forms.Label
     Private _ui_stepProgress As CellGridControl
     Private _ui_quickStartButton As DevExpress.XtraEditors.SimpleButton
-    Private _ui_listView As ExtendedListView
+    Private _ui_listView As EmbeddedControlListView
     Private _ui_cBtCCount As System.Windows.Forms.ColumnHeader
     Private _ui_cBtCDrive As System.Windows.Forms.ColumnHeader
     Private _ui_cBtCPatrcent As System.Windows.Forms.ColumnHeader
@@ -51,7 +51,7 @@ Partial Class DefragForm
         Me.Label5 = New System.Windows.Forms.Label()
         Me._ui_stepProgress = New CellGridControl()
         Me._ui_quickStartButton = New DevExpress.XtraEditors.SimpleButton()
-        Me._ui_listView = New ExtendedListView()
+        Me._ui_listView = New EmbeddedControlListView()
         Me._ui_cBtCCurrentItem = New System.Windows.Forms.ColumnHeader()
         Me._ui_cBtCCount = New System.Windows.Forms.ColumnHeader()
         Me._ui_cBtCDrive = New System.Windows.Forms.ColumnHeader()
@@ -159,13 +159,13 @@ Partial Class DefragForm
         Me._ui_listView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me._ui_cBtCCurrentItem, Me._ui_cBtCCount, Me._ui_cBtCDrive, Me._ui_cBtCPatrcent, Me._ui_cBtCTWODUMMIES, Me._ui_cBtCFilescount, Me._ui_cBtCProgress, Me._ui_cBtCStatus})
         Me._ui_listView.FullRowSelect = True
         Me._ui_listView.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
-        Me._ui_listView.c(System.Drawing.SystemColors.Highlight)
-        Me._ui_listView.b(System.Drawing.SystemColors.HighlightText)
+        Me._ui_listView.SetHighlightColor(System.Drawing.SystemColors.Highlight)
+        Me._ui_listView.SetHighlightTextColor(System.Drawing.SystemColors.HighlightText)
         Me._ui_listView.Location = New System.Drawing.Point(6, 64)
         Me._ui_listView.Name = "_ui_listView"
         Me._ui_listView.Size = New System.Drawing.Size(660, 135)
         Me._ui_listView.TabIndex = 30
-        Me._ui_listView.a(System.Drawing.SystemColors.Control)
+        Me._ui_listView.SetInactiveBackColor(System.Drawing.SystemColors.Control)
         Me._ui_listView.UseCompatibleStateImageBehavior = False
         AddHandler _ui_listView.Resize, AddressOf Me.ResizeColumns
         '

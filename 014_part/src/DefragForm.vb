@@ -7,7 +7,7 @@ Public Class DefragForm
 #Region "  Variables  "
     Private m_defraguiControls As BooleanTweakEdit()
     Private m_currentIndex As Int32
-    Private ReadOnly m_manager As DefragEngine
+    Private ReadOnly m_manager As DefragRunner
     Private m_driveInfo As CacheItemStore()
 
     Private m_isResizing As Boolean
@@ -34,7 +34,7 @@ Public Class DefragForm
         Me._ui_listView.ForeColor = Theme.o
         AddHandler HandleCreated, AddressOf OnCreated
         AddHandler _ui_quickStartButton.Click, AddressOf OnStartButtonClick
-        Me.m_manager = New DefragEngine
+        Me.m_manager = New DefragRunner
         Me.m_manager.ShowDebugMessages = True
         Me.m_manager.ShowDebugLevel = 2
 
@@ -61,7 +61,7 @@ Public Class DefragForm
         Set(ByVal value As Int32)
             If Me.m_currentIndex < 0 Then Exit Property
 
-            Dim currentProgressBar As ProgressBarControl = DirectCast(Me._ui_listView.a(7, Me.m_currentIndex), ProgressBarControl)
+            Dim currentProgressBar As DevExpress.XtraEditors.ProgressBarControl = DirectCast(Me._ui_listView.FindEmbeddedControl(7, Me.m_currentIndex), DevExpress.XtraEditors.ProgressBarControl)
             If currentProgressBar Is Nothing Then Exit Property
             If value < 0 OrElse value > 100 Then Exit Property
 
@@ -73,7 +73,7 @@ Public Class DefragForm
         Set(ByVal value As Int32)
             If Me.m_currentIndex < 0 Then Exit Property
 
-            Dim currentProgressBar As ProgressBarControl = DirectCast(Me._ui_listView.a(5, Me.m_currentIndex), ProgressBarControl)
+            Dim currentProgressBar As DevExpress.XtraEditors.ProgressBarControl = DirectCast(Me._ui_listView.FindEmbeddedControl(5, Me.m_currentIndex), DevExpress.XtraEditors.ProgressBarControl)
             If currentProgressBar Is Nothing Then Exit Property
             If value < 0 OrElse value > 100 Then Exit Property
 
@@ -85,7 +85,7 @@ Public Class DefragForm
         Set(ByVal value As String)
             If Me.m_currentIndex < 0 Then Exit Property
 
-            Dim currentProgressBar As Label = DirectCast(Me._ui_listView.a(6, Me.m_currentIndex), Label)
+            Dim currentProgressBar As Label = DirectCast(Me._ui_listView.FindEmbeddedControl(6, Me.m_currentIndex), Label)
             If currentProgressBar Is Nothing Then Exit Property
 
             currentProgressBar.Text = value
@@ -97,21 +97,21 @@ Public Class DefragForm
 #Region " ExternalIRunable "
     Public Sub StartRun() Implements Interfaces.IRunable.StartRun
         If Not Me.m_isDefragRunning Then
-            Me.StartManager(DefragMode.FullDefrag)
+            Me.StartManager(SliderLevel.Level1)
         End If
     End Sub
 #End Region
 #Region " Events "
     Private Sub OnStartButtonClick(ByVal sender As Object, ByVal e As EventArgs)
         If Not Me.m_isDefragRunning Then
-            Me.StartManager(DefragMode.FullDefrag)
+            Me.StartManager(SliderLevel.Level1)
         Else
             Me.CleanAfterTimer()
         End If
     End Sub
     Private Sub OnManuallButtonClick(ByVal sender As Object, ByVal e As EventArgs)
         If Not Me.m_isDefragRunning Then
-            Me.StartManager(DefragMode.SpaceOptimization)
+            Me.StartManager(SliderLevel.Level3)
         Else
             Me.CleanAfterTimer()
         End If
@@ -126,7 +126,7 @@ Public Class DefragForm
         Me.m_defraguiControls = New BooleanTweakEdit(Me.m_driveInfo.Length - 1) {}
         For drive As Int32 = 0 To Me.m_driveInfo.Length - 1
             Me.m_defraguiControls(drive) = New BooleanTweakEdit()
-            Me.m_defraguiControls(drive).a(New BooleanTweaker("" & drive, True))
+            Me.m_defraguiControls(drive).Tweak = New BooleanTweaker("" & drive, True)
             Me.m_defraguiControls(drive).Text = String.Empty
 
             Dim subItems As String() = New String() {"", _
@@ -140,24 +140,24 @@ Public Class DefragForm
             Dim item As New ListViewItem(subItems)
             item.Name = Me.m_driveInfo(drive).d()
             Me._ui_listView.Items.Add(item)
-            Me._ui_listView.a(Me.m_defraguiControls(drive), 0, drive)
+            Me._ui_listView.AddEmbeddedControl(Me.m_defraguiControls(drive), 0, drive)
 
-            Dim progressBar As New ProgressBarControl()
+            Dim progressBar As New DevExpress.XtraEditors.ProgressBarControl()
             progressBar.LookAndFeel.SetStyle(LookAndFeelStyle.Skin, False, False, "")
             progressBar.Properties.ShowTitle = True
-            Me._ui_listView.a(progressBar, 5, drive)
+            Me._ui_listView.AddEmbeddedControl(progressBar, 5, drive)
 
             Dim stepLabel As New Label()
             stepLabel.ForeColor = Theme.o
             stepLabel.BackColor = Theme.l
             stepLabel.TextAlign = ContentAlignment.MiddleCenter
             stepLabel.Text = LoadStepDescription(7)
-            Me._ui_listView.a(stepLabel, 6, drive)
+            Me._ui_listView.AddEmbeddedControl(stepLabel, 6, drive)
 
-            progressBar = New ProgressBarControl()
+            progressBar = New DevExpress.XtraEditors.ProgressBarControl()
             progressBar.LookAndFeel.SetStyle(LookAndFeelStyle.Skin, False, False, "")
             progressBar.Properties.ShowTitle = True
-            Me._ui_listView.a(progressBar, 7, drive)
+            Me._ui_listView.AddEmbeddedControl(progressBar, 7, drive)
         Next
     End Sub
 #End Region
@@ -177,10 +177,10 @@ Public Class DefragForm
     End Sub
 #End Region
 #Region " RunningEngine "
-    Private Sub StartManager(ByVal mode As DefragMode)
+    Private Sub StartManager(ByVal mode As SliderLevel)
         'Setup Manage Variables
         Me._ui_stepProgress.StartRefresh()
-        Dim ItemList As New List(Of DriveReport)
+        Dim ItemList As New List(Of DefragTask)
         If Me.m_defraguiControls Is Nothing Then Exit Sub
         For drive As Int32 = 0 To Me.m_defraguiControls.Length - 1
             If Me.m_defraguiControls(drive) Is Nothing Then Continue For
@@ -188,9 +188,9 @@ Public Class DefragForm
             If Me.m_driveInfo Is Nothing Then Continue For
             If Me.m_driveInfo(drive) Is Nothing Then Continue For
 
-            ItemList.Add(New DriveReport(Me.m_driveInfo(drive).d(), mode, Me.m_driveInfo(drive).c() / Me.m_driveInfo(drive).g() * 100.0))
-            If mode <> DefragMode.SpaceOptimization Then
-                ItemList.Add(New DriveReport(Me.m_driveInfo(drive).d(), DefragMode.SpaceOptimization, Me.m_driveInfo(drive).c() / Me.m_driveInfo(drive).g() * 100.0))
+            ItemList.Add(New DefragTask(Me.m_driveInfo(drive).d(), mode, Me.m_driveInfo(drive).c() / Me.m_driveInfo(drive).g() * 100.0))
+            If mode <> SliderLevel.Level3 Then
+                ItemList.Add(New DefragTask(Me.m_driveInfo(drive).d(), SliderLevel.Level3, Me.m_driveInfo(drive).c() / Me.m_driveInfo(drive).g() * 100.0))
             End If
         Next
         If ItemList.Count <= 0 Then Exit Sub
@@ -202,11 +202,11 @@ Public Class DefragForm
         m_isDefragRunning = True
         Me._ui_quickStartButton.Text = Localizator.SG.Get(1272, "")
         Me._ui_startStopButton.Text = Localizator.SG.Get(1273, "")
-        Me.m_manager.a(ItemList.ToArray())
+        Me.m_manager.StartTasks(ItemList.ToArray())
         Me.updateProgressTimer.Start()
         IsControlsEnabled = False
 
-        If mode <> DefragMode.SpaceOptimization Then
+        If mode <> SliderLevel.Level3 Then
             Me._ui_startStopButton.Enabled = False
         Else
             Me._ui_quickStartButton.Enabled = False
@@ -220,7 +220,7 @@ Public Class DefragForm
         Me._ui_quickStartButton.Enabled = False
         Me._ui_startStopButton.Enabled = False
         Me.m_isDefragRunning = False
-        Me.m_manager.a(False)
+        Me.m_manager.StopQueue(False)
     End Sub
     Private Sub InitGui()
         Me._ui_quickStartButton.Text = Localizator.SG.Get(1262, "")
@@ -240,20 +240,20 @@ Public Class DefragForm
 
     Private Sub BindGUIControlsToManagerEvents()
         With Me.m_manager
-            .b(New EventHandler(Of DefragEventArgs)(AddressOf OnDefragEvent))
-            .b(New EventHandler(Of AnalysisEventArgs)(AddressOf OnAnalysisEvent))
-            .b(New EventHandler(Of InfoEventArgs)(AddressOf OnInfoEvent))
-            .a(New EventHandler(Of CurrentFileEventArgs)(AddressOf OnStepDescriptionChanged))
-            .a(New EventHandler(Of NoticeEventArgs)(AddressOf OnNoticeEvent))
-            .a(New EventHandler(AddressOf OnDefragFinished))
-            .b(New EventHandler(Of ClusterMapEventArgs)(AddressOf OnClusterReaded))
-            .c(New EventHandler(Of ProgressEventArgs)(AddressOf OnItemProcessed))
-            .d(New EventHandler(Of ProgressEventArgs)(AddressOf OnCurrentItemIsChanged))
+            AddHandler .ItemUpdated, AddressOf OnDefragEvent
+            AddHandler .DataUpdated, AddressOf OnAnalysisEvent
+            AddHandler .SpaceChanged, AddressOf OnInfoEvent
+            AddHandler .ItemProcessed, AddressOf OnStepDescriptionChanged
+            AddHandler .MessageReceived, AddressOf OnNoticeEvent
+            AddHandler .QueueFinished, AddressOf OnDefragFinished
+            AddHandler .FragmentFound, AddressOf OnClusterReaded
+            AddHandler .TaskStarting, AddressOf OnItemProcessed
+            AddHandler .TaskFinished, AddressOf OnCurrentItemIsChanged
         End With
     End Sub
 
 #Region " CurrentItem Changed "
-    Private Sub OnCurrentItemIsChanged(ByVal sender As Object, ByVal e As ProgressEventArgs)
+    Private Sub OnCurrentItemIsChanged(ByVal sender As Object, ByVal e As DefragTaskEventArgs)
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(Sub() Me.OnCurrentItemIsChanged(sender, e)))
         Else
@@ -263,16 +263,16 @@ Public Class DefragForm
     End Sub
 #End Region
 #Region " Items Processed "
-    Private Sub OnItemProcessed(ByVal sender As Object, ByVal e As ProgressEventArgs)
+    Private Sub OnItemProcessed(ByVal sender As Object, ByVal e As DefragTaskEventArgs)
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(Sub() Me.OnItemProcessed(sender, e)))
         Else
-            Me.m_currentIndex = Me._ui_listView.Items.IndexOfKey(e.a.c)
+            Me.m_currentIndex = Me._ui_listView.Items.IndexOfKey(e.Task.Path)
         End If
     End Sub
 #End Region
 #Region " OnClusterReaded "
-    Private Sub OnClusterReaded(ByVal sender As Object, ByVal e As ClusterMapEventArgs)
+    Private Sub OnClusterReaded(ByVal sender As Object, ByVal e As FragmentEventArgs)
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(Sub() Me.OnClusterReaded(sender, e)))
         Else
@@ -295,21 +295,21 @@ Public Class DefragForm
         End If
     End Sub
 #End Region
-    Private Sub OnStepDescriptionChanged(ByVal sender As Object, ByVal e As CurrentFileEventArgs)
+    Private Sub OnStepDescriptionChanged(ByVal sender As Object, ByVal e As DefragItemEventArgs2)
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(Sub() Me.OnStepDescriptionChanged(sender, e)))
         Else
-            Me._ui_currentItem.Text = String.Format(Localizator.SG.Get(1280, ""), e.b, e.c)
+            Me._ui_currentItem.Text = String.Format(Localizator.SG.Get(1280, ""), e.Item.Path, e.Detail)
         End If
     End Sub
 #Region " Ignored Events "
-    Private Shared Sub OnNoticeEvent(ByVal sender As Object, ByVal e As NoticeEventArgs)
+    Private Shared Sub OnNoticeEvent(ByVal sender As Object, ByVal e As MessageEventArgs)
     End Sub
-    Private Shared Sub OnInfoEvent(ByVal sender As Object, ByVal e As InfoEventArgs)
+    Private Shared Sub OnInfoEvent(ByVal sender As Object, ByVal e As ClusterStatsEventArgs)
     End Sub
-    Private Shared Sub OnAnalysisEvent(ByVal sender As Object, ByVal e As AnalysisEventArgs)
+    Private Shared Sub OnAnalysisEvent(ByVal sender As Object, ByVal e As DefragDataEventArgs)
     End Sub
-    Private Shared Sub OnDefragEvent(ByVal sender As Object, ByVal e As DefragEventArgs)
+    Private Shared Sub OnDefragEvent(ByVal sender As Object, ByVal e As DefragItemEventArgs)
     End Sub
 #End Region
 #End Region

@@ -37,29 +37,29 @@ Public Class CellGridControl
         Refresh()
     End Sub
 
-    Public Sub ApplyFrame(ByVal result As ClusterMapEventArgs, ByVal actualClusterQuantity As UInteger)
+    Public Sub ApplyFrame(ByVal result As FragmentEventArgs, ByVal actualClusterQuantity As UInteger)
 
         If actualClusterQuantity = 0 Then
             Return
         End If
 
         Dim clustersInBlock As ULong = actualClusterQuantity \ 12
-        Dim remLcnForYAxis As ULong = result.LCN Mod clustersInBlock
-        Dim remVcnForYAxis As ULong = result.VCN Mod clustersInBlock
+        Dim remLcnForYAxis As ULong = result.Start Mod clustersInBlock
+        Dim remVcnForYAxis As ULong = (result.Start + result.Length) Mod clustersInBlock
 
-        Dim blockVcnForXAxis As Integer = CInt(result.LCN \ clustersInBlock)
+        Dim blockVcnForXAxis As Integer = CInt(result.Start \ clustersInBlock)
         Dim blockYOffsetLcn As Integer = CInt(Fix(remLcnForYAxis / clustersInBlock * 50))
         Dim blockYOffsetVcn As Integer = CInt(Fix(remVcnForYAxis / clustersInBlock * 50))
 
         Dim clustersInPercent As ULong = actualClusterQuantity \ 600
-        Dim remLcnForYAxisPerc As ULong = clustersInPercent - result.LCN Mod clustersInPercent
+        Dim remLcnForYAxisPerc As ULong = clustersInPercent - result.Start Mod clustersInPercent
         remLcnForYAxisPerc = remLcnForYAxisPerc * 100UL \ clustersInPercent
 
-        Dim remVcnForYAxisPerc As ULong = result.VCN Mod clustersInPercent
+        Dim remVcnForYAxisPerc As ULong = (result.Start + result.Length) Mod clustersInPercent
         remVcnForYAxisPerc = remVcnForYAxisPerc * 100UL \ clustersInPercent
 
 
-        _FillMap(result.Type, blockVcnForXAxis, blockYOffsetLcn, blockYOffsetVcn, remLcnForYAxisPerc, remVcnForYAxisPerc)
+        _FillMap(result.Kind, blockVcnForXAxis, blockYOffsetLcn, blockYOffsetVcn, remLcnForYAxisPerc, remVcnForYAxisPerc)
     End Sub
 
     Public Sub InvalidateDirtyCells()
@@ -74,7 +74,7 @@ Public Class CellGridControl
         Next
     End Sub
 
-    Private Sub _FillMap(ByVal type As LegendColor, _
+    Private Sub _FillMap(ByVal type As SliderStep, _
             ByVal initVcn As Integer, _
             ByVal yOffsetLcn As Integer, _
             ByVal yOffsetVcn As Integer, _
@@ -175,7 +175,7 @@ Public Class ColorCell
 
 #Region " Members "
 
-    Private m_clustersOrderedByWeight As List(Of LegendColor)
+    Private m_clustersOrderedByWeight As List(Of SliderStep)
     Private m_clustersWeigths As List(Of Integer)
 
 #End Region
@@ -183,11 +183,11 @@ Public Class ColorCell
 #Region " Methods "
 
     Private Sub _Init()
-        m_clustersOrderedByWeight = New List(Of LegendColor)()
+        m_clustersOrderedByWeight = New List(Of SliderStep)()
         m_clustersWeigths = New List(Of Integer)()
     End Sub
 
-    Public Sub AddSegment(ByVal type As LegendColor, ByVal weight As Integer)
+    Public Sub AddSegment(ByVal type As SliderStep, ByVal weight As Integer)
         If m_clustersOrderedByWeight Is Nothing Then
             _Init()
         End If
@@ -197,7 +197,7 @@ Public Class ColorCell
 
     Public Function GetCurrentColor() As Color
         If m_clustersOrderedByWeight Is Nothing Then
-            Return ColorCell.ColorOfStatus(LegendColor.Free)
+            Return ColorCell.ColorOfStatus(SliderStep.Step0)
         End If
 
         Dim maxWeight As Integer = m_clustersWeigths(0)
@@ -217,24 +217,24 @@ Public Class ColorCell
 
 #Region " Functions "
 
-    Public Shared Function ColorOfStatus(ByVal type As LegendColor) As Color
+    Public Shared Function ColorOfStatus(ByVal type As SliderStep) As Color
         Dim c As Color
         Select Case type
-            Case LegendColor.Cluster
+            Case SliderStep.Step7
                 c = Theme.BackgroundColor
-            Case LegendColor.Excluded
+            Case SliderStep.Step6
                 c = Drawing.Color.Yellow
-            Case LegendColor.Fragmented
+            Case SliderStep.Step2
                 c = Drawing.Color.Red
-            Case LegendColor.Free
+            Case SliderStep.Step0
                 c = Theme.BackgroundColor
-            Case LegendColor.OK
+            Case SliderStep.Step1
                 c = Drawing.Color.YellowGreen
-            Case LegendColor.Reading
+            Case SliderStep.Step3
                 c = Drawing.Color.Green
-            Case LegendColor.SystemFreq
+            Case SliderStep.Step5
                 c = Drawing.Color.Blue
-            Case LegendColor.Unmoved
+            Case SliderStep.Step4
                 c = Drawing.Color.Gray
             Case Else
                 Throw New Exception(Localizator.SG.Get(1261, "", New Object() {}))

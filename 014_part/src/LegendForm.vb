@@ -42,17 +42,17 @@ Public Class LegendForm
 
         Dim g As Graphics = e.Graphics
 
-        DrawLegendBox(g, Me.lblPGuide, LegendColor.Free)
-        DrawLegendBox(g, Me.lblAddress, LegendColor.Processing)
-        DrawLegendBox(g, Me.lblProcedure, LegendColor.Used)
-        DrawLegendBox(g, Me.lblLibraryProcedure, LegendColor.Fragmented)
-        DrawLegendBox(g, Me.lblLibrary, LegendColor.Unmovable)
-        DrawLegendBox(g, Me.lblType, LegendColor.Mft)
-        DrawLegendBox(g, Me.lblDelEnt, LegendColor.Directory)
+        DrawLegendBox(g, Me.lblPGuide, SliderStep.Step0)
+        DrawLegendBox(g, Me.lblAddress, SliderStep.Step3)
+        DrawLegendBox(g, Me.lblProcedure, SliderStep.Step1)
+        DrawLegendBox(g, Me.lblLibraryProcedure, SliderStep.Step2)
+        DrawLegendBox(g, Me.lblLibrary, SliderStep.Step4)
+        DrawLegendBox(g, Me.lblType, SliderStep.Step5)
+        DrawLegendBox(g, Me.lblDelEnt, SliderStep.Step6)
 
     End Sub
 
-    Private Shared Sub DrawLegendBox(ByVal g As Graphics, ByVal lbl As System.Windows.Forms.Label, ByVal status As LegendColor)
+    Private Shared Sub DrawLegendBox(ByVal g As Graphics, ByVal lbl As System.Windows.Forms.Label, ByVal status As SliderStep)
 
         Dim borderPen As New Pen(Color.Black)
         Dim fillBrush As Brush = New Pen(ColorCell.ColorOfStatus(status)).Brush

@@ -218,6 +218,8 @@ Public Class EmbeddedControlListView
             Marshal.Copy(buffer1, destination1, 0, Me.Columns.Count)
         End If
         Marshal.FreeHGlobal(buffer1)
+        ' Mono's list view does not answer LVM_GETCOLUMNORDERARRAY; the columns know their display order.
+        If destination1 Is Nothing Then destination1 = (From column As ColumnHeader In Me.Columns Order By column.DisplayIndex Select column.Index).ToArray()
         Return destination1
     End Function
 
