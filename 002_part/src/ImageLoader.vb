@@ -18,4 +18,8 @@ Public Module ImageLoader
         Return Load(name)
     End Function
 
+    Public Function a(ByVal name As String) As Image
+        Return Load(name)
+    End Function
+
 End Module

@@ -25,7 +25,10 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), "")),
+            New CategoryPage("System",
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New PageListForm()})),
+                         "System", SG.Get(1094, "Startup"), ""))
         }
     End Function
 

@@ -49,5 +49,9 @@ Public Module Theme
     Public ReadOnly l As Color = Color.White
     ''' <summary>Fore colour of the panels' controls.</summary>
     Public ReadOnly o As Color = Color.Black
+    ''' <summary>Colour of a link (the same as k).</summary>
+    Public ReadOnly LinkColor As Color = k
+    ''' <summary>Back colour of a check box on a panel (the same as l).</summary>
+    Public ReadOnly CheckBackColor As Color = l
 
 End Module

@@ -178,4 +178,10 @@ Public Class BooleanTweakEdit
 
 #End Region
 
+    ''' <summary>Whether ticking writes the tweak at once (the default); off, the tick only shows.</summary>
+    Public Sub SetAutoApply(ByVal value As Boolean)
+        RemoveHandler Me.CheckedChanged, AddressOf Me.OnCheckedChanged
+        If value Then AddHandler Me.CheckedChanged, AddressOf Me.OnCheckedChanged
+    End Sub
+
 End Class

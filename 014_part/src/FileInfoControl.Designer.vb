@@ -118,8 +118,8 @@ Partial Class FileInfoControl
         Me._selectCheck.Properties.LookAndFeel.UseDefaultLookAndFeel = False
         Me._selectCheck.Size = New System.Drawing.Size(64, 18)
         Me._selectCheck.TabIndex = 11
-        Me._selectCheck.SetTweaker(Nothing)
-        Me._selectCheck.SetChecked(True)
+        Me._selectCheck.Tweak = Nothing
+        Me._selectCheck.Checked = True
         '
         'FileInfoControl
         '

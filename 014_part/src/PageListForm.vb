@@ -29,9 +29,14 @@ Partial Public Class PageListForm
     End Function
 
     '---------------------------------------------------------------------------
-    Private Function IArrangeable_GetBusy() As Boolean Implements IArrangeable.a
+    Private Property IArrangeable_GetBusy() As Boolean Implements IArrangeable.IsArranged
+        Get
         Return Me.GetBusy()
-    End Function
+        End Get
+        Set(ByVal Value As Boolean)
+            Me.IArrangeable_SetBusy(Value)
+        End Set
+    End Property
 
     '---------------------------------------------------------------------------
     Public Sub SetBusy(ByVal Value As Boolean)
@@ -39,12 +44,12 @@ Partial Public Class PageListForm
     End Sub
 
     '---------------------------------------------------------------------------
-    Private Sub IArrangeable_SetBusy(ByVal Value As Boolean) Implements IArrangeable.a
+    Private Sub IArrangeable_SetBusy(ByVal Value As Boolean)
         Me.SetBusy(Value)
     End Sub
 
     '---------------------------------------------------------------------------
-    Private Sub IArrangeable_Load() Implements IArrangeable.b
+    Private Sub IArrangeable_Load() Implements IArrangeable.ArrangeItems
         Me.LoadColumnsAndMenu()
     End Sub
 

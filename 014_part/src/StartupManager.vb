@@ -376,7 +376,7 @@ Public Class StartupManager
                 If _itemFields(5) = "" Then
                     _icons.Add(Nothing) : item.ImageIndex = 0
                 Else
-                    icon = IconExtractor.a(_itemFields(5), IconExtractor.IconSize.Small, "")
+                    icon = ShellIcons.GetShellIcon(_itemFields(5), ShellIcons.IconSize.Small, "")
                     _icons.Add(icon)
                 End If
 
@@ -428,7 +428,7 @@ Public Class StartupManager
                     If _itemFields(5) = "" Then
                         _icons.Add(Nothing)
                     Else
-                        icon = IconExtractor.a(_itemFields(5), IconExtractor.IconSize.Small, "")
+                        icon = ShellIcons.GetShellIcon(_itemFields(5), ShellIcons.IconSize.Small, "")
                         _icons.Add(icon)
                     End If
 
