@@ -27,7 +27,10 @@ Public Module Program
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
                          "Tools", SG.Get(1365, "About"), ""),
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New DefragForm()})),
-                         "Tools", SG.Get(1288, "Defragmenter"), ""))
+                         "Tools", SG.Get(1288, "Defragmenter"), "")),
+            New CategoryPage("System",
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New PageListForm()})),
+                         "System", SG.Get(1094, "Startup"), ""))
         }
     End Function
 

@@ -53,5 +53,9 @@ Public Module Theme
     Public ReadOnly BorderColor As Color = LightGrayDark
     ''' <summary>The skin the dialogs' buttons keep (the blank default skin).</summary>
     Public ReadOnly LockedSkinName As String = ""
+    ''' <summary>Colour of a link (the same as k).</summary>
+    Public ReadOnly LinkColor As Color = k
+    ''' <summary>Back colour of a check box on a panel (the same as l).</summary>
+    Public ReadOnly CheckBackColor As Color = l
 
 End Module
