@@ -1,8 +1,8 @@
 Imports Interfaces
 
 ''' <summary>
-''' The control for a tweak whose value is a number in a range: its name and a slider that writes the
-''' value as it moves.
+''' The control for a tweak whose value is a number in a range: its name and a slider whose positions
+''' go from MinVal to MaxVal by Step, writing the value as it moves.
 ''' </summary>
 Public Class IntervalTweakEdit
     Inherits UserControl
@@ -36,10 +36,10 @@ Public Class IntervalTweakEdit
         m_selecter = selecter
         Enabled = Not VistaOnlyAttribute.IsVistaOnly(selecter)
         m_title.Text = selecter.Name
-        m_slider.Minimum = selecter.MinVal
-        m_slider.Maximum = selecter.MaxVal
-        m_slider.SmallChange = Math.Max(1, selecter.Step)
-        m_slider.LargeChange = m_slider.SmallChange
+        m_slider.Minimum = 0
+        m_slider.Maximum = (selecter.MaxVal - selecter.MinVal) \ StepOf(selecter)
+        m_slider.SmallChange = 1
+        m_slider.LargeChange = 1
         Try
             m_originalValue = selecter.Value
         Catch ex As Exception
@@ -49,11 +49,23 @@ Public Class IntervalTweakEdit
         RefreshValue()
     End Sub
 
+    Private Shared Function StepOf(ByVal selecter As IIntervalSelecter) As Integer
+        Return Math.Max(1, selecter.Step)
+    End Function
+
+    ''' <summary>The value at the slider's position.</summary>
+    Public ReadOnly Property SliderValue() As Integer
+        Get
+            Return m_selecter.MinVal + m_slider.Value * StepOf(m_selecter)
+        End Get
+    End Property
+
     Private Sub OnSliderChanged(ByVal sender As Object, ByVal e As EventArgs)
-        m_valueLabel.Text = m_slider.Value.ToString()
-        If m_internal OrElse m_selecter Is Nothing Then Return
+        If m_selecter Is Nothing Then Return
+        m_valueLabel.Text = SliderValue.ToString()
+        If m_internal Then Return
         Try
-            m_selecter.Value = m_slider.Value
+            m_selecter.Value = SliderValue
         Catch ex As Exception
             ErrorLogger.b(ex)
         End Try
@@ -70,8 +82,9 @@ Public Class IntervalTweakEdit
     Public Sub RefreshValue() Implements IRestorable.RefreshValue
         If m_selecter Is Nothing Then Return
         m_internal = True
-        m_slider.Value = Math.Min(m_slider.Maximum, Math.Max(m_slider.Minimum, m_selecter.Value))
-        m_valueLabel.Text = m_slider.Value.ToString()
+        Dim value As Integer = m_selecter.Value
+        m_slider.Value = Math.Min(m_slider.Maximum, Math.Max(m_slider.Minimum, (value - m_selecter.MinVal) \ StepOf(m_selecter)))
+        m_valueLabel.Text = value.ToString()
         m_internal = False
     End Sub
 

@@ -11,4 +11,12 @@ Public Module Module1
         Return text
     End Function
 
+    Public Function a(ByVal text As String, ByVal key As Integer) As String
+        Return text
+    End Function
+
+    Public Function DeString(ByVal text As String, ByVal key As Integer) As String
+        Return text
+    End Function
+
 End Module

@@ -25,7 +25,8 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), "")),
+            TweakPages.CreatePage()
         }
     End Function
 

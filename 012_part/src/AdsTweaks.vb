@@ -28,8 +28,10 @@ Public Class ServiceKillTimeoutTweak
             ' RootKey is a shared field on RegistryBase, so it must be set before every call;
             ' another tweak may have left it pointing at a different hive.
             RootKey = Registry.LocalMachine
-            ' ReadTextValue returns an empty string when the key or the value is missing.
-            Return Convert.ToInt32(TextValues.ReadTextValue("System\CurrentControlSet\Control", "WaitToKillServiceTimeout"))
+            ' ReadTextValue returns an empty string when the key or the value is missing; that reads
+            ' as 20000, the default ServiceKillTimeoutInterval reads for the same value.
+            Dim currentValue As String = TextValues.ReadTextValue("System\CurrentControlSet\Control", "WaitToKillServiceTimeout")
+            Return If(currentValue = "", 20000, Convert.ToInt32(currentValue))
         End Get
         Set(ByVal value As Integer)
             RootKey = Registry.LocalMachine

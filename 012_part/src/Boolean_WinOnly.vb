@@ -96,7 +96,7 @@ Class HungAppTimeoutRegistry
         Set(ByVal value As Integer)
             ' Written as REG_SZ rather than DWord, matching the string form Windows keeps for this
             ' value. The getter converts it back with Convert.ToInt32.
-            RegistryHelper.WriteValue(Registry.CurrentUser, "Control Panel\Desktop", "HungAppTimeout", value, Microsoft.Win32.RegistryValueKind.String)
+            RegistryHelper.WriteValue(Registry.CurrentUser, "Control Panel\Desktop", "HungAppTimeout", value.ToString(), Microsoft.Win32.RegistryValueKind.String)
         End Set
     End Property
 
@@ -568,7 +568,7 @@ Class ServiceKillTimeoutInterval
             Return Convert.ToInt32(RegistryHelper.ReadValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillServiceTimeout", 20000))
         End Get
         Set(ByVal value As Integer)
-            RegistryHelper.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillServiceTimeout", value, Microsoft.Win32.RegistryValueKind.String)
+            RegistryHelper.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillServiceTimeout", value.ToString(), Microsoft.Win32.RegistryValueKind.String)
         End Set
     End Property
     Private ReadOnly Property MaxVal() As Integer Implements Interfaces.IIntervalSelecter.MaxVal

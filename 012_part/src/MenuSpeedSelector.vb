@@ -29,7 +29,7 @@ Public Class MenuSpeedSelector
         End Get
         Set(ByVal value As Integer)
             ' MenuShowDelay is written as REG_SZ text, not as a DWORD.
-            RegistryHelper.WriteValue(Registry.CurrentUser, "Control Panel\Desktop", "MenuShowDelay", value, RegistryValueKind.[String])
+            RegistryHelper.WriteValue(Registry.CurrentUser, "Control Panel\Desktop", "MenuShowDelay", value.ToString(), RegistryValueKind.[String])
         End Set
     End Property
 

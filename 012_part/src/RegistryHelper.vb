@@ -38,7 +38,9 @@ Class RegistryHelper
     Public Shared Function DeleteKeyTree(ByVal key As RegistryKey, ByVal name As String) As Boolean
         Try
             ' DeleteSubKeyTree throws ArgumentException when the subkey is absent, and that case
-            ' is treated as already deleted.
+            ' is treated as already deleted. An empty name names the hive itself, which .NET on
+            ' Windows refuses with the same exception and Mono would empty, so it is refused here.
+            If name = "" Then Throw New ArgumentException(name)
             key.DeleteSubKeyTree(name)
         Catch argEx As ArgumentException
         Catch ex As Exception

@@ -19,7 +19,7 @@ Partial Public Class VisualEffectsSelector
     ''' Writes the whole mask as one REG_BINARY value. The bytes come from the preset unchanged.
     ''' </summary>
     Public Shared Sub SetUserPreferencesMask(ByVal mask As Byte())
-        Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True).SetValue("UserPreferencesMask", mask, RegistryValueKind.Binary)
+        Registry.CurrentUser.CreateSubKey("Control Panel\Desktop").SetValue("UserPreferencesMask", mask, RegistryValueKind.Binary)
     End Sub
 
     Public Shared Function GetListviewShadow() As Boolean

@@ -30,7 +30,7 @@ Public Class WaitToKillAppTimeoutSetting : Implements IIntervalSelecter
         End Get
         Set(ByVal value As Integer)
             ' Stored as a string value, not a DWORD, so the getter has to convert it back.
-            RegistryHelper.WriteValue(Registry.CurrentUser, "Control Panel\Desktop", "WaitToKillAppTimeout", value, RegistryValueKind.String)
+            RegistryHelper.WriteValue(Registry.CurrentUser, "Control Panel\Desktop", "WaitToKillAppTimeout", value.ToString(), RegistryValueKind.String)
         End Set
     End Property
 

@@ -15,13 +15,13 @@ Public Class ClassesRootDefaultTweaker
 
     Private Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            Return "" = Convert.ToString(RegistryHelper2.a(Microsoft.Win32.Registry.ClassesRoot, "", "", 0))
+            Return "" = Convert.ToString(RegistryHelper.ReadValue(Microsoft.Win32.Registry.ClassesRoot, "", "", 0))
         End Get
         Set(ByVal value As Boolean)
             If value Then
-                RegistryHelper2.a(Microsoft.Win32.Registry.ClassesRoot, "", "", "", Microsoft.Win32.RegistryValueKind.String)
+                RegistryHelper.WriteValue(Microsoft.Win32.Registry.ClassesRoot, "", "", "", Microsoft.Win32.RegistryValueKind.String)
             Else
-                RegistryHelper2.a(Microsoft.Win32.Registry.ClassesRoot, "")
+                RegistryHelper.DeleteKeyTree(Microsoft.Win32.Registry.ClassesRoot, "")
             End If
         End Set
     End Property

@@ -20,12 +20,12 @@ Public Class ClassesRootEntryTweak : Implements Interfaces.IBooleanTweaker
         End Get
         Set(ByVal value As Boolean)
             If value Then
-                RegistryHelper2.a(Registry.ClassesRoot, "CompressedFolder", "Treatment")
-                RegistryHelper2.a(Registry.ClassesRoot, "CompressedFolder\shellex\iconhandler", "{00021401-0000-0000-C000-000000000046}")
+                RegistryHelper.DeleteValue(Registry.ClassesRoot, "CompressedFolder", "Treatment")
+                RegistryHelper.DeleteValue(Registry.ClassesRoot, "CompressedFolder\shellex\iconhandler", "{00021401-0000-0000-C000-000000000046}")
                 Return
             End If
-            RegistryHelper2.a(Registry.ClassesRoot, "CompressedFolder", "Treatment")
-            RegistryHelper2.a(Registry.ClassesRoot, "CompressedFolder\shellex\iconhandler", "MRUList")
+            RegistryHelper.DeleteValue(Registry.ClassesRoot, "CompressedFolder", "Treatment")
+            RegistryHelper.DeleteValue(Registry.ClassesRoot, "CompressedFolder\shellex\iconhandler", "MRUList")
         End Set
     End Property
 End Class

@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports Localizator
 
-Public Class CurrentUserRegistryTweak2 : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
+Public Class CurrentUserRegistryTweak2 : Inherits RegistryBase : Implements Interfaces.IBooleanTweaker
     Private ReadOnly Property Name_ As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return SG.Get(2411, "Бегущая строка")
@@ -16,12 +16,12 @@ Public Class CurrentUserRegistryTweak2 : Inherits RegistryHelper : Implements In
 
     Private Property Value_() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            BaseKey = Registry.CurrentUser
-            Return RegistryStrings.ValueEquals("Control Panel\Desktop", "WallPaperStyle", "1")
+            RootKey = Registry.CurrentUser
+            Return StringValues.ReadStringMatches("Control Panel\Desktop", "WallPaperStyle", "1")
         End Get
         Set(ByVal value As Boolean)
-            BaseKey = Registry.CurrentUser
-            RegistryStrings.WriteString("Control Panel\Desktop", "WallPaperStyle", "1", value)
+            RootKey = Registry.CurrentUser
+            StringValues.WriteStringValue("Control Panel\Desktop", "WallPaperStyle", "1", value)
         End Set
     End Property
 End Class

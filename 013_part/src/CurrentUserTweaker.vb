@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 
 Public Class CurrentUserTweaker
-    Inherits RegistryHelper
+    Inherits RegistryBase
     Implements Interfaces.IBooleanTweaker
 
     Private ReadOnly Property Name() As String Implements Interfaces.IBooleanTweaker.Name
@@ -18,14 +18,14 @@ Public Class CurrentUserTweaker
 
     Private Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            BaseKey = Registry.CurrentUser
+            RootKey = Registry.CurrentUser
 
-            Return RegistryFlags.ReadFlag("5B695A1A3544545E", "715644775246647F5068125158537D4743")
+            Return DwordValues.ReadDwordFlag("5B695A1A3544545E", "715644775246647F5068125158537D4743")
         End Get
         Set(enabled As Boolean)
-            BaseKey = Registry.CurrentUser
+            RootKey = Registry.CurrentUser
 
-            RegistryFlags.WriteFlag("5B695A1A3544545E", "715644775246647F5068125158537D4743", enabled)
+            DwordValues.WriteDwordFlag("5B695A1A3544545E", "715644775246647F5068125158537D4743", enabled)
         End Set
     End Property
 End Class

@@ -19,11 +19,11 @@ Public Class LocalMachineFlagTweak
 
     Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            Return RegistryHelper2.GetBoolean(Registry.LocalMachine, Module1.DeString("NX,HbXav~nXw>2;9", 10), Module1.DeString("NX,HbXav~nXw>2;9", 10), 0, True)
+            Return RegistryHelper.ReadFlag(Registry.LocalMachine, Module1.DeString("NX,HbXav~nXw>2;9", 10), Module1.DeString("NX,HbXav~nXw>2;9", 10), 0, True)
         End Get
         Set(ByVal value As Boolean)
-            If value = True Then RegistryHelper2.SetValue(Registry.LocalMachine, Module1.DeString("NX,HbXav~nXw>2:8", 11), Module1.DeString("NX,HbXav~nXw>2:8", 11), 1, RegistryValueKind.DWord) _
-            Else RegistryHelper2.SetValue(Registry.LocalMachine, Module1.DeString("NX,HbXav~nXw>2:8", 11), Module1.DeString("NX,HbXav~nXw>2:8", 11), 0, RegistryValueKind.DWord)
+            If value = True Then RegistryHelper.WriteValue(Registry.LocalMachine, Module1.DeString("NX,HbXav~nXw>2:8", 11), Module1.DeString("NX,HbXav~nXw>2:8", 11), 1, RegistryValueKind.DWord) _
+            Else RegistryHelper.WriteValue(Registry.LocalMachine, Module1.DeString("NX,HbXav~nXw>2:8", 11), Module1.DeString("NX,HbXav~nXw>2:8", 11), 0, RegistryValueKind.DWord)
         End Set
     End Property
 #End Region

@@ -16,18 +16,18 @@ Public Class MachineFlagPairTweak : Implements Interfaces.IBooleanTweaker
 
     Private Property Value_() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            Dim HungFlag As Boolean = RegistryHelper2.a(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "AutoEndTasks", 0, True)
-            Dim MenuFlag As Boolean = RegistryHelper2.a(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillTime", 0, True)
+            Dim HungFlag As Boolean = RegistryHelper.ReadFlag(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "AutoEndTasks", 0, True)
+            Dim MenuFlag As Boolean = RegistryHelper.ReadFlag(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillTime", 0, True)
             Return HungFlag AndAlso MenuFlag
         End Get
         Set(ByVal value As Boolean)
             If value Then
-                RegistryHelper2.a(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "AutoEndTasks", 1, RegistryValueKind.DWord)
-                RegistryHelper2.a(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillTime", 1, RegistryValueKind.DWord)
+                RegistryHelper.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "AutoEndTasks", 1, RegistryValueKind.DWord)
+                RegistryHelper.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillTime", 1, RegistryValueKind.DWord)
                 Return
             End If
-            RegistryHelper2.a(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "AutoEndTasks", 0, RegistryValueKind.DWord)
-            RegistryHelper2.a(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillTime", 0, RegistryValueKind.DWord)
+            RegistryHelper.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "AutoEndTasks", 0, RegistryValueKind.DWord)
+            RegistryHelper.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Control", "WaitToKillTime", 0, RegistryValueKind.DWord)
         End Set
     End Property
 End Class

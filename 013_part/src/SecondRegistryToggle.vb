@@ -2,7 +2,7 @@
 ''' Disables messenger ringtone
 ''' </summary>
 Public Class SecondRegistryToggle
-Inherits RegistryHelper
+Inherits RegistryBase
 Implements Interfaces.IBooleanTweaker
 
 #Region "IBooleanTweaker Members"
@@ -30,12 +30,12 @@ Implements Interfaces.IBooleanTweaker
     ''' </summary>
     Private Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            BaseKey = Microsoft.Win32.Registry.CurrentUser
-            Return RegistryFlags.ReadFlag("Control Panel\Sound", "Beep")
+            RootKey = Microsoft.Win32.Registry.CurrentUser
+            Return DwordValues.ReadDwordFlag("Control Panel\Sound", "Beep")
         End Get
         Set(ByVal v As Boolean)
-            BaseKey = Microsoft.Win32.Registry.CurrentUser
-            RegistryFlags.WriteFlag("Control Panel\Sound", "Beep", v)
+            RootKey = Microsoft.Win32.Registry.CurrentUser
+            DwordValues.WriteDwordFlag("Control Panel\Sound", "Beep", v)
         End Set
     End Property
 

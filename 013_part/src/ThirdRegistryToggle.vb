@@ -2,7 +2,7 @@
 ''' Disables the setup wizard
 ''' </summary>
 Public Class ThirdRegistryToggle
-Inherits RegistryHelper
+Inherits RegistryBase
 Implements Interfaces.IBooleanTweaker
 
 #Region "IBooleanTweaker Members"
@@ -30,12 +30,12 @@ Implements Interfaces.IBooleanTweaker
     ''' </summary>
     Private Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
-            BaseKey = Microsoft.Win32.Registry.CurrentUser
-            Return RegistryFlags.ReadFlag("Software\Microsoft\Windows\CurrentVersion\Applets\SetupWizard", "CommandLine")
+            RootKey = Microsoft.Win32.Registry.CurrentUser
+            Return DwordValues.ReadDwordFlag("Software\Microsoft\Windows\CurrentVersion\Applets\SetupWizard", "CommandLine")
         End Get
         Set(ByVal v As Boolean)
-            BaseKey = Microsoft.Win32.Registry.CurrentUser
-            RegistryFlags.WriteFlag("Software\Microsoft\Windows\CurrentVersion\Applets\SetupWizard", "CommandLine", v)
+            RootKey = Microsoft.Win32.Registry.CurrentUser
+            DwordValues.WriteDwordFlag("Software\Microsoft\Windows\CurrentVersion\Applets\SetupWizard", "CommandLine", v)
         End Set
     End Property
 

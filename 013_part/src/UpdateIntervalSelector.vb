@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports Localizator
 
-Public Class UpdateIntervalSelector : Inherits RegistryHelper : Implements Interfaces.IIntervalSelecter
+Public Class UpdateIntervalSelector : Inherits RegistryBase : Implements Interfaces.IIntervalSelecter
     Private ReadOnly Property Name_ As String Implements Interfaces.IIntervalSelecter.Name
         Get
             Return SG.Get(2397, "Время чтения сообщения")
@@ -16,15 +16,15 @@ Public Class UpdateIntervalSelector : Inherits RegistryHelper : Implements Inter
 
     Private Property Value_() As Integer Implements Interfaces.IIntervalSelecter.Value
         Get
-            BaseKey = Registry.CurrentUser
-            Dim s As String = RegistryTexts.ReadText("Control Panel\Access", "MessageDuration")
+            RootKey = Registry.CurrentUser
+            Dim s As String = TextValues.ReadTextValue("Control Panel\Access", "MessageDuration")
             If String.Equals(s, String.Empty) Then Return 20000
             Return Convert.ToInt32(s)
         End Get
 
         Set(ByVal value As Integer)
-            BaseKey = Registry.CurrentUser
-            RegistryTexts.WriteText("Control Panel\Access", "MessageDuration", value.ToString)
+            RootKey = Registry.CurrentUser
+            TextValues.WriteTextValue("Control Panel\Access", "MessageDuration", value.ToString)
         End Set
     End Property
 

@@ -37,7 +37,7 @@ Public Class ValueSelectTweak
 	Private _values() As Interfaces.IBooleanTweaker
 
 	Private Class DwordValueTweak
-		Inherits RegistryHelper
+		Inherits RegistryBase
 		Implements Interfaces.IBooleanTweaker
 
 #Region "Interfaces.IBooleanTweaker Members"

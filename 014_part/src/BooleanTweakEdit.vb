@@ -48,6 +48,8 @@ Public Class BooleanTweakEdit
 
     Public Property DontProcessContainer As Boolean
 
+    Public Property useDoubleClick As Boolean
+
     Public WriteOnly Property ModuleEnabled As Boolean
         Set(ByVal value As Boolean)
         End Set

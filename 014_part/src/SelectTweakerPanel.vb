@@ -155,7 +155,7 @@ Public Class SelectTweakerPanel
 
     Public Sub Restore() Implements IRestorable.Restore
         ' Simple
-        m_TweakerManager.Value = True
+        If m_TweakerManager IsNot Nothing Then m_TweakerManager.Value = True
         m_Modified = False
     End Sub
 

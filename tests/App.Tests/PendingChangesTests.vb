@@ -1,5 +1,6 @@
 Imports Interfaces
 
+<Collection("RestorableRegistry")>
 Public Class PendingChangesTests
 
     Private Class FlagTweak
