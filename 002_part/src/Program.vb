@@ -30,7 +30,8 @@ Public Module Program
                          "Tools", SG.Get(1288, "Defragmenter"), "")),
             New CategoryPage("System",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New PageListForm()})),
-                         "System", SG.Get(1094, "Startup"), ""))
+                         "System", SG.Get(1094, "Startup"), "")),
+            TweakPages.CreatePage()
         }
     End Function
 
