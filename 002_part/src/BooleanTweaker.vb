@@ -13,6 +13,11 @@ Public Class BooleanTweaker
         m_default = defaultValue
     End Sub
 
+    ''' <summary>The setting of that name, off when never set.</summary>
+    Public Shared Function a(ByVal name As String) As Boolean
+        Return PersistentStore.d(Of Boolean)(name, False)
+    End Function
+
     Public ReadOnly Property Name As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return m_name

@@ -12,6 +12,9 @@ Public Module SessionManager
 
     Private s_isActive As Boolean
 
+    ''' <summary>A registration key entered but not yet confirmed; none is, as no key is accepted.</summary>
+    Public ReadOnly PendingValue As String = ""
+
     ''' <summary>Raised when the registration state changes.</summary>
     Public Event Completed As EventHandler
 

@@ -5,6 +5,12 @@ Public Module Theme
 
     Public ReadOnly IsWin7 As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version >= New Version(6, 1)
     Public ReadOnly IS_64_BIT_OS As Boolean = Environment.Is64BitOperatingSystem
+    ''' <summary>Windows XP (or Server 2003).</summary>
+    Public ReadOnly b As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major = 5
+    ''' <summary>Windows Vista or later.</summary>
+    Public ReadOnly c As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6
+    ''' <summary>The system and the build, as the usage report sends them.</summary>
+    Public ReadOnly r As String = Environment.OSVersion.VersionString
 
     ''' <summary>The screens show a language other than English, so some texts are translated.</summary>
     Public ReadOnly Property d As Boolean
@@ -15,6 +21,7 @@ Public Module Theme
 
     Public ReadOnly ProductVersion As String = Application.ProductVersion
     Public ReadOnly ProductBuild As String = GetType(Theme).Assembly.GetName().Version.ToString()
+    Public ReadOnly x As String = ProductBuild
     ''' <summary>The version and the name of the product, as the support links send them.</summary>
     Public ReadOnly y As String = ProductVersion
     Public ReadOnly z As String = Application.ProductName
