@@ -31,4 +31,9 @@ Public Module ImageLoader
         Return Load(Nothing)
     End Function
 
+    ''' <summary>The picture of a list's rows (the services' icon), by name.</summary>
+    Public Function b(ByVal name As String) As Image
+        Return Load(name)
+    End Function
+
 End Module

@@ -25,7 +25,14 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), "")),
+            New CategoryPage("System",
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ServiceListForm()})),
+                         "System", "Services", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New SyncForm()})),
+                         "System", "Service lists", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New SystemInfoForm()})),
+                         "System", SG.Get(1481, "System information"), ""))
         }
     End Function
 

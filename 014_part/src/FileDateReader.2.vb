@@ -1,4 +1,4 @@
-Partial Public Class FileDateReader
+Partial Public Class FileListPopulator
 
     Public Sub PopulateLists(ByVal firstList As ListView, ByVal secondList As ListView)
         Application.DoEvents()
@@ -98,6 +98,24 @@ Partial Public Class FileDateReader
                 Fractal(secondList, Localizator.SG.Get(1784, Localizator.SG.Get(1784, "")), "", "", "")
             End If
         End If
+    End Sub
+
+    ''' <summary>The folder whose files PopulateLists sorts into the lists: the system folder.</summary>
+    Private ReadOnly Property folder As IO.DirectoryInfo
+        Get
+            Return New IO.DirectoryInfo(Environment.SystemDirectory)
+        End Get
+    End Property
+
+    Private files As IO.FileInfo()
+
+    ''' <summary>Adds a row: caption, state, size, name, and in the hidden last column whether it starts
+    ''' ticked, which it does when its state is the one the lists' ItemCheck gives a ticked row.</summary>
+    Private Sub Fractal(ByVal list As ListView, ByVal caption As String, ByVal state As String, ByVal name As String, ByVal size As Object)
+        Dim ticked As Boolean = state = Localizator.SG.Get(1779, "")
+        Dim item As New ListViewItem(New String() {caption, state, Convert.ToString(size), name, ticked.ToString()})
+        item.Checked = ticked
+        list.Items.Add(item)
     End Sub
 
 End Class

@@ -12,7 +12,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 #Region " Declarations "
 
     Private ServicesMenu As ContextMenuStrip
-    Private oServices As FileDateReader
+    Private oServices As FileListPopulator
     Private resumed As Boolean
 
 #End Region
@@ -22,7 +22,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
     Public Sub New()
         InitializeComponent()
         BarAndDockingController1.LookAndFeel.SkinName = ""
-        If Not Theme.IsActive Then
+        If Not Theme.HideLicenseOwner Then
             bbiSimpleMode.Visibility = BarItemVisibility.Always
             bbiAdvancedMode.Visibility = BarItemVisibility.Always
             bbiSimpleMode.Border = DevExpress.XtraEditors.Controls.BorderStyles.Simple
@@ -39,7 +39,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 
     Public Sub BuildContextMenu()
         Try
-            oServices = New FileDateReader
+            oServices = New FileListPopulator
             AddHandler Me.Resize, AddressOf lvServices_Resize
             ServicesMenu = New ContextMenuStrip
 
@@ -63,7 +63,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
         End Try
     End Sub
 
-    Private Sub IArrangeable_Initialize() Implements IArrangeable.Initialize
+    Private Sub IArrangeable_Initialize() Implements IArrangeable.ArrangeItems
         BuildContextMenu()
     End Sub
 
@@ -96,9 +96,12 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
     End Sub
 
     Private Sub miBrowseService_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If lvServices.SelectedItems.Count = 0 Then
+            Return
+        End If
         If lvServices.SelectedItems(0).SubItems(4).Text <> SG.Get(1034, SG.Get(1034, SG.Get(1034, ""))) Then
             Try
-                System.Diagnostics.Process.Start("explorer.exe", "/select, " + PathResolver2.ResolveExecutablePath(lvServices.SelectedItems(0).SubItems(3).Text))
+                System.Diagnostics.Process.Start("explorer.exe", "/select, " + CommandPathResolver.ExtractExecutablePath(lvServices.SelectedItems(0).SubItems(3).Text))
             Catch
             End Try
         End If
@@ -148,7 +151,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
             Dim lvwItem As ListViewItem
             For Each lvwItem In lvServices.Items
                 lvwItem.EnsureVisible()
-                FileDateReader.GetServiceDetails(lvwItem, "")
+                FileListPopulator.FormatItem(lvwItem, "")
                 Application.DoEvents()
             Next
         Finally
@@ -174,7 +177,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
         Try
             Application.DoEvents()
 
-            oServices.GetAllServices(lvServices, imlSmall)
+            oServices.LoadServices(lvServices, imlSmall)
 
             lvServices.Items(0).Selected = True
             lvServices.Focus()
@@ -190,7 +193,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 
     Private Sub bbiReadSelected_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         If lvServices.SelectedItems.Count > 0 Then
-            FileDateReader.GetServiceDetails(lvServices.SelectedItems(0), "")
+            FileListPopulator.FormatItem(lvServices.SelectedItems(0), "")
         End If
     End Sub
 
@@ -210,9 +213,12 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 #Region " bbiBrowseService_ItemClick "
 
     Private Sub bbiBrowseService_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+        If lvServices.SelectedItems.Count = 0 Then
+            Return
+        End If
         If lvServices.SelectedItems(0).SubItems(4).Text <> SG.Get(1034, SG.Get(1034, SG.Get(1034, ""))) Then
             Try
-                System.Diagnostics.Process.Start("explorer.exe", "/select, " + PathResolver2.ResolveExecutablePath(lvServices.SelectedItems(0).SubItems(3).Text))
+                System.Diagnostics.Process.Start("explorer.exe", "/select, " + CommandPathResolver.ExtractExecutablePath(lvServices.SelectedItems(0).SubItems(3).Text))
             Catch ex As Exception
                 ErrorLogger.LogError(ex)
             End Try
@@ -225,7 +231,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 
     Private Sub bbiOpenFile_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Try
-            ShellExecuteInfo.OpenPath(PathResolver2.ResolveExecutablePath(lvServices.SelectedItems(0).SubItems(3).Text))
+            ShellExecuteInfo.OpenPath(CommandPathResolver.ExtractExecutablePath(lvServices.SelectedItems(0).SubItems(3).Text))
         Catch ex As Exception
             ErrorLogger.LogError(ex)
         End Try
@@ -243,7 +249,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 
             RetString = WmiQuery.QueryWmiValue(WmiQuery._sharedText, lvServices.SelectedItems(0).Text, WmiQuery.QueryScope.Remote, WmiQuery.ResultMode.Raw)
             If RetString = SG.Get(1752, "") Then
-                lvServices.SelectedItems(0).SubItems(1).Text = FileDateReader.GetServiceStatusString(ServiceControllerStatus.Running)
+                lvServices.SelectedItems(0).SubItems(1).Text = FileListPopulator.GetStatusText(ServiceControllerStatus.Running)
             Else
                 MessageBox.Show(RetString)
             End If
@@ -265,7 +271,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 
             RetString = WmiQuery.QueryWmiValue(WmiQuery._sharedText, lvServices.SelectedItems(0).Text, WmiQuery.QueryScope.Local, WmiQuery.ResultMode.Raw)
             If RetString = SG.Get(1752, "") Then
-                lvServices.SelectedItems(0).SubItems(1).Text = FileDateReader.GetServiceStatusString(ServiceControllerStatus.Stopped)
+                lvServices.SelectedItems(0).SubItems(1).Text = FileListPopulator.GetStatusText(ServiceControllerStatus.Stopped)
             Else
                 MessageBox.Show(RetString)
             End If
@@ -378,6 +384,9 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
         Dim strServicePath As String
         Dim WasOneSelected As Short
 
+        If lvServices.SelectedItems.Count = 0 Then
+            Return
+        End If
         WasOneSelected = CShort(lvServices.SelectedItems(0).Index)
 
         Try
@@ -466,7 +475,7 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
 
             RetString = WmiQuery.QueryWmiValue(WmiQuery._sharedText, lvServices.SelectedItems(0).Text, WmiQuery.QueryScope.Local, WmiQuery.ResultMode.Raw)
             If RetString = SG.Get(1752, "") Then
-                lvServices.SelectedItems(0).SubItems(1).Text = FileDateReader.GetServiceStatusString(ServiceControllerStatus.Stopped)
+                lvServices.SelectedItems(0).SubItems(1).Text = FileListPopulator.GetStatusText(ServiceControllerStatus.Stopped)
             Else
                 MessageBox.Show(RetString)
             End If
@@ -498,15 +507,20 @@ Partial Public Class ServiceListForm : Inherits CollapsiblePanel : Implements IA
         Return resumed
     End Function
 
-    Private Function IArrangeable_IsBusy() As Boolean Implements IArrangeable.IsBusy
+    Private Property IArrangeable_IsBusy() As Boolean Implements IArrangeable.IsArranged
+        Get
         Return IsBusy2()
-    End Function
+        End Get
+        Set(ByVal value As Boolean)
+            IArrangeable_SetBusy(value)
+        End Set
+    End Property
 
     Public Sub SetBusy(ByVal value As Boolean)
         resumed = value
     End Sub
 
-    Private Sub IArrangeable_SetBusy(ByVal value As Boolean) Implements IArrangeable.SetBusy
+    Private Sub IArrangeable_SetBusy(ByVal value As Boolean)
         SetBusy(value)
     End Sub
 

@@ -21,7 +21,7 @@ Partial Public Class FileListPopulator
             Dim fields As String() = New String(8) {}
             target.Items.Clear()
             Application.DoEvents()
-            _cachedItem = CallByName(_dataSource, Decode("", decodeKey), CallType.Get, Decode("", decodeKey) & AppConstants.QuerySuffix)
+            _cachedItem = CallByName(_dataSource, Decode("", decodeKey), CallType.Get, Decode("", decodeKey) & WmiQuery._sharedText)
 
             For Each record As Object In _cachedItem
                 Application.DoEvents()
@@ -39,11 +39,11 @@ Partial Public Class FileListPopulator
                         End If
                     End If
 
-                    fields(7) = PathResolver.ResolveExecutablePath(fields(3))
+                    fields(7) = CommandPathResolver.ExtractExecutablePath(fields(3))
                     Application.DoEvents()
 
                     If fields(7) <> "" Then
-                        If PathResolver.PathExists(fields(7)) Then
+                        If CommandPathResolver.PathExists(fields(7)) Then
                             fields(4) = Translations.Tr(Translations.Tr(Decode("", decodeKey), 1034, New Object() {}), 1034, New Object() {})
                         Else
                             fields(4) = Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Decode("", decodeKey), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {})
@@ -69,7 +69,7 @@ Partial Public Class FileListPopulator
                     End If
 
                     Application.DoEvents()
-                    fileIcon = IconProvider.GetIcon(fields(7), IconSize.Small, "")
+                    fileIcon = ShellIcons.GetShellIcon(fields(7), ShellIcons.IconSize.Small, "")
                     If fileIcon IsNot Nothing Then
                         images.Images.Add(fileIcon)
                         item.ImageIndex = images.Images.Count - 1

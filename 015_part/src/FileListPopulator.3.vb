@@ -1,17 +1,22 @@
 Partial Public Class FileListPopulator
 
     Public Sub New()
-        _dataSource = GetObject("")
+        ' The data source is a COM object: under Mono (no COM) GetObject throws, and only the lists read from it stay empty.
+        Try
+            _dataSource = GetObject("")
+        Catch ex As Exception
+            ErrorLogger.b(ex)
+        End Try
     End Sub
 
     Public Sub ApplySetting(ByVal itemName As String, ByVal state As String)
         Try
             If state = Translations.Tr("", 1779) Then
-                AppConstants.a("", itemName, AppConstants.dc.d, AppConstants.b.e)
-                AppConstants.a("", itemName, AppConstants.dc.a, AppConstants.b.a)
+                WmiQuery.QueryWmiValue("", itemName, WmiQuery.QueryScope.Cached, WmiQuery.ResultMode.Default)
+                WmiQuery.QueryWmiValue("", itemName, WmiQuery.QueryScope.Local, WmiQuery.ResultMode.Raw)
             Else
-                AppConstants.a("", itemName, AppConstants.dc.d, AppConstants.b.c)
-                AppConstants.a("", itemName, AppConstants.dc.b, AppConstants.b.a)
+                WmiQuery.QueryWmiValue("", itemName, WmiQuery.QueryScope.Cached, WmiQuery.ResultMode.Quoted)
+                WmiQuery.QueryWmiValue("", itemName, WmiQuery.QueryScope.Remote, WmiQuery.ResultMode.Raw)
             End If
         Catch ex As Exception
             ErrorLogger.b(ex)
@@ -101,7 +106,7 @@ Partial Public Class FileListPopulator
         targetList.BeginUpdate()
         Dim values(8) As String
         targetList.Items.Clear()
-        _cachedItem = _dataSource.ac("" & AppConstants.vy)
+        _cachedItem = _dataSource.ac("" & WmiQuery._sharedText)
         For Each _currentRecord In _cachedItem
             Try
                 values(0) = CallByName(_currentRecord, "", CallType.Get).ToString
@@ -113,10 +118,10 @@ Partial Public Class FileListPopulator
                     values(3) = values(3).Replace("", "")
                 End If
 
-                values(7) = PathResolver.ResolveExecutablePath(values(3))
+                values(7) = CommandPathResolver.ExtractExecutablePath(values(3))
 
                 If (values(7) <> "") Then
-                    If (PathResolver.PathExists(values(7))) Then
+                    If (CommandPathResolver.PathExists(values(7))) Then
                         values(4) = Translations.Tr(Translations.Tr("", 1034), 1034)
                     Else
                         values(4) = Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr("", 1237), 1237), 1237), 1237), 1237), 1237)
@@ -139,7 +144,7 @@ Partial Public Class FileListPopulator
                     item.ForeColor = Color.Maroon
                 End If
 
-                itemIcon = IconProvider.a(values(7), IconProvider.IconSize.Small, "")
+                itemIcon = ShellIcons.GetShellIcon(values(7), ShellIcons.IconSize.Small, "")
                 If (itemIcon IsNot Nothing) Then
                     If (images.Images IsNot Nothing) Then
                         images.Images.Add(itemIcon)

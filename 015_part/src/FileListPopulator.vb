@@ -82,10 +82,10 @@ Partial Public Class FileListPopulator
                 'adds a new item to the listview listing the path to the services image
                 Dim ImagePath As String = CStr(Registry.GetValue(Decode("", 9) & ServiceInformation.ServiceName, Decode("", 9), Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Decode("", 9), 1237), 1237), 1237), 1237), 1237), 1237)))
                 TempLVItem.SubItems.Add(ImagePath)
-                TempLVItem.SubItems.Add(GetFileDate(PathResolver.ResolveExecutablePath(ImagePath)))
+                TempLVItem.SubItems.Add(GetFileDate(CommandPathResolver.ExtractExecutablePath(ImagePath)))
 
                 'sets the item data and the image associated with that row in the listview
-                FormatItem(TempLVItem, ServiceInformation)
+                FormatItem(TempLVItem, ImagePath)
                 TempLVItem.SubItems.Add("")
                 TempLVItem.ImageIndex = Images.Images.Count - 1
             Next

@@ -1,5 +1,5 @@
 Partial Class SyncForm
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     Private components As System.ComponentModel.IContainer
     Private ContentPanel As System.Windows.Forms.Panel
@@ -71,8 +71,8 @@ Partial Class SyncForm
         '
         '_titleLabel
         '
-        Me._titleLabel.Location = New System.Drawing.Point(0, 0)
-        Me._titleLabel.Size = New System.Drawing.Size(951, 18)
+        Me.TitleLabel.Location = New System.Drawing.Point(0, 0)
+        Me.TitleLabel.Size = New System.Drawing.Size(951, 18)
         '
         'ContentPanel
         '
@@ -248,7 +248,7 @@ Partial Class SyncForm
         Me.Controls.SetChildIndex(Me.BarDockRight, 0)
         Me.Controls.SetChildIndex(Me.BarDockLeft, 0)
         Me.Controls.SetChildIndex(Me.ContentPanel, 0)
-        Me.Controls.SetChildIndex(Me._titleLabel, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         Me.ContentPanel.ResumeLayout(False)
         CType(Me.MainBarManager, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BarController, System.ComponentModel.ISupportInitialize).EndInit()

@@ -2,8 +2,8 @@ Imports System.Threading
 
 
 Partial Public Class SyncForm
-    Inherits BaseForm2
-    Implements IToggleable
+    Inherits CollapsiblePanel
+    Implements IArrangeable
 
     Private Populator As FileListPopulator
     Dim _busy As Boolean
@@ -62,11 +62,11 @@ Partial Public Class SyncForm
     ' ================================
     ' LOAD LISTS
     ' =================================
-    Public Sub StartSync() Implements IToggleable.Apply
-        WaitDialog.ShowWaitDialog(Translations.Tr("", 1781), AddressOf ReloadLists)
+    Public Sub StartSync() Implements IArrangeable.ArrangeItems
+        WaitDialog.RunWaitDialogOnMain(Translations.Tr("", 1781), AddressOf ReloadLists)
     End Sub
 
-    Public Property Busy As Boolean Implements IToggleable.Enabled
+    Public Property Busy As Boolean Implements IArrangeable.IsArranged
         Get
             Return _busy
         End Get
@@ -82,7 +82,7 @@ Partial Public Class SyncForm
     Private Sub CleanAll_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         If MessageBox.Show(Translations.Tr("", 1782), Translations.Tr("", 1725), MessageBoxButtons.YesNo, _
         MessageBoxIcon.Question) = DialogResult.Yes Then
-            WaitDialog.ShowWaitDialog(Translations.Tr("", 1783), AddressOf CleanAllItems)
+            WaitDialog.RunWaitDialogOnMain(Translations.Tr("", 1783), AddressOf CleanAllItems)
         End If
     End Sub
 
@@ -91,7 +91,7 @@ Partial Public Class SyncForm
     ' CLEAN SELECTED
     ' ============
     Private Sub CleanSelected_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        WaitDialog.ShowWaitDialog("", AddressOf CleanSelectedItems)
+        WaitDialog.RunWaitDialogOnMain("", AddressOf CleanSelectedItems)
     End Sub
 
 
@@ -164,7 +164,7 @@ Partial Public Class SyncForm
         System.Threading.Thread.Sleep(5000)
         ShadowList.Items.Clear()
         MainList.Items.Clear()
-        Populator.a(ShadowList, MainList)
+        Populator.PopulateLists(ShadowList, MainList)
         StatusItem.Caption = ""
     End Sub
 
@@ -186,7 +186,7 @@ Partial Public Class SyncForm
 
 
     Private Sub ReloadLists()
-        Populator.a(ShadowList, MainList)
+        Populator.PopulateLists(ShadowList, MainList)
     End Sub
 
     Private Sub CleanAllItems()
