@@ -30,7 +30,13 @@ Public Module Program
                          "Tools", SG.Get(1288, "Defragmenter"), "")),
             New CategoryPage("System",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New PageListForm()})),
-                         "System", SG.Get(1094, "Startup"), "")),
+                         "System", SG.Get(1094, "Startup"), ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ServiceListForm()})),
+                         "System", "Services", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New SyncForm()})),
+                         "System", "Service lists", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New SystemInfoForm()})),
+                         "System", SG.Get(1481, "System information"), "")),
             TweakPages.CreatePage()
         }
     End Function
