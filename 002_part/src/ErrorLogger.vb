@@ -56,4 +56,8 @@ Public Module ErrorLogger
         Log(item)
     End Sub
 
+    Public Sub Add(ByVal item As Object)
+        Log(item)
+    End Sub
+
 End Module

@@ -25,8 +25,36 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), "")),
+            New CategoryPage("System Tools",
+                LauncherItem("System Tools", "System Tools", AddressOf SystemToolLauncherIcon.GetSystemToolLaunchers),
+                LauncherItem("System Tools", "Security", AddressOf SystemToolLauncherIcon.GetSecurityToolLaunchers),
+                LauncherItem("System Tools", "Disk Tools", AddressOf SystemToolLauncherIcon.GetDiskToolLaunchers),
+                LauncherItem("System Tools", "Network", AddressOf SystemToolLauncherIcon.GetNetworkToolLaunchers),
+                LauncherItem("System Tools", "Accessories", AddressOf SystemToolLauncherIcon.GetAccessoryLaunchers),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {
+                             New ControlGridPanel("Registry", TweakControlFactory.CreateLauncherButtons(New Interfaces.IProgramsLauncher() {
+                                 New RegistryBackupLauncher(AppInfo.GetDataFile() & IO.Path.DirectorySeparatorChar, "reg"),
+                                 New RegistryRestoreLauncher(AppInfo.GetDataFile(), "reg")})),
+                             New LauncherPanel()})),
+                         "System Tools", "Registry", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {
+                             New ControlGridPanel("Desktop Shortcuts", TweakControlFactory.CreateLauncherButtons(New Interfaces.IProgramsLauncher() {
+                                 New SearchShortcutLauncher(), New HelpAndSupportLauncher()})),
+                             New ControlGridPanel("Computer", TweakControlFactory.CreateLauncherButtons(New Interfaces.IProgramsLauncher() {
+                                 New Desktop.CreateLockComputer(), New Desktop.CreateLogOff(), New Desktop.CreateRestart(),
+                                 New Desktop.CreateShutdown(), New Desktop.CreateSystemProperties()}))})),
+                         "System Tools", "Shortcuts and Power", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New CleanerPanel()})),
+                         "System Tools", "Recent Lists", ""))
         }
+    End Function
+
+    ''' <summary>An item whose view is a grid of buttons, one for each launcher the list gives.</summary>
+    Private Function LauncherItem(ByVal category As String, ByVal caption As String, ByVal list As Func(Of Interfaces.IProgramsLauncher())) As Item
+        Return New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {
+                            New ControlGridPanel(caption, TweakControlFactory.CreateLauncherButtons(list()))})),
+                        category, caption, "")
     End Function
 
 End Module

@@ -203,7 +203,7 @@ Make:
                     Process.Start("explorer", "/e, /select, " & FileName)
                     ' The timestamp is stored only after a backup passes the size check. A failed
                     ' backup leaves the earlier timestamp in place.
-                    SettingsStore.c(Of Date)("LastRegBackup", Date.Now)
+                    PersistentStore.c(Of Date)("LastRegBackup", Date.Now)
                 Else
                     Throw New Exception(Localizator.SG.Get(2244, "Registry backup failed.", New Object() {}))
                 End If

@@ -63,9 +63,9 @@ Public Class SystemToolLauncherIcon
     ''' </summary>
     Public Shared Function GetSystemToolLaunchers() As Interfaces.IProgramsLauncherIcon()
         Dim p_system As String = Environment.SystemDirectory
-        ' Parent of the System folder, e.g. C:\Windows\System32 gives C:\Windows; regedit and the
+        ' The Windows folder, e.g. C:\Windows, the parent of the System folder; regedit and the
         ' Speech folder are looked up there.
-        Dim p_windowsDirectory As String = IO.Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.System)).ToString
+        Dim p_windowsDirectory As String = Environment.GetFolderPath(Environment.SpecialFolder.Windows)
         Dim p_programFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString
 
 #Region "Advanced System Tools"

@@ -281,6 +281,18 @@ namespace DevExpress.XtraEditors
 
         private string _toolTip;
         public string ToolTip { get { return _toolTip; } set { _toolTip = value; HintProvider.Set(this, value); } }
+
+        /// <summary>
+        /// The caption is drawn on one line, centred, however low the button is; Mono's Button leaves
+        /// the text out when the button is lower than 23 pixels (e.g. in a tight grid row).
+        /// </summary>
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            base.OnPaint(e);
+            if (ClientSize.Height < 23)
+                TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, Enabled ? ForeColor : SystemColors.GrayText,
+                    TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.SingleLine | TextFormatFlags.EndEllipsis);
+        }
     }
 
     /// <summary>A check box; EditValue is its checked state.</summary>

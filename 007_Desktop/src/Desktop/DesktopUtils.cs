@@ -1,4 +1,5 @@
 using System.ComponentModel;
+using System.Diagnostics;
 using System.Windows.Forms;
 
 using Interfaces;
@@ -6,7 +7,6 @@ using Localizator;
 
 namespace Desktop
 {
-	// Launch (running the action each class is named for) is not written yet: issue 5.
 	//------------------------------------------------------------------------//
 
 	public class CreateLockComputer : IProgramsLauncher
@@ -21,7 +21,7 @@ namespace Desktop
 		/// explanatory text.
 		/// </summary>
 		public virtual string Description { get { return string.Empty; } }
-		public virtual void Launch() { throw new System.NotImplementedException(); }
+		public virtual void Launch() { Process.Start("rundll32.exe", "user32.dll,LockWorkStation"); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -30,7 +30,7 @@ namespace Desktop
 	{
 		public virtual string Name { get { return SG.Get(1905, "Log Off Computer"); } }
 		public virtual string Description { get { return string.Empty; } }
-		public virtual void Launch() { throw new System.NotImplementedException(); }
+		public virtual void Launch() { Process.Start("shutdown.exe", "/l"); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -39,7 +39,7 @@ namespace Desktop
 	{
 		public virtual string Name { get { return SG.Get(1906, "Restart Computer"); } }
 		public virtual string Description { get { return string.Empty; } }
-		public virtual void Launch() { throw new System.NotImplementedException(); }
+		public virtual void Launch() { Process.Start("shutdown.exe", "/r /t 0"); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -52,7 +52,7 @@ namespace Desktop
 		/// </summary>
 		public virtual string Name { get { return SG.Get(1907, "Turn Off Computer"); } }
 		public virtual string Description { get { return string.Empty; } }
-		public virtual void Launch() { throw new System.NotImplementedException(); }
+		public virtual void Launch() { Process.Start("shutdown.exe", "/s /t 0"); }
 	}
 
 	//------------------------------------------------------------------------//
@@ -61,7 +61,7 @@ namespace Desktop
 	{
 		public virtual string Name { get { return SG.Get(1908, "System Properties"); } }
 		public virtual string Description { get { return string.Empty; } }
-		public virtual void Launch() { throw new System.NotImplementedException(); }
+		public virtual void Launch() { Process.Start("control.exe", "sysdm.cpl"); }
 	}
 
 	//------------------------------------------------------------------------//
