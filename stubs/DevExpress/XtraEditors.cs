@@ -284,12 +284,13 @@ namespace DevExpress.XtraEditors
 
         /// <summary>
         /// The caption is drawn on one line, centred, however low the button is; Mono's Button leaves
-        /// the text out when the button is lower than 23 pixels (e.g. in a tight grid row).
+        /// the text out unless its text area (the button less 4 pixels on each side) is higher than a
+        /// line (e.g. in a tight grid row).
         /// </summary>
         protected override void OnPaint(PaintEventArgs e)
         {
             base.OnPaint(e);
-            if (ClientSize.Height < 23)
+            if (ClientSize.Height - 8 <= Font.Height)
                 TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, Enabled ? ForeColor : SystemColors.GrayText,
                     TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.SingleLine | TextFormatFlags.EndEllipsis);
         }
