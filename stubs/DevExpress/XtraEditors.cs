@@ -283,6 +283,19 @@ namespace DevExpress.XtraEditors
 
         private string _toolTip;
         public string ToolTip { get { return _toolTip; } set { _toolTip = value; HintProvider.Set(this, value); } }
+
+        /// <summary>
+        /// The caption is drawn on one line, centred, however low the button is; Mono's Button leaves
+        /// the text out unless its text area (the button less 4 pixels on each side) is higher than a
+        /// line (e.g. in a tight grid row).
+        /// </summary>
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            base.OnPaint(e);
+            if (ClientSize.Height - 8 <= Font.Height)
+                TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, Enabled ? ForeColor : SystemColors.GrayText,
+                    TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.SingleLine | TextFormatFlags.EndEllipsis);
+        }
     }
 
     /// <summary>A check box; EditValue is its checked state.</summary>
