@@ -56,4 +56,16 @@ Public Module ErrorLogger
         Log(item)
     End Sub
 
+    Public Sub PrintExc(ByVal item As Object)
+        Log(item)
+    End Sub
+
+    Public Sub CatchException(ByVal item As Object)
+        Log(item)
+    End Sub
+
+    Public Sub AppendError(ByVal item As Object)
+        Log(item)
+    End Sub
+
 End Module

@@ -25,7 +25,12 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), "")),
+            New CategoryPage("Maintenance",
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New RegistryCleanupPage()})),
+                         "Maintenance", "Registry Cleaner", "Finds and removes broken registry entries"),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New CacheCleanupForm()})),
+                         "Maintenance", "Disk Cleaner", "Finds and deletes temporary and junk files"))
         }
     End Function
 

@@ -8,4 +8,8 @@ Friend Module ErrorLogger
 		System.Diagnostics.Trace.TraceError(ex.ToString())
 	End Sub
 
+	Public Sub LogException(ByVal ex As Exception)
+		LogError(ex)
+	End Sub
+
 End Module

@@ -47,6 +47,14 @@ Public Class UnselectedItems
 		End Try
 	End Function
 
+	''' <summary>Marks the item at path, found by the sender's scan, as unticked (True) or ticked again (False).</summary>
+	Public Sub SetItemUnselected(ByVal sender As Type, ByVal path As String, ByVal value As Boolean)
+		If Not items.ContainsKey(sender) Then
+			items(sender) = New Dictionary(Of String, Boolean)()
+		End If
+		items(sender)(path) = value
+	End Sub
+
 	Public Sub Save()
 		Try
 			If instance IsNot Nothing Then

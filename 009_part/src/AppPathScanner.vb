@@ -366,10 +366,10 @@ Public Class AppPathScanner
                     End Try
 
                     Try
-                        If ExclusionList.c(valueName) Then
+                        If CommandPathResolver.IsLaunchableTarget(valueName) Then
                             ApplyTweak(key.Name, path, valueName, ad, Localizator.SG.Get(2227, Localizator.SG.Get(2227, Localizator.SG.Get(2227, "Invalid Path"))), "value")
                             g()
-                        ElseIf ad <> "" AndAlso ExclusionList.c(ad) Then
+                        ElseIf ad <> "" AndAlso CommandPathResolver.IsLaunchableTarget(ad) Then
                             ApplyTweak(key.Name, path, valueName, ad, Localizator.SG.Get(2227, Localizator.SG.Get(2227, Localizator.SG.Get(2227, "Invalid Path"))), "value")
                             g()
                         End If
@@ -449,7 +449,7 @@ Public Class AppPathScanner
         End Try
     End Sub
 
-    Protected Overrides Sub RunScan()
+    Protected Overrides Sub Execute()
         ScanAppPaths()
 
         ' The differing case of the root names has no effect on skipping, because IsSkippedPath
@@ -556,7 +556,7 @@ Public Class AppPathScanner
                     Try
                         ad = DecodeValueName(ac)
 
-                        If ExclusionList.c(ad) Then
+                        If CommandPathResolver.IsLaunchableTarget(ad) Then
                             ApplyTweak(key.Name, path, ac, ad, Localizator.SG.Get(2227, Localizator.SG.Get(2227, Localizator.SG.Get(2227, "Invalid Path"))), "value")
                         End If
                     Catch ex As Exception

@@ -195,7 +195,7 @@ Public Class ClassRegistryChecker
                                 ' subkey.
                                 ApplyTweak("HKEY_CLASSES_ROOT", "CLSID\" & GUID, "", RouteDll, "Invalid InprocServer32", "key")
                             End If
-                        ElseIf ExclusionList.IsFileMissing(RouteDll) Then
+                        ElseIf CommandPathResolver.IsLaunchableTarget(RouteDll) Then
                             ApplyTweak("HKEY_CLASSES_ROOT", "CLSID\" & GUID, "", RouteDll, "Invalid InprocServer32", "key")
                         End If
                     End If
@@ -323,7 +323,7 @@ Public Class ClassRegistryChecker
 
                     If Icon = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2210, "Null DefaultIcon"), "key")
-                    ElseIf ExclusionList.IsFileMissing(Icon) Then
+                    ElseIf CommandPathResolver.IsLaunchableTarget(Icon) Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", Icon, SG.Get(2211, "Invalid DefaultIcon"), "key")
                     End If
                 Catch ex As AbortException
@@ -345,7 +345,7 @@ Public Class ClassRegistryChecker
 
                     If RouteEXE = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2212, "Null LocalServer32"), "key")
-                    ElseIf ExclusionList.IsFileMissing(RouteEXE) Then
+                    ElseIf CommandPathResolver.IsLaunchableTarget(RouteEXE) Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", RouteEXE, "Invalid LocalServer32", "key")
                     End If
 
@@ -368,7 +368,7 @@ Public Class ClassRegistryChecker
 
                     If Bitmap = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2213, "Null ToolboxBitmap32"), "key")
-                    ElseIf ExclusionList.IsFileMissing(Bitmap) Then
+                    ElseIf CommandPathResolver.IsLaunchableTarget(Bitmap) Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", Bitmap, SG.Get(2214, "Invalid ToolboxBitmap32"), "key")
                     End If
                 Catch ex As AbortException
@@ -417,7 +417,7 @@ Public Class ClassRegistryChecker
                         If Not isTypeLib(Tmp) Then
                             ApplyTweak("HKEY_CLASSES_ROOT", Route, "", Tmp, SG.Get(2218, SG.Get(2218, "Invalid InprocServer")), "key")
                         End If
-                    ElseIf ExclusionList.IsFileMissing(Tmp) Then
+                    ElseIf CommandPathResolver.IsLaunchableTarget(Tmp) Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", Tmp, SG.Get(2218, SG.Get(2218, "Invalid InprocServer")), "key")
                     End If
 
@@ -593,9 +593,9 @@ SkipChecked:
                             FileName = System.IO.Path.GetDirectoryName(FileName)
                         End If
 
-                        ' An empty name after the index is stripped still reaches IsFileMissing,
+                        ' An empty name after the index is stripped still reaches the path check,
                         ' because the Null check ran before the strip.
-                        If ExclusionList.IsFileMissing(FileName) Then
+                        If CommandPathResolver.IsLaunchableTarget(FileName) Then
                             ApplyTweak("HKEY_CLASSES_ROOT", Route, "", FileName, SG.Get(2223, "Invalid Win32"), "key")
                         End If
                     End If
@@ -615,7 +615,7 @@ SkipChecked:
 
                     If HelpDir = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2224, "Null HELPDIR"), "key")
-                    ElseIf ExclusionList.IsFileMissing(HelpDir) Then
+                    ElseIf CommandPathResolver.IsLaunchableTarget(HelpDir) Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", HelpDir, SG.Get(2225, "Invalid HELPDIR"), "key")
                     End If
                 Catch ex As Exception

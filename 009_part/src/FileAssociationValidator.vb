@@ -59,7 +59,7 @@ Public Class FileAssociationValidator
 
 					If ad <> "" Then
 						az = True
-						If ExclusionList.c(ad) Then
+						If CommandPathResolver.IsLaunchableTarget(ad) Then
 							ApplyTweak("HKEY_CLASSES_ROOT", keyPath, value, ad, Localizator.SG.Get(2229, "Invalid File Type"))
 						End If
 					End If
@@ -295,7 +295,7 @@ Public Class FileAssociationValidator
 
 					If ad <> "" Then
 						ba = True
-						If ExclusionList.c(ad) Then
+						If CommandPathResolver.IsLaunchableTarget(ad) Then
 							ApplyTweak("HKEY_CLASSES_ROOT", keyPath, value, ad, Localizator.SG.Get(2239, "Invalid FileType"))
 						End If
 					End If

@@ -32,6 +32,12 @@ Partial Public Class FileEntry
     End Set
   End Property
 
+  Private ReadOnly Property TweakerDescription As String Implements IBooleanTweaker.Description
+    Get
+      Return Me.ToString()
+    End Get
+  End Property
+
   Public Sub Delete() Implements IRegistryItem.Delete
     If Me.isFile Then
       DeleteFile(Me.path)
@@ -116,7 +122,7 @@ Partial Public Class FileEntry
     Return Not Me.isFile
   End Function
 
-  Public Function IsSelected() As Boolean Implements IRegistryItem.IsSelected
+  Public Function IsSelected() As Boolean Implements IRegistryItem.IsSelected, IEntryEventArgs.IsAdded
     Return Me.selected
   End Function
 

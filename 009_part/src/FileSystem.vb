@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 
 Public Class FontScanner
   Inherits RegistryTweakBase
-  Protected Overrides Sub Scan()
+  Protected Overrides Sub Execute()
     ScanFonts()
   End Sub
   Public Sub ScanFonts()
@@ -27,9 +27,9 @@ Public Class FontScanner
           Try
             ' A missing value reads as "" and still goes through both checks.
             sfile = keys.GetValue(valuestring, "")
-            If ExclusionList.Check(sfile) Then
+            If CommandPathResolver.IsLaunchableTarget(sfile) Then
               ApplyTweak("HKEY_LOCAL_MACHINE", "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts", valuestring, sfile, "Invalid Font")
-            ElseIf ExclusionList.Check(String.Concat(IO.Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.System)), "\Fonts\", sfile)) Then
+            ElseIf CommandPathResolver.IsLaunchableTarget(String.Concat(IO.Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.System)), "\Fonts\", sfile)) Then
               ApplyTweak("HKEY_LOCAL_MACHINE", "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts", valuestring, sfile, "Invalid Font")
             End If
           Catch ex As AbortException
@@ -53,7 +53,7 @@ End Class
 
 Public Class SharedDllScanner
   Inherits RegistryTweakBase
-  Protected Overrides Sub Scan()
+  Protected Overrides Sub Execute()
     Me.ScanSharedDlls()
   End Sub
   Public Sub ScanSharedDlls()
@@ -74,7 +74,7 @@ Public Class SharedDllScanner
           Try
             sfile = keys.GetValue(valuestring, "")
             ' Here the value name, not its data, is checked as the path.
-            If ExclusionList.Check(valuestring) Then
+            If CommandPathResolver.IsLaunchableTarget(valuestring) Then
               ApplyTweak("HKEY_LOCAL_MACHINE", "SOFTWARE\Microsoft\Windows\CurrentVersion\SharedDLLs", valuestring, sfile, Localizator.SG.Get(2228, Localizator.SG.Get(2228, "Invalid SharedFile", New Object() {}), New Object() {}), "value")
             ElseIf sfile = 0 Then
               ApplyTweak("HKEY_LOCAL_MACHINE", "SOFTWARE\Microsoft\Windows\CurrentVersion\SharedDLLs", valuestring, CStr(0), Localizator.SG.Get(2228, Localizator.SG.Get(2228, "Invalid SharedFile", New Object() {}), New Object() {}), "value")

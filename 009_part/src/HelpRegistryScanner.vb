@@ -8,7 +8,7 @@ Public Class HelpRegistryScanner : Inherits RegistryTweakBase
 
 
 
-    Protected Overrides Sub Run()
+    Protected Overrides Sub Execute()
         ScanHelpRegistry()
     End Sub
 
@@ -47,7 +47,7 @@ Public Class HelpRegistryScanner : Inherits RegistryTweakBase
                             Else
                                 keyPath = sValue & "\" & ac
                             End If
-                            If (ExclusionList.c(keyPath)) Then
+                            If (CommandPathResolver.IsLaunchableTarget(keyPath)) Then
                                 ApplyTweak("HKEY_LOCAL_MACHINE", "SOFTWARE\Microsoft\Windows\Help", ac, sValue, "Invalid Help")
                             End If
                         Else
@@ -100,7 +100,7 @@ Public Class HelpRegistryScanner : Inherits RegistryTweakBase
                             Else
                                 _keyPath = Value & "\" & ac
                             End If
-                            If (ExclusionList.c(_keyPath)) Then
+                            If (CommandPathResolver.IsLaunchableTarget(_keyPath)) Then
                                 ApplyTweak("HKEY_LOCAL_MACHINE", "SOFTWARE\Microsoft\Windows\Html Help", ac, Value, "Invalid Help")
                             End If
                         Else

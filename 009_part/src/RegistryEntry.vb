@@ -67,18 +67,24 @@ Public Class RegistryEntry
             SetEnabled(value)
         End Set
     End Property
+
+    Private ReadOnly Property TweakerDescription() As String Implements IBooleanTweaker.Description
+        Get
+            Return FullPath()
+        End Get
+    End Property
 #End Region
 
     Public Sub Delete()
-        ' Only the root and key are passed. The value name and second subkey play no part in
-        ' deletion.
-        RegistryHelper.a(_regRootString, _regKeyString)
+        ' A finding with a value name deletes that value; one without deletes its key. The second
+        ' subkey plays no part in deletion.
+        RegistryHelper.a(_regRootString, _regKeyString, _regSubKeyString)
         ' Blocks for 50 ms per entry, so deleting 100 entries adds about 5 seconds on the calling
         ' thread.
         Threading.Thread.Sleep(50)
     End Sub
 
-    Private Sub ItemDelete() Implements IRegistryItem.h
+    Private Sub ItemDelete() Implements IRegistryItem.Delete
         Me.Delete()
     End Sub
 
@@ -86,7 +92,7 @@ Public Class RegistryEntry
         Return _enabled
     End Function
 
-    Private Function ItemIsEnabled() As Boolean Implements IRegistryItem.a
+    Private Function ItemIsEnabled() As Boolean Implements IRegistryItem.GetEnabled
         Return Me.IsEnabled()
     End Function
 
@@ -94,7 +100,7 @@ Public Class RegistryEntry
         _enabled = value
     End Sub
 
-    Private Sub ItemSetEnabled(ByVal value As Boolean) Implements IRegistryItem.a
+    Private Sub ItemSetEnabled(ByVal value As Boolean) Implements IRegistryItem.SetEnabled
         Me.SetEnabled(value)
     End Sub
 
@@ -103,7 +109,7 @@ Public Class RegistryEntry
         Return _val + ": " + _regKeyString
     End Function
 
-    Private Function ItemLabel() As String Implements IRegistryItem.b
+    Private Function ItemLabel() As String Implements IRegistryItem.GetFileName
         Return Me.Label()
     End Function
 
@@ -117,7 +123,7 @@ Public Class RegistryEntry
         Return FullPath()
     End Function
 
-    Private Function ItemLocation() As String Implements IRegistryItem.d
+    Private Function ItemLocation() As String Implements IRegistryItem.GetFullPath
         Return Me.Location()
     End Function
 
@@ -128,11 +134,11 @@ Public Class RegistryEntry
         Return New ContextMenu(New MenuItem() {MenuItem1})
     End Function
 
-    Private Function ItemContextMenu() As ContextMenu Implements IRegistryItem.e
+    Private Function ItemContextMenu() As ContextMenu Implements IRegistryItem.BuildContextMenu
         Return Me.BuildContextMenu()
     End Function
 
-    Public Function GetDeleteText(ByVal items() As IRegistryItem) As String
+    Public Function GetDeleteText(ByVal items() As IRegistryItem) As String Implements IRegistryItem.BuildDeleteMessage
         ' With three items the fallback text gives "Delete (3)". items must not be Nothing.
         Return String.Format(Localizator.SG.Get(1106, "Delete") & " (" + "{0})", items.Length)
     End Function
@@ -141,7 +147,7 @@ Public Class RegistryEntry
         Return False
     End Function
 
-    Private Function ItemIsReadOnly() As Boolean Implements IRegistryItem.f
+    Private Function ItemIsReadOnly() As Boolean Implements IRegistryItem.IsDirectory
         Return Me.IsReadOnly()
     End Function
 
@@ -149,7 +155,7 @@ Public Class RegistryEntry
         Return _visible
     End Function
 
-    Private Function ItemIsVisible() As Boolean Implements IRegistryItem.g
+    Private Function ItemIsVisible() As Boolean Implements IRegistryItem.IsSelected, IEntryEventArgs.IsAdded
         Return Me.IsVisible()
     End Function
 
@@ -157,7 +163,7 @@ Public Class RegistryEntry
         _visible = value
     End Sub
 
-    Private Sub ItemSetVisible(ByVal value As Boolean) Implements IRegistryItem.b
+    Private Sub ItemSetVisible(ByVal value As Boolean) Implements IRegistryItem.SetSelected
         Me.SetVisible(value)
     End Sub
 

@@ -74,7 +74,7 @@ Public Class RegistrySoftwareScanner : Inherits RegistryTweakBase
 		''' <summary>
 		''' Runs the software keys scan
 		''' </summary>
-		Protected Overrides Sub Run()
+		Protected Overrides Sub Execute()
 			ScanAllHives()
 		End Sub
 

@@ -110,8 +110,8 @@ Public MustInherit Class RegistryTweakBase
         If _count <= NextDelay() Then
             Dim entry As New RegistryEntry(hive, subKey, valueName, subKey2, label, name)
 
-            ' The entry is flagged and passed to a only when RegistryHelper.b returns False.
-            If Not RegistryHelper.b(hive, subKey) Then
+            ' The entry is flagged and passed to a only when the key is not on the ignore list.
+            If Not Scaners.Base.ConfigStore.IsListed(hive, subKey) Then
                 entry.IsFlagged = True
                 a(entry)
             End If

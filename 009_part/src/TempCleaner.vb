@@ -33,7 +33,7 @@ Public Class TempCleaner
 
     Protected Overrides Sub Execute()
         'System Files:
-        If OptionChecker.a("ScanForTempFiles") Then
+        If Scaners.Base.ConfigReader.GetKey("ScanForTempFiles") Then
             Me.ScanTempLocations()
         End If
 
@@ -52,7 +52,7 @@ Public Class TempCleaner
         '
         ' Wbem Log Files
         '
-        If OptionChecker.a("WbemLogs") Then
+        If Scaners.Base.ConfigReader.GetKey("WbemLogs") Then
             Dim WmbLogs As String = System.Environment.GetEnvironmentVariable("SystemRoot") & "\system32\wbem\logs"
             Me.ScanFolder(WmbLogs, "Wbem Log")
         End If
@@ -60,7 +60,7 @@ Public Class TempCleaner
         '
         ' Temporary Internet Files
         '
-        If OptionChecker.a("TempInternetFiles") Then
+        If Scaners.Base.ConfigReader.GetKey("TempInternetFiles") Then
             Dim TempInternet As String = DirectCast(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Cache", " "), String)
             Me.ScanFolder(TempInternet, "User Temp")
 
@@ -71,7 +71,7 @@ Public Class TempCleaner
         '
         ' System Temp
         '
-        If OptionChecker.a("WindowsTemp") Then
+        If Scaners.Base.ConfigReader.GetKey("WindowsTemp") Then
             Dim SystemTemp As String = System.Environment.GetEnvironmentVariable("SystemRoot") & "\temp"
             Me.ScanFolder(SystemTemp, SG.Get(2194, "System Temp"))
 
@@ -88,7 +88,7 @@ Public Class TempCleaner
         '
         ' Root Temp
         '
-        If OptionChecker.a("RootTemp") Then
+        If Scaners.Base.ConfigReader.GetKey("RootTemp") Then
             Dim RootTemp As String = Me.cp(0) & ":\temp"
             Me.ScanFolder(RootTemp, SG.Get(2195, "Root Temp"))
         End If
@@ -96,7 +96,7 @@ Public Class TempCleaner
         '
         ' User's Temp
         '
-        If OptionChecker.a("LocalTemp") Then
+        If Scaners.Base.ConfigReader.GetKey("LocalTemp") Then
             Dim UserTemp As String = System.Environment.GetEnvironmentVariable("TEMP")
             Me.ScanFolder(UserTemp, SG.Get(2196, "Temp"))
         End If
@@ -104,7 +104,7 @@ Public Class TempCleaner
         '
         ' Cookies
         '
-        If OptionChecker.a("InternetCookies") Then
+        If Scaners.Base.ConfigReader.GetKey("InternetCookies") Then
             Dim Cookies As String = DirectCast(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Cookies", " "), String)
             Me.ScanFolder(Cookies, SG.Get(2197, "Cookie"))
         End If
@@ -112,7 +112,7 @@ Public Class TempCleaner
         '
         ' Recent Files
         '
-        If OptionChecker.a("RecentFiles") Then
+        If Scaners.Base.ConfigReader.GetKey("RecentFiles") Then
             Dim Recent As String = DirectCast(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", SG.Get(2198, "Recent"), " "), String)
             Me.ScanFolder(Recent, SG.Get(2198, "Recent"))
         End If
@@ -120,7 +120,7 @@ Public Class TempCleaner
         '
         ' Local Temp
         '
-        If OptionChecker.a("LocalTemp") Then
+        If Scaners.Base.ConfigReader.GetKey("LocalTemp") Then
             Dim LocalTemp As String = DirectCast(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Local AppData", " "), String)
 
             ' The default " " has length 1, so "\Temp" is not appended, and the drive check in
@@ -135,7 +135,7 @@ Public Class TempCleaner
         '
         ' DMP Files
         '
-        If OptionChecker.a("DumpFiles") Then
+        If Scaners.Base.ConfigReader.GetKey("DumpFiles") Then
             Me.ScanMemoryDumps()
         End If
 
@@ -292,10 +292,10 @@ Public Class TempCleaner
             Me.cm(0) = Path
             Me.cm(1) = Size
             Me.cm(2) = Info
-            Me.cm(3) = AppHost.FileHelper.f(Path)
+            Me.cm(3) = Scaners.Base.ScanSetup.FileSystemHelper.GetLastAccessText(Path)
             ' Size must parse as a whole number. If it doesn't, the conversion throws, the error
             ' is logged and the item is not added.
-            Dim FoundInfo As New FileEntry(exists, Path, Size, Convert.ToInt64(Size), Info, AppHost.FileHelper.f(Path))
+            Dim FoundInfo As New FileEntry(exists, Path, Size, Convert.ToInt64(Size), Info, Scaners.Base.ScanSetup.FileSystemHelper.GetLastAccessText(Path))
             MyBase.a(FoundInfo)
             Me.cq += 1
 
@@ -331,11 +331,11 @@ Public Class TempCleaner
                 Return False
             End If
 
-            FileisReal = AppHost.FileHelper.a(file)
-            FileisMinReal = AppHost.FileHelper.c(file)
+            FileisReal = Scaners.Base.ScanSetup.FileSystemHelper.IsFileHidden(file)
+            FileisMinReal = Scaners.Base.ScanSetup.FileSystemHelper.IsFileReadOnly(file)
 
-            ' All four combinations of r and q return here. r alone accepts a file when a() is
-            ' false, q alone when c() is false, and both together only when both are false.
+            ' All four combinations of r and q return here. r alone accepts a file that is not
+            ' hidden, q alone one that is not encrypted, and both together only when it is neither.
             ' Neither set accepts every file.
             If AppHost.CleanerOptions.r And Not AppHost.CleanerOptions.q Then
                 If Not FileisReal Then
@@ -376,8 +376,8 @@ Public Class TempCleaner
         Try
             ' These are substring tests on the whole path. For example, C:\MyWindowsStuff contains
             ' "windows" and is never reported.
-            If Not AppHost.FileHelper.b(Path) _
-             AndAlso Not AppHost.FileHelper.d(Path) _
+            If Not Scaners.Base.ScanSetup.FileSystemHelper.IsDirectoryHidden(Path) _
+             AndAlso Not Scaners.Base.ScanSetup.FileSystemHelper.IsExcludedPath(Path) _
              AndAlso InStr(Path.ToLower, "documents and settings") = 0 _
              AndAlso InStr(Path.ToLower, "windows") = 0 _
              AndAlso InStr(Path.ToLower, "common files") = 0 _
@@ -565,21 +565,21 @@ Public Class TempCleaner
                             ' The listed type is the extension in upper case without its dot. A
                             ' file with no extension makes Remove throw, which is logged, and the
                             ' file is skipped.
-                            Me.AddToList(True, ScannedFile, AppHost.FileHelper.e(ScannedFile), String.Concat(Path.GetExtension(ScannedFile).ToUpper.Remove(0, 1), SG.Get(2202, " File")))
+                            Me.AddToList(True, ScannedFile, Scaners.Base.ScanSetup.FileSystemHelper.GetFileSizeText(ScannedFile), String.Concat(Path.GetExtension(ScannedFile).ToUpper.Remove(0, 1), SG.Get(2202, " File")))
 
                         ElseIf AppHost.CleanerOptions.g Then
                             '
                             ' Check Links in Explorer
                             '
                             If Me.IsInvalidShortcut(ScannedFile) Then
-                                Me.AddToList(True, ScannedFile, AppHost.FileHelper.e(ScannedFile), "Invalid Link")
+                                Me.AddToList(True, ScannedFile, Scaners.Base.ScanSetup.FileSystemHelper.GetFileSizeText(ScannedFile), "Invalid Link")
                             End If
 
                         ElseIf AppHost.CleanerOptions.n Then
                             '
                             ' Check empty files
                             '
-                            If CDbl(AppHost.FileHelper.e(ScannedFile)) = 0 _
+                            If CDbl(Scaners.Base.ScanSetup.FileSystemHelper.GetFileSizeText(ScannedFile)) = 0 _
                              AndAlso InStr(ScannedFile.ToLower, "sendto") = 0 Then
                                 Me.AddToList(True, ScannedFile, SG.Get(2204, SG.Get(2204, SG.Get(2204, SG.Get(2204, "0")))), SG.Get(2206, "0 Byte file"))
                             End If
@@ -618,9 +618,8 @@ Public Class TempCleaner
             For Each SubFolder As String In SubFolders
 
                 Try
-                    ' Folders for which b() is true, or which are excluded, are neither listed nor
-                    ' searched.
-                    If Not AppHost.FileHelper.b(SubFolder) AndAlso Not Me.IsExcludedFolder(SubFolder) Then
+                    ' Hidden folders, and excluded ones, are neither listed nor searched.
+                    If Not Scaners.Base.ScanSetup.FileSystemHelper.IsDirectoryHidden(SubFolder) AndAlso Not Me.IsExcludedFolder(SubFolder) Then
                         Dim IsInvalid As Boolean = False
 
                         Try
@@ -628,7 +627,7 @@ Public Class TempCleaner
                             ' folder is also not searched. All other folders are scanned for files
                             ' and then recursed into.
                             If AppHost.CleanerOptions.m AndAlso Me.MatchesJunkFolderPattern(SubFolder) Then
-                                Me.AddToList(False, SubFolder, AppHost.FileHelper.g(SubFolder), "Invalid folder")
+                                Me.AddToList(False, SubFolder, Scaners.Base.ScanSetup.FileSystemHelper.GetFolderSizeText(SubFolder), "Invalid folder")
                                 IsInvalid = True
                             End If
                         Catch nqae As AbortException

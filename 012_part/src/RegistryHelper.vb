@@ -157,4 +157,20 @@ Class RegistryHelper
         End Try
     End Function
 
+    ''' <summary>
+    ''' Deletes a cleaner's finding: the value valueName of the key, or the key itself when valueName
+    ''' is empty. hive is the root's name (HKEY_LOCAL_MACHINE, ...), key the path below it.
+    ''' </summary>
+    Public Shared Sub a(ByVal hive As String, ByVal key As String, ByVal valueName As String)
+        For Each root As RegistryKey In New RegistryKey() {Registry.ClassesRoot, Registry.CurrentUser, Registry.LocalMachine, Registry.Users, Registry.CurrentConfig}
+            If root.Name = hive Then
+                If valueName = "" Then
+                    DeleteKeyTree(root, key)
+                Else
+                    DeleteValue(root, key, valueName)
+                End If
+            End If
+        Next
+    End Sub
+
 End Class

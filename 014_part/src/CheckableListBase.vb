@@ -10,7 +10,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
     Protected _selectedGroup As CheckGroup(Of T)
     Private _initialized As Boolean
     Protected _running As Boolean
-    Private _resultList As ExtendedListView
+    Private _resultList As EmbeddedControlListView
     Public _toggleButton As SimpleButton
 
     Protected MustOverride Function LoadGroups() As List(Of CheckGroup(Of T))
@@ -21,7 +21,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
     Protected MustOverride Overloads Function SetHeaderBackColor(ByVal info As T) As String
     Protected MustOverride Function GetPaths() As String()
     Protected MustOverride Overloads Function SetHeaderTextColor(ByVal info As T) As ListViewItem
-    Protected MustOverride Function CreateResultList() As ExtendedListView
+    Protected MustOverride Function CreateResultList() As EmbeddedControlListView
     Protected MustOverride Function GetSettingsControl() As ProgramsLauncherButton
 
     Protected Overridable ReadOnly Property ButtonCaption() As String
@@ -50,7 +50,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
             AddHandler group.ItemFound, AddressOf OnHeaderClick
             AddHandler group.Finished, AddressOf Group_Finished
             AddHandler group.GroupSelected, AddressOf Group_Selected
-            CType(group.GetEditor(), BooleanTweakEdit).Attach(New BooleanTweaker(String.Format("{0}{1}", GetTitle(), index)))
+            CType(group.GetEditor(), BooleanTweakEdit).Tweak = New BooleanTweaker(String.Format("{0}{1}", GetTitle(), index))
             index += 1
         Next
 
@@ -112,7 +112,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
                     ElseIf _resultList.Items IsNot Nothing AndAlso _resultList.Items.Count > 0 AndAlso _resultList.Items.ContainsKey(name) Then
 
                         For Each found As ListViewItem In _resultList.Items.Find(name, False)
-                            _resultList.RemoveItem(found)
+                            _resultList.RemoveListViewItem(found)
                         Next
 
                     End If
@@ -206,7 +206,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
 
             For Each path As String In GetPaths()
                 PersistentStore.SetValue(Of DateTime)(path, DateTime.Now)
-                ConfigStore.Register(path)
+                ConfigStore.a(path)
             Next
 
             _toggleButton.Text = Localizator.SG.Get(1359, "", New Object() {})
@@ -316,7 +316,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
         SyncLock _resultList
 
             _resultList.SuspendLayout()
-            _resultList.ClearItems()
+            _resultList.ClearAllItems()
 
             If _selectedGroup IsNot Nothing Then
                 _resultList.Items.AddRange(CreateItems(_selectedGroup.Items))
@@ -352,7 +352,7 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
 
         SyncLock _resultList
             _resultList.SuspendLayout()
-            _resultList.ClearItems()
+            _resultList.ClearAllItems()
             _selectedGroup = group
             _resultList.Items.AddRange(CreateItems(values))
             _resultList.ResumeLayout()

@@ -33,6 +33,18 @@ Public Class UnselectedItemsTests
 		End Try
 	End Sub
 
+	''' <summary>An item marked unticked is reported so under its scanner's type only, until it is ticked again.</summary>
+	<Fact>
+	Public Sub MarkedItemStaysUnselectedUntilTickedAgain()
+		Dim items As Scaners.Base.UnselectedItems = Scaners.Base.UnselectedItems.GetInstance(Path.GetTempPath())
+		items.SetItemUnselected(GetType(Uri), GoneKey, True)
+		Assert.True(items.IsItemUnselected(GetType(Uri), GoneKey))
+		Assert.False(items.IsItemUnselected(GetType(Version), GoneKey))
+
+		items.SetItemUnselected(GetType(Uri), GoneKey, False)
+		Assert.False(items.IsItemUnselected(GetType(Uri), GoneKey))
+	End Sub
+
 	Private Shared Sub LoadInNextRun()
 		Dim dir As String = CStr(AppDomain.CurrentDomain.GetData("dir"))
 		AppDomain.CurrentDomain.SetData("unselected", Scaners.Base.UnselectedItems.GetInstance(dir).IsItemUnselected(GetType(UnselectedItemsTests), GoneKey))
