@@ -154,8 +154,9 @@ Public Class CleanerPagesTests
         Return found
     End Function
 
+    ''' <summary>A new folder in the (temporary) home folder.</summary>
     Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         Return folder
     End Function
