@@ -20,7 +20,7 @@ Public Class FeedbackReport
         End Get
     End Property
 
-    Public Sub Launch() Implements Interfaces.IProgramsLauncher.Launch
+    Public Sub a() Implements Interfaces.IProgramsLauncher.Launch
         Dim link As New WebLink(m_address)
         link.Open()
     End Sub
