@@ -27,4 +27,8 @@ Public Module Notifier
         Return AskQuestion(question)
     End Function
 
+    Public Sub ShowWarning(ByVal message As String)
+        MessageBox.Show(message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+    End Sub
+
 End Module

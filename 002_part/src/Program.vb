@@ -25,7 +25,14 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), "")),
+            New CategoryPage("Customize",
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ItemListForm()})),
+                         "Customize", "Shell items", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ProgramListForm()})),
+                         "Customize", "File type icons", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New PathListControl()})),
+                         "Customize", "Folder locations", ""))
         }
     End Function
 

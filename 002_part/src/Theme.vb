@@ -50,4 +50,7 @@ Public Module Theme
     ''' <summary>Fore colour of the panels' controls.</summary>
     Public ReadOnly o As Color = Color.Black
 
+    ''' <summary>Windows Vista or later (the user profiles live under another folder).</summary>
+    Public ReadOnly c As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6
+
 End Module

@@ -39,6 +39,9 @@ Public Module ShellIcons
             Else
                 Return Icon.FromHandle(hIcon)
             End If
+        Catch ex As TypeLoadException
+            ' Where shell32 is not here, a blank placeholder stands for the icon.
+            Return Icon.FromHandle(New Bitmap(32, 32).GetHicon())
         Catch
         End Try
         Return Nothing

@@ -89,7 +89,7 @@ Public Class EditEntryDialog
             subitms(1) = Convert.ToString(view.GetValue("Software\SystemInformer\InstallationSearch"))
             subitms(2) = "Software\SystemInformer\InstallationSearch"
 
-            subitms(3) = "Software\SystemInformer\InstallationSearch"
+            subitms(3) = "HKEY_LOCAL_MACHINE\Software\SystemInformer\InstallationSearch"
             listviewi = New ListViewItem(subitms)
             If IsKnownEntry(subitms(2), subitms(1)) Then
                 listviewi.ForeColor = Color.Maroon
@@ -117,7 +117,7 @@ Public Class EditEntryDialog
                 subitms(0) = GetDisplayName(actkey)
                 subitms(1) = Convert.ToString(view.GetValue(actkey))
                 subitms(2) = actkey
-                subitms(3) = "Software\SystemInformer\InstallationSearch"
+                subitms(3) = "HKEY_CURRENT_USER\Software\SystemInformer\InstallationSearch"
 
                 listviewi = New ListViewItem(subitms)
 
@@ -260,9 +260,9 @@ Public Class EditEntryDialog
         Dim defaultPath As String = ""
         Dim profile As String
         If Theme.c Then
-            profile = IO.Path.GetPathRoot(Environment.SystemDirectory) & "" & Environment.UserName
+            profile = IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) & "" & Environment.UserName
         Else
-            profile = IO.Path.GetPathRoot(Environment.SystemDirectory) & "" & Environment.UserName
+            profile = IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) & "" & Environment.UserName
         End If
         key = key.ToLower()
         If Theme.c Then
@@ -409,7 +409,7 @@ Public Class EditEntryDialog
         Dim dir As String
         Dim newDir As String
         For Each dir In IO.Directory.GetDirectories(folder)
-            newDir = targetDir & "" & dir.Remove(0, sourceDir.Length + 1)
+            newDir = targetDir & "\" & dir.Remove(0, sourceDir.Length + 1)
             IO.Directory.CreateDirectory(newDir)
             Try
                 CopyFiles(dir, newDir)
@@ -425,7 +425,7 @@ Public Class EditEntryDialog
         Dim file As String
         For Each file In IO.Directory.GetFiles(source)
             Try
-                IO.File.Copy(file, target & "" & IO.Path.GetFileName(file), True)
+                IO.File.Copy(file, target & "\" & IO.Path.GetFileName(file), True)
             Catch ex As Exception
                 ErrorLogger.b(ex)
             End Try

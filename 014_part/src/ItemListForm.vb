@@ -16,7 +16,7 @@ Partial Class ItemListForm
         Me.barManager1.ShowFullMenus = False
     End Sub
 
-    Public Sub RunBackgroundLoad() Implements IArrangeable.RunBackgroundLoad
+    Public Sub RunBackgroundLoad() Implements IArrangeable.ArrangeItems
         WaitDialog.RunWaitDialogOnMain(Localizator.SG.Get(1564, ""),
             New MethodInvoker(AddressOf Me.BuildList))
     End Sub
@@ -135,9 +135,9 @@ Partial Class ItemListForm
         lvi = New ListViewItem(lvValues)
 
         If lvValues(3) <> "" Then
-            itemIcon = IconExtractor.ExtractIcon(lvValues(3), Convert.ToInt32(lvValues(4)))
+            itemIcon = ShellIcons.GetIconFromFile(lvValues(3), Convert.ToInt32(lvValues(4)))
         Else
-            itemIcon = IconExtractor.ExtractIcon(defaultIconFile, Convert.ToInt32(defaultIconIndex))
+            itemIcon = ShellIcons.GetIconFromFile(defaultIconFile, Convert.ToInt32(defaultIconIndex))
         End If
 
         If itemIcon IsNot Nothing Then
@@ -163,12 +163,12 @@ Partial Class ItemListForm
             End If
             Dim iconIndex As Integer = Convert.ToInt32(iconIndexText)
             Dim buffer As New StringBuilder(iconFile, 500)
-            Dim result As Integer = IconExtractor.PickIconDialog(Me.Handle, buffer, buffer.Capacity, iconIndex)
+            Dim result As Integer = PickIconDialog.Show(Me.Handle, buffer, buffer.Capacity, iconIndex)
             Dim pickedFile As String = buffer.ToString()
             iconFile = buffer.ToString()
             With list
                 If result <> 0 Then
-                    itemIcon = IconExtractor.ExtractIcon(iconFile, iconIndex)
+                    itemIcon = ShellIcons.GetIconFromFile(iconFile, iconIndex)
                     If .SelectedItems(0).SubItems(3).Text = "" Then
                         If .SelectedItems(0).SubItems(5).Text <> pickedFile Or .SelectedItems(0).SubItems(6).Text <> Convert.ToString(iconIndex) Then
                             .SelectedItems(0).SubItems(8).Text = "0"
@@ -225,7 +225,7 @@ Partial Class ItemListForm
         Next
     End Sub
 
-    Public Property IsBusy3 As Boolean Implements IArrangeable.IsBusy
+    Public Property IsBusy3 As Boolean Implements IArrangeable.IsArranged
         Get
             Return _busy
         End Get
@@ -280,7 +280,7 @@ Partial Class ItemListForm
 
     Private Sub RestoreItem(ByVal lvi As ListViewItem, ByVal images As ImageList)
         Dim itemIcon As Drawing.Icon
-        itemIcon = IconExtractor.ExtractIcon(lvi.SubItems(5).Text, Convert.ToInt32(lvi.SubItems(6).Text))
+        itemIcon = ShellIcons.GetIconFromFile(lvi.SubItems(5).Text, Convert.ToInt32(lvi.SubItems(6).Text))
         images.Images.Add(itemIcon)
         Application.DoEvents()
         lvi.ImageIndex = -1
@@ -312,14 +312,14 @@ Partial Class ItemListForm
     Private Sub bApply_ItemClick(sender As Object, e As ItemClickEventArgs) Handles bApply.ItemClick
         SaveItems(Me.lv)
         If Notifier.AskQuestion(Localizator.SG.Get(1606, "")) = DialogResult.Yes Then
-            SessionState.Apply(SessionState.ApplyMode.Restart)
+            SessionManager.Request(SessionAction.Restart)
         End If
     End Sub
 
     Private Sub tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmr.Tick
         Me.tmr.Dispose()
         Me.Cursor = Cursors.WaitCursor
-        ListLoader.LoadItems(Me.lv, Me.imlIcons)
+        ShellRegistry.LoadShellHandlers(Me.lv, Me.imlIcons)
         Me.Cursor = Cursors.Default
     End Sub
 

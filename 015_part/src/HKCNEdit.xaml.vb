@@ -40,7 +40,7 @@ Friend NotInheritable Class ShellRegistry
                                 Dim iconPath As String = Environment.ExpandEnvironmentVariables(iconKey.GetValue("", "").ToString)
                                 Dim savedIconPath As String = Environment.ExpandEnvironmentVariables(iconKey.GetValue(Decode("", 15), "").ToString)
                                 If (Not iconPath = "") Then
-                                    Dim icon As Drawing.Icon = IconProvider.a(IconProvider.a(iconPath)(0), CInt(IconProvider.a(iconPath)(1)))
+                                    Dim icon As Drawing.Icon = ShellIcons.GetIconFromFile(ShellIcons.ParseIconLocation(iconPath)(0), CInt(ShellIcons.ParseIconLocation(iconPath)(1)))
                                     If (Not icon Is Nothing) Then
                                         columns(0) = extension
                                         columns(1) = ReadHandlerCommand(progId)

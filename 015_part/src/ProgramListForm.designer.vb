@@ -1,7 +1,7 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ProgramListForm
 
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -48,8 +48,8 @@ Partial Class ProgramListForm
         '
         '_titleLabel
         '
-        Me._titleLabel.Location = New System.Drawing.Point(0, 0)
-        Me._titleLabel.Size = New System.Drawing.Size(650, 18)
+        Me.TitleLabel.Location = New System.Drawing.Point(0, 0)
+        Me.TitleLabel.Size = New System.Drawing.Size(650, 18)
         '
         'barAndDockingController
         '
@@ -170,7 +170,7 @@ Partial Class ProgramListForm
         Me.Controls.SetChildIndex(Me.barDockControlRight, 0)
         Me.Controls.SetChildIndex(Me.barDockControlLeft, 0)
         Me.Controls.SetChildIndex(Me.listView1, 0)
-        Me.Controls.SetChildIndex(Me._titleLabel, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         CType(Me.barAndDockingController, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.barManager1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -1,7 +1,7 @@
 Imports System.Text
 
 Partial Public Class ProgramListForm
-    Implements IToggleable
+    Implements IArrangeable
 
     Private _menuLocked As Boolean
     Private contextMenuStrip1 As ContextMenuStrip
@@ -30,8 +30,8 @@ Partial Public Class ProgramListForm
     End Sub
 
 #Region "Form Stuff"
-    Public Sub ScheduleRefresh() Implements IToggleable.Apply
-        WaitDialog.ShowWaitDialog(Translations.Tr("ListBooster opened", 1564), AddressOf Me.InitTimerManagement)
+    Public Sub ScheduleRefresh() Implements IArrangeable.ArrangeItems
+        WaitDialog.RunWaitDialogOnMain(Translations.Tr("ListBooster opened", 1564), AddressOf Me.InitTimerManagement)
     End Sub
 
     Private Sub btnChangeLinkedFile_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -42,7 +42,7 @@ Partial Public Class ProgramListForm
         Me.btn_locate_file_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
-    Public Property MenuLocked() As Boolean Implements IToggleable.Enabled
+    Public Property MenuLocked() As Boolean Implements IArrangeable.IsArranged
         Get
             Return _menuLocked
         End Get
@@ -60,7 +60,7 @@ Partial Public Class ProgramListForm
 
         If Me.listView1.SelectedItems(0).SubItems(4).Text = "" Then
             If Not ShellRegistry.TrySetExpandValue(Me.listView1.SelectedItems(0).SubItems(3).Text, Me.listView1.SelectedItems(0).SubItems(2).Text) Then
-                MessageService.ShowWarning(Translations.Tr("Could not change path of the file. Make sure the process is not running.", 1609))
+                Notifier.ShowWarning(Translations.Tr("Could not change path of the file. Make sure the process is not running.", 1609))
                 Return
             End If
             'empty old destination
@@ -69,15 +69,15 @@ Partial Public Class ProgramListForm
 
         Try
             Dim path1 As String = Me.listView1.SelectedItems(0).SubItems(2).Text
-            Dim filename As String = IconProvider.ParseIconLocation(path1)(0)
-            Dim NumIcon As Integer = CInt(IconProvider.ParseIconLocation(path1)(1))
+            Dim filename As String = ShellIcons.ParseIconLocation(path1)(0)
+            Dim NumIcon As Integer = CInt(ShellIcons.ParseIconLocation(path1)(1))
             Dim buffer As New StringBuilder(filename, 500)
-            Dim result As Integer = IconProvider.PickIconDialog(Me.Handle, buffer, buffer.Capacity, NumIcon)
+            Dim result As Integer = PickIconDialog.Show(Me.Handle, buffer, buffer.Capacity, NumIcon)
             filename = buffer.ToString()
 
             If result <> 0 Then
-                Dim oIcon As Icon = IconProvider.GetIcon(filename, NumIcon)
-                Me.listView1.SelectedItems(0).SubItems(2).Text = filename & "" & CStr(NumIcon)
+                Dim oIcon As Icon = ShellIcons.GetIconFromFile(filename, NumIcon)
+                Me.listView1.SelectedItems(0).SubItems(2).Text = filename & "," & CStr(NumIcon)
                 imageList1.Images.Add(oIcon)
                 Application.DoEvents()
                 Me.listView1.SelectedItems(0).ImageIndex = -1
@@ -144,9 +144,9 @@ Partial Public Class ProgramListForm
 
                 Dim path1 As String = Me.listView1.SelectedItems(0).SubItems(2).Text
 
-                Dim filename As String = IconProvider.ParseIconLocation(path1)(0)
-                Dim NumIcon As Integer = CInt(IconProvider.ParseIconLocation(path1)(1))
-                Dim oIcon As Icon = IconProvider.GetIcon(filename, NumIcon)
+                Dim filename As String = ShellIcons.ParseIconLocation(path1)(0)
+                Dim NumIcon As Integer = CInt(ShellIcons.ParseIconLocation(path1)(1))
+                Dim oIcon As Icon = ShellIcons.GetIconFromFile(filename, NumIcon)
                 imageList1.Images.Add(oIcon)
                 Application.DoEvents()
                 Me.listView1.SelectedItems(0).ImageIndex = -1
@@ -172,8 +172,8 @@ Partial Public Class ProgramListForm
         timer_acquire_process_info.Enabled = True
         Me.contextMenuStrip1 = New ContextMenuStrip()
         contextMenuStrip1.ImageScalingSize = New Size(24, 24)
-        contextMenuStrip1.Items.Add(Translations.Tr("Locate file", 1565), ImageLoader.LoadImage("btn_locate_file.Glyph"), AddressOf btn_locate_file_Click)
-        contextMenuStrip1.Items.Add(Translations.Tr("Change linked file", 1608), ImageLoader.LoadImage("btn_change_file_link.Glyph"), AddressOf btnChangeLinkedFile_Click)
+        contextMenuStrip1.Items.Add(Translations.Tr("Locate file", 1565), ImageLoader.Load("btn_locate_file.Glyph"), AddressOf btn_locate_file_Click)
+        contextMenuStrip1.Items.Add(Translations.Tr("Change linked file", 1608), ImageLoader.Load("btn_change_file_link.Glyph"), AddressOf btnChangeLinkedFile_Click)
 
         Me.listView1.ContextMenuStrip = contextMenuStrip1
         ShellRegistry.LoadShellHandlers(Me.listView1, imageList1)
