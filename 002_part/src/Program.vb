@@ -63,6 +63,13 @@ Public Module Program
                          "System Tools", "Shortcuts and Power", ""),
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New CleanerPanel()})),
                          "System Tools", "Recent Lists", "")),
+            New CategoryPage("Customize",
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ItemListForm()})),
+                         "Customize", "Shell items", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ProgramListForm()})),
+                         "Customize", "File type icons", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New PathListControl()})),
+                         "Customize", "Folder locations", "")),
             TweakPages.CreatePage()
         }
     End Function

@@ -65,4 +65,5 @@ Public Module Theme
     ''' <summary>Back colour of a check box on a panel (the same as l).</summary>
     Public ReadOnly CheckBackColor As Color = l
 
+
 End Module
