@@ -180,4 +180,14 @@ Public Class SelectTweakerPanel
     End Sub
 #End Region
 
+    ''' <summary>The value now chosen; Nothing when none is.</summary>
+    Public Function GetCheckedTweaker() As IBooleanTweaker
+        For Each tw As IBooleanTweaker In m_SelectTweaker.Values
+            If tw.Value Then
+                Return tw
+            End If
+        Next
+        Return Nothing
+    End Function
+
 End Class

@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 Imports System.ComponentModel
 
 Partial Class CreateVirtualDiskPanel
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso components IsNot Nothing Then
@@ -14,31 +14,31 @@ Partial Class CreateVirtualDiskPanel
     'Required by the Component Designer
     Private components As IContainer
 
-    Private _Folder As FolderPathControl
-    Private _RadioPanel As SelectTweakerControl
-    Private _Check As CaptionCheckBox
+    Private _Folder As FolderSettingControl
+    Private _RadioPanel As SelectTweakerPanel
+    Private _Check As BooleanTweakEdit
     Private ssOk As SimpleButton
 
     Private Sub InitializeComponent()
 
-        _Folder = New FolderPathControl()
-        _RadioPanel = New SelectTweakerControl()
-        _Check = New CaptionCheckBox()
+        _Folder = New FolderSettingControl()
+        _RadioPanel = New SelectTweakerPanel()
+        _Check = New BooleanTweakEdit()
         ssOk = New SimpleButton()
 
         CType(_Check.Properties, ISupportInitialize).BeginInit()
         SuspendLayout()
         '
-        '_titleLabel
+        'TitleLabel
         '
-        _titleLabel.Location = New Point(0, 0)
-        _titleLabel.Size = New Size(968, 18)
-        _titleLabel.Text = Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836)
+        TitleLabel.Location = New Point(0, 0)
+        TitleLabel.Size = New Size(968, 18)
+        TitleLabel.Text = Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836)
         '
         '_Folder
         '
-        _Folder.Caption = Translations.Tr("Select Folder To Create Virtual Disk From", 1837)
-        _Folder.Value = Nothing
+        _Folder.Title = Translations.Tr("Select Folder To Create Virtual Disk From", 1837)
+        _Folder.CurrentValue = Nothing
         _Folder.Location = New Point(15, 30)
         _Folder.MinimumSize = New Size(0, 29)
         _Folder.Name = "_Folder"
@@ -53,11 +53,11 @@ Partial Class CreateVirtualDiskPanel
         _RadioPanel.Name = "_RadioPanel"
         _RadioPanel.Size = New Size(946, 95)
         _RadioPanel.TabIndex = 11
-        _RadioPanel.SetSelectedTweaker(Nothing)
+        _RadioPanel.LoadTweaker = Nothing
         '
         '_Check
         '
-        _Check.Value = False
+        _Check.Checked = False
         _Check.Location = New Point(13, 178)
         _Check.Name = "_Check"
         _Check.Properties.Appearance.BackColor = Color.FromArgb(CType(CType(223, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer))
@@ -70,8 +70,8 @@ Partial Class CreateVirtualDiskPanel
         _Check.Properties.LookAndFeel.UseDefaultLookAndFeel = False
         _Check.Size = New Size(267, 18)
         _Check.TabIndex = 12
-        _Check.Tweaker = Nothing
-        _Check.AutoApply = True
+        _Check.Tweak = Nothing
+        _Check.SetAutoApply(True)
         '
         'ssOk
         '
@@ -90,7 +90,7 @@ Partial Class CreateVirtualDiskPanel
         'CreateVirtualDiskPanel
         '
         Me.AutoScaleDimensions = New SizeF(6.0!, 13.0!)
-        SetCaption(Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836))
+        SetTitle(Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836))
         Controls.Add(_Folder)
         Controls.Add(_Check)
         Controls.Add(_RadioPanel)
@@ -102,7 +102,7 @@ Partial Class CreateVirtualDiskPanel
         Me.Controls.SetChildIndex(Me._RadioPanel, 0)
         Me.Controls.SetChildIndex(Me._Check, 0)
         Me.Controls.SetChildIndex(Me._Folder, 0)
-        Me.Controls.SetChildIndex(Me._titleLabel, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         CType(_Check.Properties, ISupportInitialize).EndInit()
         ResumeLayout(False)
 

@@ -2,7 +2,7 @@ Imports Interfaces
 Imports RecentCleaner
 
 Public Class CreateVirtualDiskPanel
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     Private _drives As DriveSelectTweaker
 
@@ -18,8 +18,8 @@ Public Class CreateVirtualDiskPanel
 
         AppHost.Invoke(New MethodInvoker(AddressOf SetupTweakers))
 
-        _Check.ForeColor = Theme.PanelForeColor
-        _Check.BackColor = Theme.PanelBackColor
+        _Check.ForeColor = Theme.o
+        _Check.BackColor = Theme.l
 
         Me.ApplyLocalizedText()
 
@@ -27,17 +27,17 @@ Public Class CreateVirtualDiskPanel
 
     Public Sub ApplyLocalizedText()
 
-        _titleLabel.Text = Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836)
-        _Folder.Caption = Translations.Tr("Select Folder To Create Virtual Disk From", 1837)
+        TitleLabel.Text = Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836)
+        _Folder.Title = Translations.Tr("Select Folder To Create Virtual Disk From", 1837)
         _Check.Properties.Caption = Translations.Tr("Remove as permanent", 1838)
         ssOk.Text = Translations.Tr("OK", 1839)
-        SetCaption(Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836))
+        SetTitle(Translations.Tr(Translations.Tr("Create Virtual Disk", 1836), 1836))
 
     End Sub
 
     Public Sub SetupTweakers()
         _drives.LoadDrives()
-        _RadioPanel.SetSelectedTweaker(_drives)
+        _RadioPanel.LoadTweaker = _drives
     End Sub
 
     Private Sub ssOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -46,16 +46,16 @@ Public Class CreateVirtualDiskPanel
             Dim drive As IBooleanTweaker = _RadioPanel.GetCheckedTweaker()
 
             If drive Is Nothing Then
-                MessageService.Show(Translations.Tr("", 1834))
-            ElseIf _Folder.Value Is Nothing Then
-                MessageService.Show(Translations.Tr("", 1835))
+                Notifier.c(Translations.Tr("", 1834))
+            ElseIf _Folder.CurrentValue Is Nothing Then
+                Notifier.c(Translations.Tr("", 1835))
             Else
                 Dim name As String = drive.Name
 
                 If _Check.Checked Then
-                    VirtualDriveWrapper.CreatePermanentVirtualDisk(name & "", _Folder.Value)
+                    VirtualDriveWrapper.CreatePermanentVirtualDisk(name & "", _Folder.CurrentValue)
                 Else
-                    VirtualDriveWrapper.CreateVirtualDisk(name & "", _Folder.Value)
+                    VirtualDriveWrapper.CreateVirtualDisk(name & "", _Folder.CurrentValue)
                 End If
 
                 System.Threading.Thread.Sleep(1000)

@@ -10,7 +10,7 @@ Public Module DrivePathHelper
 
     Public Function GetAvailableDrives() As CharacterTweak()
         Dim drives As New List(Of CharacterTweak)
-        Dim logicalDrives As String() = Environment.GetLogicalDrives()
+        Dim logicalDrives As String() = DosDevices.Kernel32.GetLogicalDriveStrings()
         For Each drive As String In logicalDrives
             Dim target As String = ResolvePath(drive)
             If target <> drive Then
@@ -33,8 +33,8 @@ Public Module DrivePathHelper
 
         Dim result As String = location
         Dim target As New StringBuilder(1024)
-        Dim root As String = Path.GetPathRoot(result).Replace("", String.Empty)
-        QueryDosDevice(root, target, 1024)
+        Dim root As String = result.Substring(0, 2)
+        DosDevices.Kernel32.QueryDosDevice(root, target, 1024)
         If target.ToString().Contains("") Then
             Dim device As String = target.ToString(4, target.Length - 4)
             result = device + result.Substring(2)

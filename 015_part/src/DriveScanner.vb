@@ -48,7 +48,7 @@ Public Class DriveScanner
 
         ' Get the logical drives that are currently available
         ' on the computer.
-        RetVal = GetLogicalDrives()
+        RetVal = DosDevices.Kernel32.GetLogicalDrives()
 
         If RetVal = 0 Then
 
@@ -82,7 +82,7 @@ Public Class DriveScanner
         Dim TargetPath As String = New String(" "c, 256)
 
         ' Performs the query; a result of zero means it failed.
-        If QueryDosDeviceW(DriveName, TargetPath, TargetPath.Length) = 0 Then
+        If DosDevices.Kernel32.QueryDosDeviceW(DriveName, TargetPath, TargetPath.Length) = 0 Then
 
             ' ##ERRSTART##       
             Throw New Exception(Decode("<Error querring dos devices.>", 8) & Runtime.InteropServices.Marshal.GetLastWin32Error())

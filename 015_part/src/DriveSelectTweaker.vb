@@ -38,7 +38,7 @@ Public Class DriveSelectTweaker
     End Class
 
     Public Sub LoadDrives()
-        Dim drives As String() = System.Environment.GetLogicalDrives()
+        Dim drives As String() = DosDevices.Kernel32.GetLogicalDriveStrings()
         Dim driveLetters As New List(Of Char)
         Dim driveLetter As Char = "A"c
         While driveLetter <= "Z"c

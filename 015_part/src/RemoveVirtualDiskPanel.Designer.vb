@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 
 Partial Class RemoveVirtualDiskPanel
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso components IsNot Nothing Then
@@ -13,8 +13,8 @@ Partial Class RemoveVirtualDiskPanel
     'Required by the Component Designer
     Private components As System.ComponentModel.IContainer
 
-    Private _Folder As SelectTweakerControl
-    Private _Check As CaptionCheckBox
+    Private _Folder As SelectTweakerPanel
+    Private _Check As BooleanTweakEdit
     Private ssOk As SimpleButton
 
     'NOTE: The following procedure is required by the Component Designer
@@ -22,17 +22,17 @@ Partial Class RemoveVirtualDiskPanel
     'Do not modify it using the code editor.
     Private Sub InitializeComponent()
 
-        _Folder = New SelectTweakerControl()
-        _Check = New CaptionCheckBox()
+        _Folder = New SelectTweakerPanel()
+        _Check = New BooleanTweakEdit()
         Me.ssOk = New SimpleButton()
         CType(_Check.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        '_titleLabel
+        'TitleLabel
         '
-        _titleLabel.Location = New Point(0, 0)
-        _titleLabel.Size = New Size(965, 18)
-        _titleLabel.Text = Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842)
+        TitleLabel.Location = New Point(0, 0)
+        TitleLabel.Size = New Size(965, 18)
+        TitleLabel.Text = Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842)
         '
         '_Folder
         '
@@ -42,11 +42,11 @@ Partial Class RemoveVirtualDiskPanel
         _Folder.Name = "_Folder"
         _Folder.Size = New Size(900, 74)
         _Folder.TabIndex = 6
-        _Folder.SetSelectedTweaker(Nothing)
+        _Folder.LoadTweaker = Nothing
         '
         '_Check
         '
-        _Check.Value = False
+        _Check.Checked = False
         _Check.Location = New Point(13, 109)
         _Check.Name = "_Check"
         _Check.Properties.Appearance.BackColor = Color.FromArgb(CType(CType(223, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer))
@@ -59,8 +59,8 @@ Partial Class RemoveVirtualDiskPanel
         _Check.Properties.LookAndFeel.UseDefaultLookAndFeel = False
         _Check.Size = New Size(220, 18)
         _Check.TabIndex = 9
-        _Check.Tweaker = Nothing
-        _Check.AutoApply = True
+        _Check.Tweak = Nothing
+        _Check.SetAutoApply(True)
         '
         'ssOk
         '
@@ -79,7 +79,7 @@ Partial Class RemoveVirtualDiskPanel
         'RemoveVirtualDiskPanel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        SetCaption(Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842))
+        SetTitle(Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842))
         Me.Controls.Add(Me._Folder)
         Me.Controls.Add(Me._Check)
         Me.Controls.Add(Me.ssOk)
@@ -88,7 +88,7 @@ Partial Class RemoveVirtualDiskPanel
         Me.Controls.SetChildIndex(Me.ssOk, 0)
         Me.Controls.SetChildIndex(Me._Check, 0)
         Me.Controls.SetChildIndex(Me._Folder, 0)
-        Me.Controls.SetChildIndex(Me._titleLabel, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         CType(_Check.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

@@ -2,7 +2,7 @@ Imports Interfaces
 Imports RecentCleaner
 
 Public Class RemoveVirtualDiskPanel
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     Private _virtualDisks As TweakerCollection
 
@@ -10,7 +10,7 @@ Public Class RemoveVirtualDiskPanel
 
         Me.InitializeComponent()
 
-        _Check.BackColor = Theme.PanelBackColor
+        _Check.BackColor = Theme.l
 
         _virtualDisks = New TweakerCollection()
         SetupTweakers()
@@ -22,15 +22,15 @@ Public Class RemoveVirtualDiskPanel
     End Sub
 
     Public Sub ApplyLocalizedText()
-        _titleLabel.Text = Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842)
+        TitleLabel.Text = Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842)
         _Check.Properties.Caption = Translations.Tr("Remove as permanent", 1843)
         ssOk.Text = Translations.Tr("OK", 1221)
-        SetCaption(Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842))
+        SetTitle(Translations.Tr(Translations.Tr("Create New Virtual Disk", 1842), 1842))
     End Sub
 
     Private Sub SetupTweakers()
         _virtualDisks.Initialize()
-        _Folder.SetSelectedTweaker(_virtualDisks)
+        _Folder.LoadTweaker = _virtualDisks
     End Sub
 
     Private Sub ssOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -39,7 +39,7 @@ Public Class RemoveVirtualDiskPanel
             Dim drive As IBooleanTweaker = _Folder.GetCheckedTweaker()
 
             If drive Is Nothing Then
-                MessageService.Show(Translations.Tr("", 1834))
+                Notifier.c(Translations.Tr("", 1834))
             Else
                 Dim name As String = drive.Name
 
