@@ -1,7 +1,23 @@
-''' <summary>What the disk cleaner's scan reads besides the named options: its switches and lists, and the size text.</summary>
+''' <summary>
+''' What the screens' jobs ask of the program around them: the disk cleaner's switches, lists and size
+''' text, and the views to refresh once a job has ended, so that every screen shows what the job changed.
+''' </summary>
 Public Module AppHost
 
     Public ReadOnly CleanerOptions As New CleanerSettings()
+    Private ReadOnly s_refreshers As New List(Of MethodInvoker)
+
+    ''' <summary>Keeps a view's refresh; it is run each time a job ends.</summary>
+    Public Sub Invoke(ByVal refresh As MethodInvoker)
+        s_refreshers.Add(refresh)
+    End Sub
+
+    ''' <summary>A job has ended: the kept refreshes run.</summary>
+    Public Sub EndProgress()
+        For Each refresh As MethodInvoker In s_refreshers
+            refresh()
+        Next
+    End Sub
 
     ''' <summary>Bytes as megabytes with two decimals: 1572864 gives "1.50".</summary>
     Public Function ToMegabytes(ByVal bytes As Long) As String
