@@ -62,7 +62,16 @@ Public Module Program
                                  New Desktop.CreateShutdown(), New Desktop.CreateSystemProperties()}))})),
                          "System Tools", "Shortcuts and Power", ""),
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New CleanerPanel()})),
-                         "System Tools", "Recent Lists", "")),
+                         "System Tools", "Recent Lists", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {
+                             New ControlGridPanel(SG.Get(1844, Def.SAVED_CREDENTIALS), New RegistryCredentialPanel())})),
+                         "System Tools", SG.Get(1844, Def.SAVED_CREDENTIALS), ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(
+                             CacheItemStore.a().Select(Function(drive) CType(New ControlGridPanel(drive.d(), New VersionInfoPanel(drive)), CollapsiblePanel)).ToArray())),
+                         "System Tools", "Drives", ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New LinkListPanel(),
+                             New ControlGridPanel(SG.Get(1388, "Notice"), DialogButton(SG.Get(1388, "Notice"), Function() New NotifyForm()))})),
+                         "System Tools", SG.Get(1751, "System Automation Settings"), "")),
             TweakPages.CreatePage()
         }
     End Function
@@ -72,6 +81,18 @@ Public Module Program
         Return New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {
                             New ControlGridPanel(caption, TweakControlFactory.CreateLauncherButtons(list()))})),
                         category, caption, "")
+    End Function
+
+    ''' <summary>A button that opens the dialog the function makes.</summary>
+    Private Function DialogButton(ByVal caption As String, ByVal create As Func(Of Form)) As Control
+        Dim button As New DevExpress.XtraEditors.SimpleButton()
+        button.Text = caption
+        AddHandler button.Click, Sub(sender As Object, e As EventArgs)
+                                     Using dialog As Form = create()
+                                         dialog.ShowDialog()
+                                     End Using
+                                 End Sub
+        Return button
     End Function
 
 End Module

@@ -186,4 +186,6 @@ Public Class BooleanTweakEdit
         If value Then AddHandler Me.CheckedChanged, AddressOf Me.OnCheckedChanged
     End Sub
 
+    Public Property AllowAutoCheck As Boolean
+
 End Class

@@ -90,7 +90,7 @@ Partial Class RegistryCredentialPanel
         Me._chkSavedCredentials.Properties.LookAndFeel.UseDefaultLookAndFeel = False
         Me._chkSavedCredentials.Size = New System.Drawing.Size(406, 18)
         Me._chkSavedCredentials.TabIndex = 0
-        Me._chkSavedCredentials.Tweaker = Nothing
+        Me._chkSavedCredentials.Tweak = Nothing
         Me._chkSavedCredentials.UseVisualStyleBackColor = True
         '
         'IcqSavedCredentials

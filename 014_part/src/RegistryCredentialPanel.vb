@@ -9,7 +9,7 @@ Public Class RegistryCredentialPanel
         _Up()
 
         AddHandler _chkSavedCredentials.CheckedChanged, AddressOf _chkSavedCredentials_CheckedChanged
-        _chkSavedCredentials.Tweaker = New RegistryBooleanTweak
+        _chkSavedCredentials.Tweak = New RegistryBooleanTweak
         AddHandler _txtLogin.TextChanged, AddressOf _txtLogin_TextChanged
         AddHandler _txtPwd.TextChanged, AddressOf _txtPwd_TextChanged
     End Sub

@@ -21,12 +21,12 @@ Public Class BooleanTweakerSetting
     Private Property Value() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
 
-            Return MessageBoxHelper.d(Of Boolean)(_settingName, False)
+            Return PersistentStore.d(Of Boolean)(_settingName, False)
 
         End Get
         Set(ByVal value As Boolean)
 
-            MessageBoxHelper.c(Of Boolean)(_settingName, value)
+            PersistentStore.c(Of Boolean)(_settingName, value)
 
         End Set
     End Property

@@ -1,13 +1,13 @@
 Public Class FormEventArgs
     Inherits EventArgs
 
-    Public Owner As BaseForm2
+    Public Owner As CollapsiblePanel
 
     Public Sub New()
 
     End Sub
 
-    Public Sub New(ByVal sender As BaseForm2)
+    Public Sub New(ByVal sender As CollapsiblePanel)
         MyBase.New()
         Me.Owner = sender
     End Sub

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class LinkListPanel
-    Inherits BaseForm2
+    Inherits CollapsiblePanel
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -25,11 +25,11 @@ Partial Class LinkListPanel
         Me.listBox1 = New System.Windows.Forms.ListBox
         Me.SuspendLayout()
         '
-        '_titleLabel
+        'TitleLabel
         '
-        Me._titleLabel.Location = New System.Drawing.Point(0, 0)
-        Me._titleLabel.Size = New System.Drawing.Size(528, 18)
-        Me._titleLabel.Text = Translations.Tr(Translations.Tr("System Automation Settings", 1751), 1751)
+        Me.TitleLabel.Location = New System.Drawing.Point(0, 0)
+        Me.TitleLabel.Size = New System.Drawing.Size(528, 18)
+        Me.TitleLabel.Text = Translations.Tr(Translations.Tr("System Automation Settings", 1751), 1751)
         '
         'linkLabel1
         '
@@ -85,7 +85,7 @@ Partial Class LinkListPanel
         Me.Controls.SetChildIndex(Me.downloadLinkLabel, 0)
         Me.Controls.SetChildIndex(Me.linkLabel1, 0)
         Me.Controls.SetChildIndex(Me.listBox1, 0)
-        Me.Controls.SetChildIndex(Me._titleLabel, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -7,7 +7,7 @@ Partial Public Class LinkListPanel
 
     Public Sub ApplyLocalizedTexts()
 
-        Me._titleLabel.Text = Translations.Tr(Translations.Tr("System Automation Settings", 1751), 1751)
+        Me.TitleLabel.Text = Translations.Tr(Translations.Tr("System Automation Settings", 1751), 1751)
 
         Me.linkLabel1.Text = Translations.Tr("Home", 1589)
         Me.aboutLinkLabel.Text = Translations.Tr("About", 1298)
