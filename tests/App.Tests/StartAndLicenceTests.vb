@@ -10,6 +10,7 @@ Public Class StartAndLicenceTests
                 Dim view As ItemStackPanel = item.GetView()
                 Assert.Same(view, item.GetView())
                 Assert.NotEmpty(view.Items)
+                view.Dispose()
             Next
         Next
     End Sub
