@@ -25,7 +25,9 @@ Public Module Program
         Return New CategoryPage() {
             New CategoryPage("Tools",
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New AboutForm(), New SupportInfoPanel(), New SupportNoticePanel()})),
-                         "Tools", SG.Get(1365, "About"), ""))
+                         "Tools", SG.Get(1365, "About"), ""),
+                New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ProcessTreeForm()})),
+                         "Tools", SG.Get(2171, "Task Manager"), SG.Get(2436, "Shows you the programs, processes, and services that are currently running on" & vbNewLine & "your computer.")))
         }
     End Function
 

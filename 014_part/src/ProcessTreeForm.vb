@@ -46,7 +46,7 @@ Public Class ProcessTreeForm
         End Try
     End Sub
 
-    Private Sub IArrangeable_b() Implements IArrangeable.b
+    Private Sub IArrangeable_b() Implements IArrangeable.ArrangeItems
         ReloadTree()
     End Sub
 
@@ -58,7 +58,7 @@ Public Class ProcessTreeForm
         _busy = value
     End Sub
 
-    Private Property IArrangeable_a() As Boolean Implements IArrangeable.a
+    Private Property IArrangeable_a() As Boolean Implements IArrangeable.IsArranged
         Get
             Return GetBusyState()
         End Get
@@ -444,7 +444,8 @@ Public Class ProcessTreeForm
     End Sub
 
     Private Sub ShowListButton_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
-        Dim listForm As New AboutForm2
+        Dim listForm As New Form With {.AutoSize = True}
+        listForm.Controls.Add(New SupportInfoPanel)
         listForm.ShowDialog()
     End Sub
 

@@ -2,9 +2,9 @@ Module SystemTools
     Private lastAddedName As String
     Private Function AppendToParent(ByVal nodes As DevExpress.XtraTreeList.Nodes.TreeListNodes, ByVal parentName As String, ByVal values As String(), ByVal imageIndex As Short) As String
         For Each cn As DevExpress.XtraTreeList.Nodes.TreeListNode In nodes
-            If cn.GetValue(1) = parentName Then
+            If cn.GetValue(0) = parentName Then
                 cn.TreeList.AppendNode(values, cn.Id, imageIndex, imageIndex, imageIndex)
-                lastAddedName = values(1)
+                lastAddedName = values(0)
                 Return lastAddedName
             Else
                 AppendToParent(cn.Nodes, parentName, values, imageIndex)
@@ -114,7 +114,7 @@ Module SystemTools
             End Try
             If treeList.Nodes.Count = 0 Then
                 treeList.AppendNode(hr, -1, imageIndex, imageIndex, imageIndex)
-            ElseIf AppendToParent(treeList.Nodes, hr(10), hr, imageIndex) <> hr(1) Then
+            ElseIf AppendToParent(treeList.Nodes, hr(10), hr, imageIndex) <> hr(0) Then
                 treeList.AppendNode(hr, -1, imageIndex, imageIndex, imageIndex)
             End If
         Next
@@ -144,7 +144,7 @@ Module SystemTools
             Catch
             End Try
             Try
-                kr(10) = nf("Path64").ToString()
+                kr(10) = nf("ParentProcessId").ToString()
             Catch
             End Try
             Try

@@ -532,7 +532,7 @@ namespace DevExpress.XtraBars
             }
             foreach (var b in ordered)
             {
-                bool shown = b.Visible && b.Strip.Items.Count > 0;
+                bool shown = b.Visible && (b.Strip.Items.Count > 0 || b == MainMenu); // the main menu keeps its row even when empty
                 b.Strip.Visible = shown;
                 if (shown) height += b.Strip.PreferredSize.Height;
             }
