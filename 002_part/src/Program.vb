@@ -58,7 +58,7 @@ Public Module Program
                          "System Tools", "Registry", ""),
                 New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {
                              New ControlGridPanel("Desktop Shortcuts", TweakControlFactory.CreateLauncherButtons(New Interfaces.IProgramsLauncher() {
-                                 New SearchShortcutLauncher(), New HelpAndSupportLauncher()})),
+                                 New ToolLauncher(), New SearchShortcutLauncher(), New HelpAndSupportLauncher()})),
                              New ControlGridPanel("Computer", TweakControlFactory.CreateLauncherButtons(New Interfaces.IProgramsLauncher() {
                                  New Desktop.CreateLockComputer(), New Desktop.CreateLogOff(), New Desktop.CreateRestart(),
                                  New Desktop.CreateShutdown(), New Desktop.CreateSystemProperties()}))})),

@@ -28,10 +28,10 @@ Public Module TweakPages
                 Booleans("Context menu and shell", New HideExplorerContextMenuTweak(), New OpenCommandWindowTweak(), New PinToStartMenuTweaker(),
                          New SearchContextMenuTweak(), New EncryptContextMenuTweak(), New TakeOwnershipTweak(), New TakeOwnershipMenuTweak(),
                          New RemoveShortcutArrowsTweak(), New ShortcutSuffixTweaker(), New ShellAutoRestartTweak(), New ClassesRootEntryTweak(),
-                         New ClassesRootDefaultTweaker()))),
+                         New ClassesRootDefaultTweaker(), New ClassesRootAssociationTweaker2()))),
             NewItem("Visual effects", Function() New ItemStackPanel(
                 Selects("Visual effects", New VisualEffectsSelector()),
-                Booleans("Desktop window manager", New DisableDesktopWindowManagerTweak(), New Flip3DTweak(), New CurrentUserRegistryTweak2()))),
+                Booleans("Desktop window manager", New DisableDesktopWindowManagerTweak(), New Flip3DTweak(), New CurrentUserRegistryTweak2(), New UserDwordTweaker()))),
             NewItem("Menu speed, timeouts and shutdown", Function() New ItemStackPanel(
                 Intervals("Menu speed and timeouts", New MenuSpeedSelector(), New WaitToKillAppTimeoutSetting(), New HungAppTimeoutRegistry(),
                           New HungAppTimeoutSetting(), New ServiceKillTimeoutInterval(), New ServiceKillTimeoutTweak(), New UpdateIntervalSelector()),

@@ -186,56 +186,6 @@ Partial Public Class ChoiceTweak
 	End Class
 End Class
 
-Public Module MachineConfig
-	Public Sub SetMachineStrings(firstValue As String, secondValue As String)
-		RegistryHelper2.WriteValue(Registry.LocalMachine, "", "", firstValue, RegistryValueKind.String)
-		RegistryHelper2.WriteValue(Registry.LocalMachine, "", "", secondValue, RegistryValueKind.String)
-	End Sub
-
-	Public Function GetMachineVersion() As String
-		Return Convert.ToString(RegistryHelper2.ReadValue(Registry.LocalMachine, "", "", ""))
-	End Function
-
-	Public Function GetMachineString() As String
-		Return Convert.ToString(RegistryHelper2.ReadValue(Registry.LocalMachine, "", "", ""))
-	End Function
-End Module
-
-''' <summary>
-''' Отключение кеширования GDI+
-''' </summary>
-Public Class UserDwordTweaker : Implements Interfaces.IBooleanTweaker
-	Private ReadOnly Property Name As String Implements Interfaces.IBooleanTweaker.Name
-		Get
-			Return Localizator.SG.Get(2276, "", New Object() {})
-		End Get
-	End Property
-	Private ReadOnly Property Description As String Implements Interfaces.IBooleanTweaker.Description
-		Get
-			Return Localizator.SG.Get(2277, "", New Object() {})
-		End Get
-	End Property
-	Private Property Value As Boolean Implements Interfaces.IBooleanTweaker.Value
-		Get
-			Return RegistryHelper2.ReadBoolean(Registry.CurrentUser, "Software\Microsoft\Avalon.Graphics",
-				"DisableHWAcceleration", 0, True)
-		End Get
-		Set(value As Boolean)
-			If (value = True) Then
-				RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Avalon.Graphics",
-					"DisableHWAcceleration", 1, RegistryValueKind.DWord)
-				RegistryHelper2.WriteValue(Registry.CurrentUser, "Software\Microsoft\Avalon.Graphics",
-					"DisableHWAcceleration", 2, RegistryValueKind.DWord)
-			Else
-				RegistryHelper2.DeleteValue(Registry.CurrentUser, "Software\Microsoft\Avalon.Graphics",
-					"DisableHWAcceleration")
-				RegistryHelper2.DeleteValue(Registry.CurrentUser, "Software\Microsoft\Avalon.Graphics",
-					"DisableHWAcceleration")
-			End If
-		End Set
-	End Property
-End Class
-
 ''' <summary>
 ''' Отключение поддержки ICMP Redirects
 ''' </summary>

@@ -95,26 +95,6 @@ Public Class UserRegistryValueTweak
     End Property
 End Class
 
-Public Class ToolLauncher
-    Implements IProgramsLauncher
-
-    Private ReadOnly Property Name As String Implements IProgramsLauncher.Name
-        Get
-            Return SG.[Get](1592, "", New Object() {})
-        End Get
-    End Property
-
-    Private ReadOnly Property Description As String Implements IProgramsLauncher.Description
-        Get
-            Return SG.[Get](2252, "", New Object() {})
-        End Get
-    End Property
-
-    Public Sub Launch() Implements IProgramsLauncher.Launch
-        CleanupRunner.Run()
-    End Sub
-End Class
-
 Public Class ClassesRootStringTweak
     Implements IBooleanTweaker
 
