@@ -15,7 +15,7 @@ status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   mkdir -p "$tmp/home" "$tmp/reg"
   HOME="$tmp/home" MONO_REGISTRY_PATH="$tmp/reg" MONO_IOMAP=all \
-    xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none | tee "$tmp/out.txt" || { status=1; echo "Total: 1, Errors: 1, Failed: 0 ($dll did not finish)" >> "$tmp/out.txt"; }
+    timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none | tee "$tmp/out.txt" || { status=1; echo "Total: 1, Errors: 1, Failed: 0 ($dll did not finish)" >> "$tmp/out.txt"; }
   rm -rf "$tmp/home" "$tmp/reg"
   cat "$tmp/out.txt" >> "$tmp/all.txt"
 done

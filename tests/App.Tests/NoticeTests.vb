@@ -20,19 +20,21 @@ Public Class NoticeTests
 
     <Fact>
     Public Sub DueChecksPostNoticesAndNavigationOpensAndStartsThePage()
+        ComRegistration.SetValue("", True)
+        ComRegistration.SetValue("FirstRun", Date.Now)
         Dim form As New MainForm(Program.CreatePages(), New StartupContext())
         Try
             form.Show()
-            CacheMaintenance.Running = True
-            CacheMaintenance.StartBackgroundWorker()
-            WaitFor(Function() Find(Of InfoBanner)(form) IsNot Nothing)
-            Assert.NotNull(Find(Of InfoBanner)(form))
+            Dim notices As ItemQueuePanel = DirectCast(GetType(MainForm).GetField("m_progressTabControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), ItemQueuePanel)
+            WaitFor(Function() Find(Of InfoBanner)(notices) IsNot Nothing)
+            Assert.NotNull(Find(Of InfoBanner)(notices))
 
             CacheMaintenance.RaiseRefreshed(GetType(RegistryCleanupPage))
             Dim page As RegistryCleanupPage = Find(Of RegistryCleanupPage)(form)
             Assert.NotNull(page)
             Dim running As FieldInfo = GetType(CheckableListBase(Of RegistryEntry)).GetField("_running", BindingFlags.Instance Or BindingFlags.NonPublic)
             Assert.True(CBool(running.GetValue(page)))
+            WaitFor(Function() Not CBool(running.GetValue(page)))
         Finally
             CacheMaintenance.Running = False
             form.Dispose()
