@@ -83,7 +83,7 @@ Public Class SmartDetailPanel
         Label19.Text = CInt(Fix(_smart.Performance)) & "%"
         LinearScale.Value = _smart.Reliability
         label3.Text = CInt(Fix(_smart.Reliability)) & "%"
-        LinearScaleComponent2.Value = CSng(_smart.Temperature)
+        LinearScaleComponent1.Value = CSng(_smart.Temperature)
         label4.Text = _smart.Temperature.ToString() & "°C"
     End Sub
 
