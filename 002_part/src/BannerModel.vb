@@ -24,7 +24,8 @@ Public Class BannerModel
     Public ActionParam As Object
     Public ExpandBtnVisible As Boolean = True
     Public RaiseClickEvent As Boolean = True
-    Public m_bOneShot As Boolean
+    ''' <summary>Once dismissed, the notice stays away (the panel's ignore list).</summary>
+    Public m_bOneShot As Boolean = True
     Public ExpiryTime As DateTime = DateTime.MaxValue
 
     Public Sub New(ByVal hash As String, ByVal level As NotificationLevel, ByVal caption As String, ByVal message As String)

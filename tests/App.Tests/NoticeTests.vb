@@ -42,3 +42,37 @@ Public Class NoticeTests
     End Sub
 
 End Class
+
+Public Class DismissedNoticeTests
+
+    <Fact>
+    Public Sub ADismissedNoticeStaysAwayAfterARestart()
+        Dim file As String = IO.Path.GetTempFileName()
+        Dim panel As New ItemQueuePanel()
+        panel.EnsureHandle()
+        ConfigStore.Attach(panel)
+        ConfigStore.a(New BannerModel("defrag", NotificationLevel.Default, "Defragment", "Due", "Open", Sub() Return))
+        Application.DoEvents()
+        Assert.Equal(1, panel.ItemCount)
+
+        Dim banner As InfoBanner = panel.Controls.OfType(Of InfoBanner)().Single()
+        Dim dismiss As Button = FindButtons(banner).First(Function(b) b.Text <> "Open")
+        dismiss.PerformClick()
+        Assert.Equal(0, panel.ItemCount)
+        panel.SaveEntries(file)
+
+        Dim restarted As New ItemQueuePanel()
+        restarted.EnsureHandle()
+        restarted.LoadEntries(file)
+        ConfigStore.Attach(restarted)
+        ConfigStore.a(New BannerModel("defrag", NotificationLevel.Default, "Defragment", "Due", "Open", Sub() Return))
+        ConfigStore.a(New BannerModel("registry", NotificationLevel.Default, "Registry", "Due", "Open", Sub() Return))
+        Application.DoEvents()
+        Assert.Equal(1, restarted.ItemCount)
+    End Sub
+
+    Private Shared Function FindButtons(ByVal parent As Control) As IEnumerable(Of Button)
+        Return parent.Controls.OfType(Of Button)().Concat(parent.Controls.Cast(Of Control)().SelectMany(Function(c) FindButtons(c)))
+    End Function
+
+End Class
