@@ -13,10 +13,17 @@ tmp=$(mktemp -d)
 trap 'rm -rf "$tmp"' EXIT
 status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
-  mkdir -p "$tmp/home" "$tmp/reg"
-  HOME="$tmp/home" MONO_REGISTRY_PATH="$tmp/reg" MONO_IOMAP=all \
-    timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none | tee "$tmp/out.txt" || { status=1; echo "Total: 1, Errors: 1, Failed: 0 ($dll did not finish)" >> "$tmp/out.txt"; }
-  rm -rf "$tmp/home" "$tmp/reg"
+  # A run that does not finish (a window test caught in Mono's X11 loop) is tried once more.
+  for try in 1 2; do
+    mkdir -p "$tmp/home" "$tmp/reg"
+    HOME="$tmp/home" MONO_REGISTRY_PATH="$tmp/reg" MONO_IOMAP=all \
+      timeout 600 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none > "$tmp/out.txt" 2>&1 && rc=0 || rc=$?
+    rm -rf "$tmp/home" "$tmp/reg"
+    cat "$tmp/out.txt"
+    grep -q "Total: " "$tmp/out.txt" && break
+  done
+  [ "$rc" = 0 ] || status=1
+  grep -q "Total: " "$tmp/out.txt" || echo "Total: 1, Errors: 1, Failed: 0 ($dll did not finish)" >> "$tmp/out.txt"
   cat "$tmp/out.txt" >> "$tmp/all.txt"
 done
 grep -oE "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$tmp/all.txt" |
