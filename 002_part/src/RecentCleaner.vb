@@ -7,53 +7,8 @@ Imports Microsoft.Win32
 ''' </summary>
 Namespace RecentCleaner
 
-    ''' <summary>
-    ''' Clears a recent list kept as the values and subkeys of one key under HKEY_CURRENT_USER: those
-    ''' whose names start with the prefix given (all of them when it is empty). The key itself stays.
-    ''' </summary>
-    Public MustInherit Class RegistryListCleaner
-        Implements Interfaces.IProgramsLauncher
-
-        Private ReadOnly m_name, m_description, m_keyName, m_prefix As String
-
-        Protected Sub New(ByVal name As String, ByVal description As String, ByVal keyName As String, Optional ByVal prefix As String = "")
-            m_name = name
-            m_description = description
-            m_keyName = keyName
-            m_prefix = prefix
-        End Sub
-
-        Public ReadOnly Property Name() As String Implements Interfaces.IProgramsLauncher.Name
-            Get
-                Return m_name
-            End Get
-        End Property
-
-        Public ReadOnly Property Description() As String Implements Interfaces.IProgramsLauncher.Description
-            Get
-                Return m_description
-            End Get
-        End Property
-
-        Public Overridable Sub Launch() Implements Interfaces.IProgramsLauncher.Launch
-            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(m_keyName, True)
-                If key Is Nothing Then Return
-                For Each valueName As String In key.GetValueNames()
-                    If valueName.StartsWith(m_prefix, StringComparison.OrdinalIgnoreCase) Then key.DeleteValue(valueName)
-                Next
-                For Each subKeyName As String In key.GetSubKeyNames()
-                    If subKeyName.StartsWith(m_prefix, StringComparison.OrdinalIgnoreCase) Then key.DeleteSubKeyTree(subKeyName)
-                Next
-            End Using
-        End Sub
-
-    End Class
-
-    ''' <summary>
-    ''' Deletes the files and folders inside the folders it is given; the folders stay. An entry that
-    ''' cannot be deleted (in use, no access) is logged and left.
-    ''' </summary>
-    Public MustInherit Class FolderCleaner
+    ''' <summary>A cleaner's button: its name and description.</summary>
+    Public MustInherit Class HistoryCleaner
         Implements Interfaces.IProgramsLauncher
 
         Private ReadOnly m_name, m_description As String
@@ -75,9 +30,53 @@ Namespace RecentCleaner
             End Get
         End Property
 
+        Public MustOverride Sub Launch() Implements Interfaces.IProgramsLauncher.Launch
+
+    End Class
+
+    ''' <summary>
+    ''' Clears a recent list kept as the values and subkeys of one key under HKEY_CURRENT_USER: those
+    ''' whose names start with the prefix given (all of them when it is empty). The key itself stays.
+    ''' </summary>
+    Public MustInherit Class RegistryListCleaner
+        Inherits HistoryCleaner
+
+        Private ReadOnly m_keyName, m_prefix As String
+
+        Protected Sub New(ByVal name As String, ByVal description As String, ByVal keyName As String, Optional ByVal prefix As String = "")
+            MyBase.New(name, description)
+            m_keyName = keyName
+            m_prefix = prefix
+        End Sub
+
+        Public Overrides Sub Launch()
+            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(m_keyName, True)
+                If key Is Nothing Then Return
+                For Each valueName As String In key.GetValueNames()
+                    If valueName.StartsWith(m_prefix, StringComparison.OrdinalIgnoreCase) Then key.DeleteValue(valueName)
+                Next
+                For Each subKeyName As String In key.GetSubKeyNames()
+                    If subKeyName.StartsWith(m_prefix, StringComparison.OrdinalIgnoreCase) Then key.DeleteSubKeyTree(subKeyName)
+                Next
+            End Using
+        End Sub
+
+    End Class
+
+    ''' <summary>
+    ''' Deletes the files and folders inside the folders it is given; the folders stay. An entry that
+    ''' cannot be deleted (in use, no access) is logged and left.
+    ''' </summary>
+    Public MustInherit Class FolderCleaner
+        Inherits HistoryCleaner
+
+        Protected Sub New(ByVal name As String, ByVal description As String)
+            MyBase.New(name, description)
+        End Sub
+
         Protected MustOverride Function GetFolders() As String()
 
-        Public Sub Launch() Implements Interfaces.IProgramsLauncher.Launch
+        Public NotOverridable Overrides Sub Launch()
             For Each folder As String In GetFolders()
                 ClearFolder(folder)
             Next
