@@ -145,7 +145,7 @@ Public Class CleanerPagesTests
         Return list.Items.Cast(Of ListViewItem)().Single(Function(item) item.Name.TrimEnd("\"c).EndsWith(name))
     End Function
 
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control) As List(Of T)
+    Friend Shared Function Find(Of T As Control)(ByVal parent As Control) As List(Of T)
         Dim found As New List(Of T)
         For Each child As Control In parent.Controls
             If TypeOf child Is T Then found.Add(DirectCast(child, T))
