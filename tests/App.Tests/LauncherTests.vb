@@ -78,14 +78,18 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
-    Public Sub SearchButtonPutsItsShortcutOnTheDesktop()
+    Public Sub ShortcutButtonsPutLinksToTheShellsFunctionsOnTheDesktop()
         Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
         Directory.CreateDirectory(desktop)
-        File.Delete(Path.Combine(desktop, "Search.lnk"))
+        Dim buttons As IProgramsLauncher() = {New ToolLauncher(), New SearchShortcutLauncher(), New HelpAndSupportLauncher()}
 
-        ClickButton(New ControlGridPanel("Desktop Shortcuts", TweakControlFactory.CreateLauncherButtons(New IProgramsLauncher() {New SearchShortcutLauncher()})), "Search")
+        For Each caption As String In New String() {"", "Search", "Help and Support"}
+            ClickButton(New ControlGridPanel("Desktop Shortcuts", TweakControlFactory.CreateLauncherButtons(buttons)), caption)
+        Next
 
-        Assert.True(File.Exists(Path.Combine(desktop, "Search.lnk")))
+        Assert.Equal("""C:\Windows\System32\rundll32.exe"" shell32.dll,#61", New ShortcutReader(Path.Combine(desktop, "Run.lnk")).b())
+        Assert.Equal("""C:\Windows\explorer.exe"" search-ms:", New ShortcutReader(Path.Combine(desktop, "Search.lnk")).b())
+        Assert.Equal("C:\Windows\HelpPane.exe", New ShortcutReader(Path.Combine(desktop, "Help and Support.lnk")).b())
     End Sub
 
     <Fact>
