@@ -1,7 +1,8 @@
 ''' <summary>
 ''' One sensor group of the hardware catalogue as a panel of MainForm's hardware page: a
 ''' TemperatureDisplay row for each of its sensors, which keeps itself up to date. The rows stand in
-''' one inner panel, as a row updates only where it has five ancestors (this panel, the viewer, its stack, the host panel, the window).
+''' one inner panel, as a row updates only where it has five ancestors (this panel, the viewer, its
+''' stack, the host panel, the window).
 ''' </summary>
 Public Class AttributesViewer
     Inherits CollapsiblePanel
