@@ -162,8 +162,11 @@ public class ImageCheckBox : CheckBox
 		// The resource name is the fixed namespace prefix plus the file name. A missing resource
 		// gives a null stream, and the Bitmap constructor then throws.
 		using (Stream manifestResourceStream = Assembly.GetAssembly(typeof(ImageCheckBox)).GetManifestResourceStream("DTweak.Base.Bitmaps.CheckBoxImages." + fileName))
+		using (Bitmap source = new Bitmap(manifestResourceStream))
 		{
-			return new Bitmap(manifestResourceStream);
+			Bitmap bitmap = new Bitmap(source);
+			bitmap.SetResolution(source.HorizontalResolution, source.VerticalResolution);
+			return bitmap;
 		}
 	}
 }
