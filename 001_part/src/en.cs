@@ -24,7 +24,8 @@ public class WaitForm : BaseForm
     private MethodInvoker work;
     private MethodInvoker afterClose;
     /// <summary>
-    /// Set only by CloseForm. Until then FormClosing cancels every close, including the user's.
+    /// Set only by CloseForm or the end of the form's work. Until then FormClosing cancels every
+    /// close, including the user's.
     /// </summary>
     private bool allowClose;
     private Bitmap iconImage;
@@ -153,21 +154,21 @@ public class WaitForm : BaseForm
         SetMessage(message);
 
         // create thread
-        Thread showThread = new Thread(new ThreadStart(ShowModal));
+        Thread showThread = new Thread(new ThreadStart(form.ShowModal));
         // ShowDialog blocks its thread until the form closes, so it runs on its own thread and
         // ShowWaitForm returns at once.
         showThread.Start();
     }
 
     // starts the progress bar and shows the dialog
-    private static void ShowModal()
+    private void ShowModal()
     {
         // The animation starts before the dialog exists; its loop skips redraws until the handle
         // is created.
-        current.progressBar.Start();
+        progressBar.Start();
 
-        // This thread stays blocked here until CloseForm closes the form.
-        current.ShowDialog(owner);
+        // This thread stays blocked here until CloseForm or the end of the work closes the form.
+        ShowDialog(owner);
     }
 
     // Stops the progress bar and closes the current wait form
@@ -181,7 +182,14 @@ public class WaitForm : BaseForm
 
             // Must come before Close, or FormClosing cancels it.
             current.allowClose = true;
-            current.Close();
+            if (current.InvokeRequired)
+            {
+                current.Invoke(new MethodInvoker(current.Close));
+            }
+            else
+            {
+                current.Close();
+            }
             current = null;
         }
     }
@@ -192,7 +200,7 @@ public class WaitForm : BaseForm
         owner = form;
     }
 
-    // prevent closing unless the form is being closed by CloseForm
+    // prevent closing unless the form is being closed by CloseForm or the end of its work
     private void WaitForm_FormClosing(object sender, FormClosingEventArgs e)
     {
         if (!allowClose)
@@ -229,8 +237,11 @@ public class WaitForm : BaseForm
         }
 
         // Closes the dialog before the follow-up runs. afterClose is read from this instance
-        // because current is now null.
-        CloseForm();
+        // because current may now be null or another form.
+        progressBar.Stop();
+        allowClose = true;
+        Invoke(new MethodInvoker(Close));
+        Interlocked.CompareExchange(ref current, null, this);
 
         if (afterClose != null)
         {
