@@ -60,17 +60,17 @@ public class ImageCheckBox : CheckBox
 	{
 		// Vertical midpoint of the control, used to centre both the 14-pixel background square and
 		// the image. With Height 17 the midpoint is 8, so the square starts at y=1.
-		int height = Height / 2;
-		int num2 = 14;
+		int middle = Height / 2;
+		int boxSize = 14;
 		Graphics graphics = e.Graphics;
 		Pen pen = new Pen(AppSettings.BackgroundColor);
 		// Paints over the box the base class drew, so only the custom image shows.
-		graphics.FillRectangle(pen.Brush, 0, height - num2 / 2, num2, num2);
+		graphics.FillRectangle(pen.Brush, 0, middle - boxSize / 2, boxSize, boxSize);
 		Image image = GetCurrentImage();
-		graphics.DrawImage(image, 0, height - image.Height / 2);
+		graphics.DrawImage(image, 0, middle - image.Height / 2);
 		if (AppSettings.IsDebugEnabled && !Enabled)
 		{
-			graphics.DrawString(Text, Font, new Pen(Color.Gray).Brush, (float)Font.Height, 2f);
+			graphics.DrawString(Text, Font, new Pen(Color.Gray).Brush, Font.Height, 2f);
 		}
 	}
 
