@@ -236,10 +236,10 @@ public class BaseForm : Form
 		}
 		// With a 2 px pen centred on the path, subtracting the pen width keeps the right and
 		// bottom edges inside the panel; for a 691x252 panel the rectangle is 689x250.
-		int num = 2;
+		int penWidth = 2;
 		Graphics graphics = e.Graphics;
-		Pen pen = new Pen(Color.Black, (float)num);
-		graphics.DrawRectangle(pen, 0, 0, this.FramePanel.Width - num, this.FramePanel.Height - num);
+		Pen pen = new Pen(Color.Black, penWidth);
+		graphics.DrawRectangle(pen, 0, 0, this.FramePanel.Width - penWidth, this.FramePanel.Height - penWidth);
 	}
 
 	private void OnMinimizeClick(object sender, EventArgs e)
