@@ -114,7 +114,7 @@ public sealed class MessageForm : BaseForm
 		InitializeComponent();
 		// Lightens each channel of the theme background by 10, so 48,60,84 becomes 58,70,94. A
 		// channel above 245 would pass 255 and make FromArgb throw.
-		BackColor = Color.FromArgb((int)AppSettings.BackgroundColor.R + 10, (int)AppSettings.BackgroundColor.G + 10, (int)AppSettings.BackgroundColor.B + 10);
+		BackColor = Color.FromArgb(AppSettings.BackgroundColor.R + 10, AppSettings.BackgroundColor.G + 10, AppSettings.BackgroundColor.B + 10);
 		yesLink.LinkColor = (noLink.LinkColor = (okLink.LinkColor = AppSettings.LinkColor));
 		minimizeButton.Visible = false;
 	}
