@@ -365,11 +365,10 @@ public class ProgressBarControl : UserControl
     // starts the progress bar animation
     public void Start()
     {           
-        ProgressBarControl control = this;
         Thread thread = new Thread(new ThreadStart(Animate));
         thread.Priority = ThreadPriority.Highest;
         thread.Name = "DProgressBar";
-        control.animationThread = thread;
+        animationThread = thread;
         // Set before the thread starts so the loop does not exit on its first check.
         running = true;
 
