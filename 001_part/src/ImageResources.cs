@@ -260,14 +260,14 @@ public static class ImageResources
 		{
 			// Icons live under a separate resource prefix from plain images.
 			string resourceName = "DTweak.Base.Bitmaps.Icons." + name;
-			Bitmap bitmap = new Icon(Assembly.GetAssembly(typeof(ImageResources)).GetManifestResourceStream(resourceName)).ToBitmap();
-			Bitmap bitmap2 = new Bitmap(size.Width, size.Height);
-			Graphics graphics = Graphics.FromImage(bitmap2);
+			Bitmap iconBitmap = new Icon(Assembly.GetAssembly(typeof(ImageResources)).GetManifestResourceStream(resourceName)).ToBitmap();
+			Bitmap scaledBitmap = new Bitmap(size.Width, size.Height);
+			Graphics graphics = Graphics.FromImage(scaledBitmap);
 			graphics.SmoothingMode = SmoothingMode.AntiAlias;
 			graphics.InterpolationMode = InterpolationMode.HighQualityBicubic;
-			graphics.DrawImage(bitmap, 0, 0, size.Width, size.Height);
+			graphics.DrawImage(iconBitmap, 0, 0, size.Width, size.Height);
 			graphics.Dispose();
-			result = bitmap2;
+			result = scaledBitmap;
 		}
 		catch (Exception inner)
 		{
