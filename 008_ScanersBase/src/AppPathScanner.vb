@@ -261,7 +261,11 @@ Public Class AppPathScanner : Inherits TweakBase
 
             If subKey Is Nothing Then Exit Sub
 
-            subKeyNames = subKey.GetSubKeyNames
+            Try
+                subKeyNames = subKey.GetSubKeyNames
+            Finally
+                subKey.Close()
+            End Try
 
             ' Each subkey is checked before its children are scanned (depth first). Its own Try
             ' means one failing subkey does not stop its siblings.
@@ -311,7 +315,11 @@ Public Class AppPathScanner : Inherits TweakBase
 
             If subKey Is Nothing Then Exit Sub
 
-            subKeyNames = subKey.GetSubKeyNames
+            Try
+                subKeyNames = subKey.GetSubKeyNames
+            Finally
+                subKey.Close()
+            End Try
 
             For index = 0 To subKeyNames.Length - 1
                 Try
@@ -341,6 +349,7 @@ Public Class AppPathScanner : Inherits TweakBase
             ' ae, ad and ac are shared fields, which CheckPathValues also sets. ScanSubKeys calls
             ' this method and only recurses after it returns, so ae is not reused while still in
             ' use here.
+            If ae IsNot Nothing Then ae.Close()
             ae = A_0.OpenSubKey(A_1, False)
             If ae Is Nothing Then Exit Sub
 
@@ -414,10 +423,14 @@ Public Class AppPathScanner : Inherits TweakBase
 
             ' Exclusion is tested before logging or recursion, so skipping a key skips its whole
             ' subtree.
-            key = A_0.OpenSubKey(A_1, True)
+            key = A_0.OpenSubKey(A_1, False)
             If key Is Nothing Then Exit Sub
 
-            subKeyNames = key.GetSubKeyNames
+            Try
+                subKeyNames = key.GetSubKeyNames
+            Finally
+                key.Close()
+            End Try
 
             For index = 0 To subKeyNames.Length - 1
                 Try
