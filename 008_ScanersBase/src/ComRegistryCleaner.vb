@@ -144,6 +144,7 @@ Public Class ComRegistryCleaner : Inherits TweakBase
             If objReg Is Nothing Then Exit Sub
 
             Dim x4 As String() = objReg.GetSubKeyNames()
+            objReg.Close()
             Dim x5 As Integer = 0
             While (x5 < x4.Length)
                 subKeyName = x4(x5)
@@ -437,6 +438,7 @@ Public Class ComRegistryCleaner : Inherits TweakBase
                 If objReg Is Nothing Then Exit Sub
 
                 Dim names As String() = objReg.GetSubKeyNames()
+                objReg.Close()
                 Dim index As Integer = 0
                 While (index < names.Length)
                     Dim subKeyName As String = names(index)
@@ -531,6 +533,7 @@ Public Class ComRegistryCleaner : Inherits TweakBase
             If objReg Is Nothing Then Exit Sub
 
             Dim names As String() = objReg.GetSubKeyNames()
+            objReg.Close()
             Dim index As Integer = 0
             While (index < names.Length)
                 Dim subKeyName As String = names(index)
@@ -628,9 +631,9 @@ Public Class ComRegistryCleaner : Inherits TweakBase
                 Return True
             End If
 
-            If Registry.ClassesRoot.OpenSubKey("CLSID\" & clsid) IsNot Nothing Then Return True
-            If Registry.ClassesRoot.OpenSubKey("Interface\" & clsid) IsNot Nothing Then Return True
-            If Registry.ClassesRoot.OpenSubKey("TypeLib\" & clsid) IsNot Nothing Then Return True
+            If KeyExists("CLSID\" & clsid) Then Return True
+            If KeyExists("Interface\" & clsid) Then Return True
+            If KeyExists("TypeLib\" & clsid) Then Return True
 
             Return False
         Catch ex As AbortSignal
@@ -642,6 +645,12 @@ Public Class ComRegistryCleaner : Inherits TweakBase
         ' Reached only when a lookup threw a logged error. The GUID is then reported as not
         ' existing, so the caller queues it.
         Return False
+    End Function
+
+    Private Shared Function KeyExists(ByVal path As String) As Boolean
+        Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(path)
+            Return key IsNot Nothing
+        End Using
     End Function
 
 #End Region
