@@ -55,6 +55,8 @@ Public Class HelpKeyScanner
       Throw
     Catch y As Exception
       ErrorLogger.c(y)
+    Finally
+      If ae IsNot Nothing Then ae.Close()
     End Try
 
     Dim htmlNames() As String
