@@ -23,11 +23,9 @@ Public Class RegistryFileAssociationChecker
 
             ' OpenSubKey returns Nothing for a missing key, so a CLSID with no key under
             ' HKCR\CLSID counts as invalid. An exception while opening the key also yields False.
-            If Registry.ClassesRoot.OpenSubKey("CLSID\" & gsCLSID) Is Nothing Then
-                Return False
-            Else
-                Return True
-            End If
+            Using g_key As RegistryKey = Registry.ClassesRoot.OpenSubKey("CLSID\" & gsCLSID)
+                Return g_key IsNot Nothing
+            End Using
 
         Catch ex As AbortSignal
             ' AbortSignal is rethrown before the general Exception clause, because VB tries Catch
@@ -66,6 +64,7 @@ Public Class RegistryFileAssociationChecker
             For i = 0 To g_valueNames.Length - 1
 
                 sValueName = g_valueNames(i)
+                ad = ""
 
                 ' Each value has its own Try, so one unreadable value does not stop the rest of
                 ' the key.
@@ -112,6 +111,7 @@ Public Class RegistryFileAssociationChecker
             If g_reg Is Nothing Then Exit Sub
 
             g_sKeyNames = g_reg.GetSubKeyNames
+            g_reg.Close()
             Dim sKeyname As String
 
             'Now, loop through each key in the directory.
@@ -201,6 +201,7 @@ Public Class RegistryFileAssociationChecker
 
         Try
             Dim sValueData As String = ""
+            Dim bDefaultRead As Boolean = True
 
             'Step 1: Resolve default value.
             Try
@@ -209,12 +210,13 @@ Public Class RegistryFileAssociationChecker
 
                 If g_reg_type IsNot Nothing Then
                     ' GetValue("", "") reads the default value. A missing default and an empty
-                    ' default both give "", and so does a key that cannot be opened.
+                    ' default both give "". A read that fails leaves out the checks of the default.
                     sValueData = CStr(g_reg_type.GetValue("", ""))
                 End If
 
             Catch ex As Exception
                 ErrorLogger.c(ex)
+                bDefaultRead = False
             End Try
 
             'Step 2: check the key by its kind.
@@ -223,19 +225,19 @@ Public Class RegistryFileAssociationChecker
                 ' The path is lowercased and the match includes the backslash, so only a key named
                 ' exactly DefaultIcon matches, whatever its case. The suffix checks below are
                 ' independent of each other.
-                If sPath.ToLower.EndsWith("\defaulticon") Then
+                If bDefaultRead AndAlso sPath.ToLower.EndsWith("\defaulticon") Then
                     If sValueData = "" Then
                         QueueTweak("HKEY_CLASSES_ROOT", sPath, "", "", "Null DefaultIcon")
                     End If
                 End If
 
-                If sPath.ToLower.EndsWith("\command") Then
+                If bDefaultRead AndAlso sPath.ToLower.EndsWith("\command") Then
                     If sValueData = "" Then
                         QueueTweak("HKEY_CLASSES_ROOT", sPath, "", "", "Null Command")
                     End If
                 End If
 
-                If sPath.ToLower.EndsWith("\clsid") Then
+                If bDefaultRead AndAlso sPath.ToLower.EndsWith("\clsid") Then
                     If sValueData = "" Then
                         QueueTweak("HKEY_CLASSES_ROOT", sPath, "", "", "Null FileType CLSID")
                     ElseIf sValueData.StartsWith("{") AndAlso sValueData.EndsWith("}") Then
@@ -246,7 +248,7 @@ Public Class RegistryFileAssociationChecker
                     End If
                 End If
 
-                If sPath.ToLower.EndsWith("\curver") Then
+                If bDefaultRead AndAlso sPath.ToLower.EndsWith("\curver") Then
                     If sValueData = "" Then
                         QueueTweak("HKEY_CLASSES_ROOT", sPath, "", "", "Null CurVer")
                     ElseIf Registry.ClassesRoot.OpenSubKey(sValueData) Is Nothing Then
@@ -328,6 +330,7 @@ Public Class RegistryFileAssociationChecker
             For j = 0 To g_valueNames.Length - 1
 
                 sValueName = g_valueNames(j)
+                ad = ""
 
                 Try
                     If ae.GetValueKind(sValueName) = RegistryValueKind.String Then
@@ -569,7 +572,7 @@ Public Class RegistryFileAssociationChecker
         g()
 
         Try
-            Dim g_reg_subkey As RegistryKey
+            Dim g_reg_subkey As RegistryKey = Nothing
 
             ae = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts")
             If ae Is Nothing Then Exit Sub
@@ -632,6 +635,8 @@ Public Class RegistryFileAssociationChecker
                     ErrorLogger.c(ex)
                 End Try
 
+                If g_reg_subkey IsNot Nothing Then g_reg_subkey.Close()
+
                 'ProgIDs listed in OpenWithProgids must exist under ClassesRoot.
                 Try
                     g_reg_subkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithProgids")
@@ -670,6 +675,8 @@ Public Class RegistryFileAssociationChecker
                 Catch ex As Exception
                     ErrorLogger.c(ex)
                 End Try
+
+                If g_reg_subkey IsNot Nothing Then g_reg_subkey.Close()
 
                 ' An entry where neither list was scanned is queued as a whole. Both flags are
                 ' reset at the top of each iteration so one extension's result does not carry into
