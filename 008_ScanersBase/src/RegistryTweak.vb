@@ -56,7 +56,7 @@ Public Class RegistryTweak
 
     Public Sub ApplyTweak() Implements IDeletableItem.ApplyTweak
         Dim _r As String = Root(), _v As String = SubKey(), _n As String = ValueName()
-        RegistryHelper.DeleteValueAndKey(_rootKey, _subKey)
+        RegistryHelper.DeleteValueAndKey(_r, _v, _n)
         ' Waits 50 ms after each deletion.
         Thread.Sleep(50)
     End Sub
