@@ -94,7 +94,9 @@ Public Class TempCleaner
             If localAppDataFolder.Length > 1 Then
                 localAppDataFolder &= "\Temp"
             End If
-            a(localAppDataFolder, "Local Temp")
+            If Not String.Equals(localAppDataFolder.TrimEnd("\"c), ("" & Environment.GetEnvironmentVariable("TEMP")).TrimEnd("\"c), StringComparison.OrdinalIgnoreCase) Then
+                a(localAppDataFolder, "Local Temp")
+            End If
         End If
 
         If OptionStore.a("DumpFiles") Then c()
@@ -340,8 +342,8 @@ Public Class TempCleaner
     Private Function f(A_0 As String) As Boolean
         Dim P_Path As String
         Dim P_LastOperation As Boolean = False
-        ' An empty pattern list matches nothing.
-        If CleanOptions.e.Count = 0 Then Return False
+        ' A missing or empty pattern list matches nothing.
+        If CleanOptions.e Is Nothing OrElse CleanOptions.e.Count = 0 Then Return False
 
         Try
 
