@@ -69,7 +69,7 @@ Public MustInherit Class TweakBase
     ''' </summary>
     Protected Function HasNonDefaultValue(root As RegistryKey, subKey As String) As Boolean
         Dim ev As String
-        Dim _key As RegistryKey, names() As String, ind As Integer
+        Dim _key As RegistryKey = Nothing, names() As String, ind As Integer
         SyncLock GetType(TweakBase)
             Try
                 _key = root.OpenSubKey(subKey, False)
@@ -94,6 +94,8 @@ Public MustInherit Class TweakBase
                 Throw
             Catch ex As Exception
                 ErrorLogger.Log(ex)
+            Finally
+                If Not _key Is Nothing Then _key.Close()
             End Try
             Return False
         End SyncLock
