@@ -23,9 +23,9 @@ Public Class ClassRegistryChecker
         Try
             ' This one ID is always accepted without looking it up in the registry.
             If TypeLib = "{A96E3DAD-4BF3-47D5-AA31-33A2B66F9CC0}" Then Return True
-            If Not Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\" & TypeLib) Is Nothing Then Return True
-            If Not Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Interface\" & TypeLib) Is Nothing Then Return True
-            If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("TypeLib\" & TypeLib) Is Nothing Then Return False
+            If ClassesKeyExists("CLSID\" & TypeLib) Then Return True
+            If ClassesKeyExists("Interface\" & TypeLib) Then Return True
+            If Not ClassesKeyExists("TypeLib\" & TypeLib) Then Return False
             Return True
         Catch ex As AbortException
             ' AbortException is rethrown here and in every other handler so that a cancel stops
@@ -38,6 +38,13 @@ Public Class ClassRegistryChecker
         ' Reached only after a logged registry error, so an ID that could not be read is treated
         ' as unregistered.
         Return False
+    End Function
+
+    Private Shared Function ClassesKeyExists(ByVal Path As String) As Boolean
+        Dim K As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path)
+        If K Is Nothing Then Return False
+        K.Close()
+        Return True
     End Function
 
 
@@ -184,6 +191,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim RouteDll As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     ' An empty InprocServer32 path is not reported by this branch.
                     If RouteDll <> "" Then
@@ -218,6 +226,7 @@ Public Class ClassRegistryChecker
                     ' GetValue with a "" default gives "" when the key has no default value, so a
                     ' missing value and an empty value both count as Null.
                     Dim ProgID As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If ProgID = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", "Null ProgID", "key")
@@ -258,6 +267,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim ProgID As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If ProgID = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", "Null VersionIndependentProgID", "key")
@@ -296,6 +306,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim ClsID As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If ClsID = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2209, SG.Get(2209, "Null TypeLib")), "key")
@@ -320,6 +331,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim Icon As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If Icon = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2210, "Null DefaultIcon"), "key")
@@ -342,6 +354,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim RouteEXE As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If RouteEXE = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2212, "Null LocalServer32"), "key")
@@ -365,6 +378,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim Bitmap As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If Bitmap = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2213, "Null ToolboxBitmap32"), "key")
@@ -387,6 +401,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Dim ClsID As String = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If ClsID = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2215, "Null DropHandler"), "key")
@@ -410,6 +425,7 @@ Public Class ClassRegistryChecker
                     If ROOT Is Nothing Then GoTo SkipChecked
 
                     Tmp = ROOT.GetValue("", "")
+                    ROOT.Close()
 
                     If Tmp = "" Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2217, "Null InprocServer"), "key")
@@ -448,6 +464,7 @@ SkipChecked:
             If Not ROOT Is Nothing Then
 
                 Dim SubKeys() As String = ROOT.GetSubKeyNames()
+                ROOT.Close()
                 Dim i As Integer
                 While i < SubKeys.Length
                     Dim SubKey As String = SubKeys(i)
@@ -497,10 +514,14 @@ SkipChecked:
                             If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("TypeLib\" & ClsID, False) Is Nothing Then
                                 ApplyTweak("HKEY_CLASSES_ROOT", Route, "", ClsID, SG.Get(2219, "Invalid TypeLib"), "key")
                             End If
+                        Catch ex As AbortException
+                            Throw
                         Catch ex As Exception
                             ErrorLogger.PrintExc(ex)
                         End Try
                     End If
+                Catch ex As AbortException
+                    Throw
                 Catch ex As Exception
                     ErrorLogger.PrintExc(ex)
                 End Try
@@ -524,6 +545,8 @@ SkipChecked:
                             ApplyTweak("HKEY_CLASSES_ROOT", Route, "", ClsID, SG.Get(2221, "Invalid ProxyStubClsid32"), "key")
                         End If
                     End If
+                Catch ex As AbortException
+                    Throw
                 Catch ex As Exception
                     ErrorLogger.PrintExc(ex)
                 End Try
@@ -599,6 +622,8 @@ SkipChecked:
                             ApplyTweak("HKEY_CLASSES_ROOT", Route, "", FileName, SG.Get(2223, "Invalid Win32"), "key")
                         End If
                     End If
+                Catch ex As AbortException
+                    Throw
                 Catch ex As Exception
                     ErrorLogger.PrintExc(ex)
                 End Try
@@ -618,6 +643,8 @@ SkipChecked:
                     ElseIf CommandPathResolver.IsLaunchableTarget(HelpDir) Then
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", HelpDir, SG.Get(2225, "Invalid HELPDIR"), "key")
                     End If
+                Catch ex As AbortException
+                    Throw
                 Catch ex As Exception
                     ErrorLogger.PrintExc(ex)
                 End Try
