@@ -63,27 +63,28 @@ Public MustInherit Class ErrorReporterBase
     Protected Function HasRegistryValues(ByVal baseKey As Microsoft.Win32.RegistryKey, ByVal key As String) As Boolean
         SyncLock GetType(ErrorReporterBase)
             Try
-                Dim rkey As Microsoft.Win32.RegistryKey = baseKey.OpenSubKey(key, False)
-                If rkey Is Nothing Then
-                    Return False
-                End If
-                ' True only when the key exists and holds neither a default nor a named value.
-                ' Subkeys are not checked.
-                If rkey.ValueCount < 2 Then
-                    If rkey.GetValue("", Nothing) Is Nothing Then
-                        Dim names() As String = rkey.GetValueNames
-                        Dim i As Integer
-                        For i = 0 To names.Length - 1
-                            Dim name As String = names(i)
-                            If name = "" Then
-                                Continue For
-                            Else
-                                Return False
-                            End If
-                        Next
-                        Return True
+                Using rkey As Microsoft.Win32.RegistryKey = baseKey.OpenSubKey(key, False)
+                    If rkey Is Nothing Then
+                        Return False
                     End If
-                End If
+                    ' True only when the key exists and holds neither a default nor a named value.
+                    ' Subkeys are not checked.
+                    If rkey.ValueCount < 2 Then
+                        If rkey.GetValue("", Nothing) Is Nothing Then
+                            Dim names() As String = rkey.GetValueNames
+                            Dim i As Integer
+                            For i = 0 To names.Length - 1
+                                Dim name As String = names(i)
+                                If name = "" Then
+                                    Continue For
+                                Else
+                                    Return False
+                                End If
+                            Next
+                            Return True
+                        End If
+                    End If
+                End Using
             Catch ex As StopScanException
                 Throw
             Catch ex As Exception
