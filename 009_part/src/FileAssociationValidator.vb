@@ -29,6 +29,15 @@ Public Class FileAssociationValidator
 		End Try
 	End Function
 
+	Private Shared Function SubKeyExists(ByVal root As RegistryKey, ByVal path As String) As Boolean
+		Dim probe As RegistryKey = root.OpenSubKey(path)
+		If probe Is Nothing Then
+			Return False
+		End If
+		probe.Close()
+		Return True
+	End Function
+
 	Private Sub ProcessRegKeys3(ByVal keyPath As String)
 		Dim value As String
 		Dim names As String()
@@ -46,6 +55,7 @@ Public Class FileAssociationValidator
 
 				While i < names.Length
 					value = names(i)
+					ad = ""
 
 					Try
 						If ae.GetValueKind(value) = RegistryValueKind.String Then
@@ -86,6 +96,7 @@ Public Class FileAssociationValidator
 
 			If Not fileTypesKey Is Nothing Then
 				fileTypes = fileTypesKey.GetSubKeyNames()
+				fileTypesKey.Close()
 				i = 0
 
 				While i < fileTypes.Length
@@ -174,6 +185,7 @@ Public Class FileAssociationValidator
 				key = Registry.ClassesRoot.OpenSubKey(keyPath)
 				If Not key Is Nothing Then
 					defaultValue = CStr(key.GetValue("", ""))
+					key.Close()
 				End If
 			Catch ex As Exception
 				ErrorLogger.c(ex)
@@ -208,7 +220,7 @@ Public Class FileAssociationValidator
 				If keyPath.ToLower().EndsWith("\curver") Then
 					If defaultValue = "" Then
 						ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2233, "Null CurVer"))
-					ElseIf Registry.ClassesRoot.OpenSubKey(defaultValue) Is Nothing Then
+					ElseIf Not SubKeyExists(Registry.ClassesRoot, defaultValue) Then
 						ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", defaultValue, Localizator.SG.Get(2234, "Invalid CurVer"))
 					End If
 				End If
@@ -234,6 +246,7 @@ Public Class FileAssociationValidator
 
 					If Not subKeys Is Nothing Then
 						subKeyNames = subKeys.GetSubKeyNames()
+						subKeys.Close()
 						i = 0
 
 						While i < subKeyNames.Length
@@ -243,7 +256,7 @@ Public Class FileAssociationValidator
 							' default value holds the class ID, and a non-braced default passes
 							' unchecked.
 							If subKeyName.StartsWith("{") AndAlso subKeyName.EndsWith("}") Then
-								If Registry.ClassesRoot.OpenSubKey(String.Concat("CLSID\", subKeyName)) Is Nothing Then
+								If Not SubKeyExists(Registry.ClassesRoot, String.Concat("CLSID\", subKeyName)) Then
 									ApplyTweak("HKEY_CLASSES_ROOT", String.Concat(keyPath, "\", subKeyName), "", "", "Null ContextMenuHandlers")
 								End If
 							Else
@@ -251,11 +264,12 @@ Public Class FileAssociationValidator
 
 								If Not subKey Is Nothing Then
 									defaultValue = CStr(subKey.GetValue("", ""))
+									subKey.Close()
 
 									If defaultValue = "" Then
 										ApplyTweak("HKEY_CLASSES_ROOT", String.Concat(keyPath, "\", subKeyName), "", "", "Null ContextMenuHandlers")
 									ElseIf defaultValue.StartsWith("{") AndAlso defaultValue.EndsWith("}") Then
-										If Registry.ClassesRoot.OpenSubKey(String.Concat("CLSID\", defaultValue)) Is Nothing Then
+										If Not SubKeyExists(Registry.ClassesRoot, String.Concat("CLSID\", defaultValue)) Then
 											ApplyTweak("HKEY_CLASSES_ROOT", String.Concat(keyPath, "\", subKeyName), "", defaultValue, "Invalid ContextMenuHandlers")
 										End If
 									End If
@@ -282,6 +296,7 @@ Public Class FileAssociationValidator
 
 				While i2 < names.Length
 					value = names(i2)
+					ad = ""
 
 					Try
 						If ae.GetValueKind(value) = RegistryValueKind.String Then
@@ -532,7 +547,7 @@ Public Class FileAssociationValidator
 
 											If defaultvalue = "" Then
 												ApplyTweak("HKEY_CURRENT_USER", String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithList"), value, "", "Invalid File Extension")
-											ElseIf Registry.ClassesRoot.OpenSubKey("Applications\" & defaultvalue) Is Nothing Then
+											ElseIf Not SubKeyExists(Registry.ClassesRoot, "Applications\" & defaultvalue) Then
 												ApplyTweak("HKEY_CURRENT_USER", String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithList"), value, defaultvalue, "Invalid File Extension")
 											End If
 										End If
@@ -545,6 +560,7 @@ Public Class FileAssociationValidator
 									i2 += 1
 								End While
 							End If
+							openWithList.Close()
 						End If
 					Catch ex As AbortException
 						Throw
@@ -569,7 +585,7 @@ Public Class FileAssociationValidator
 									Try
 										' In OpenWithProgids the value names themselves are the
 										' ProgIDs; their data is not read.
-										If Registry.ClassesRoot.OpenSubKey(value_progId) Is Nothing Then
+										If Not SubKeyExists(Registry.ClassesRoot, value_progId) Then
 											ApplyTweak("HKEY_CURRENT_USER", String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithProgids"), value_progId, "", "Invalid File Extension")
 										End If
 									Catch ex As AbortException
@@ -581,6 +597,7 @@ Public Class FileAssociationValidator
 									i3 += 1
 								End While
 							End If
+							openWithProgids.Close()
 						End If
 					Catch ex As AbortException
 						Throw
