@@ -71,6 +71,11 @@ Public Class HelpRegistryScanner : Inherits RegistryTweakBase
         Catch Exception As Exception
             ErrorLogger.c(Exception)
 
+        Finally
+            If ae IsNot Nothing Then
+                ae.Close()
+                ae = Nothing
+            End If
         End Try
 
         ' A separate Try means a failure in the Help pass still lets the Html Help pass run.
