@@ -38,27 +38,28 @@ Public Class RegistrySoftwareScanner : Inherits RegistryTweakBase
 				' Exact, case-sensitive match, so only the top-level Wow6432Node branch is left
 				' unwalked.
 				If KeyPath <> "SOFTWARE\Wow6432Node" Then
-					Dim SoftSubKey As RegistryKey = Key.OpenSubKey(KeyPath)
-					If Not SoftSubKey Is Nothing Then
-						Dim SoftSubKeys As String() = SoftSubKey.GetSubKeyNames
-						For Index As Integer = 0 To SoftSubKeys.Length - 1
-							Dim SoftSubKeyName As String = SoftSubKeys(Index)
-							' Per-subkey handler, so one failing subkey is logged and its siblings
-							' are still scanned.
-							Try
-								CheckStop()
-								ReportWork("Software: " & KeyPath & "\" & SoftSubKeyName)
-								' Each child is checked before its own subkeys, giving a
-								' depth-first walk.
-								ParseKey(Key, (KeyPath & "\" & SoftSubKeyName))
-								ParseSubKeys(Key, (KeyPath & "\" & SoftSubKeyName))
-							Catch ex As AbortException
-								Throw
-							Catch ex As Exception
-								ErrorLogger.AppendError(ex)
-							End Try
-						Next
-					End If
+					Using SoftSubKey As RegistryKey = Key.OpenSubKey(KeyPath)
+						If Not SoftSubKey Is Nothing Then
+							Dim SoftSubKeys As String() = SoftSubKey.GetSubKeyNames
+							For Index As Integer = 0 To SoftSubKeys.Length - 1
+								Dim SoftSubKeyName As String = SoftSubKeys(Index)
+								' Per-subkey handler, so one failing subkey is logged and its siblings
+								' are still scanned.
+								Try
+									CheckStop()
+									ReportWork("Software: " & KeyPath & "\" & SoftSubKeyName)
+									' Each child is checked before its own subkeys, giving a
+									' depth-first walk.
+									ParseKey(Key, (KeyPath & "\" & SoftSubKeyName))
+									ParseSubKeys(Key, (KeyPath & "\" & SoftSubKeyName))
+								Catch ex As AbortException
+									Throw
+								Catch ex As Exception
+									ErrorLogger.AppendError(ex)
+								End Try
+							Next
+						End If
+					End Using
 				End If
 			Catch ex As AbortException
 				Throw
@@ -95,7 +96,7 @@ Public Class RegistrySoftwareScanner : Inherits RegistryTweakBase
 						' Lowercased so the skipped names match in any case; these branches are
 						' never marked.
 						Select Case _SoftKeyName.ToLower
-							Case "microsoft", "policies", "windows 3.1 migration status", "classes"
+							Case "microsoft", "policies", "windows 3.1 migration status", "classes", "wow6432node"
 								Continue For
 							Case Else
 								ParseKey(Registry.LocalMachine, "SOFTWARE\" & _SoftKeyName)
@@ -113,6 +114,8 @@ Public Class RegistrySoftwareScanner : Inherits RegistryTweakBase
 				Throw
 			Catch ex As Exception
 				ErrorLogger.AppendError(ex)
+			Finally
+				If Not (Me._SoftwareKey Is Nothing) Then Me._SoftwareKey.Close()
 			End Try
 			' Separate handler, so a failure in the machine hive still lets the user hive be
 			' scanned.
@@ -141,6 +144,8 @@ Public Class RegistrySoftwareScanner : Inherits RegistryTweakBase
 				Throw
 			Catch ex As Exception
 				ErrorLogger.AppendError(ex)
+			Finally
+				If Not (Me._SoftwareKey Is Nothing) Then Me._SoftwareKey.Close()
 			End Try
 		End Sub
 
