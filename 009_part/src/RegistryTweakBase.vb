@@ -70,24 +70,25 @@ Public MustInherit Class RegistryTweakBase
     Protected Function IsValueSet(ByVal root As RegistryKey, ByVal path As String) As Boolean
         SyncLock GetType(RegistryTweakBase)
             Try
-                Dim key As RegistryKey = root.OpenSubKey(path, False)
+                Using key As RegistryKey = root.OpenSubKey(path, False)
 
-                If key IsNot Nothing Then
-                    ' Subkeys are not checked here. A default value that is an empty string makes
-                    ' the result False.
-                    If key.ValueCount < 2 Then
-                        If key.GetValue("", Nothing) Is Nothing Then
-                            Dim names As String() = key.GetValueNames()
-                            For index As Integer = 0 To names.Length - 1
-                                Dim name As String = names(index)
-                                If name = "" Then Continue For
-                                Return False
-                            Next
+                    If key IsNot Nothing Then
+                        ' Subkeys are not checked here. A default value that is an empty string
+                        ' makes the result False.
+                        If key.ValueCount < 2 Then
+                            If key.GetValue("", Nothing) Is Nothing Then
+                                Dim names As String() = key.GetValueNames()
+                                For index As Integer = 0 To names.Length - 1
+                                    Dim name As String = names(index)
+                                    If name = "" Then Continue For
+                                    Return False
+                                Next
 
-                            Return True
+                                Return True
+                            End If
                         End If
                     End If
-                End If
+                End Using
             Catch ex As AbortException
                 Throw
             Catch ex As Exception
