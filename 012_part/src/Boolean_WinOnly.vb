@@ -318,7 +318,7 @@ Class IdeAutoDetectTweak
             End If
         End Get
         Set(ByVal value As Boolean)
-            ' The empty Catch swallows any failure, including a missing key. A failure on 0001
+            ' Any failure, including a missing key, is passed on to the caller. A failure on 0001
             ' also leaves 0002 untouched, so the two keys can end up out of step.
             Try
                 If value Then
@@ -332,6 +332,7 @@ Class IdeAutoDetectTweak
                         CurrentKey.SetValue("UserSlaveDeviceType", 3)
                     End If
 
+                    CurrentKey.Close()
                     CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4D36E96A-E325-11CE-BFC1-08002BE10318}\0002", True)
                     If CurrentKey.GetValue("MasterDeviceType") = 0 Then
                         CurrentKey.SetValue("UserMasterDeviceType", 3)
@@ -344,11 +345,13 @@ Class IdeAutoDetectTweak
                     ' off twice does no harm.
                     CurrentKey.DeleteValue("UserMasterDeviceType", False)
                     CurrentKey.DeleteValue("UserSlaveDeviceType", False)
+                    CurrentKey.Close()
                     CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4D36E96A-E325-11CE-BFC1-08002BE10318}\0002", True)
                     CurrentKey.DeleteValue("UserMasterDeviceType", False)
                     CurrentKey.DeleteValue("UserSlaveDeviceType", False)
                 End If
-            Catch
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
         End Set
     End Property
@@ -375,6 +378,8 @@ Class IdeAutoDetectTweak
                 Return False
             End If
         Catch
+        Finally
+            If CurrentKey IsNot Nothing Then CurrentKey.Close()
         End Try
     End Function
 
@@ -394,6 +399,8 @@ Class IdeAutoDetectTweak
                 Return False
             End If
         Catch
+        Finally
+            If CurrentKey IsNot Nothing Then CurrentKey.Close()
         End Try
     End Function
 #End Region
