@@ -11,6 +11,7 @@ Public Class DefragRunner
     Private currentPath As String
     Private isRunning As Boolean
     Private queuedTasks As DefragTask()
+    Private queueId As Integer
 
     ''' <summary>
     ''' Occurs when the queue of jobs has been processed or stopped.
@@ -24,7 +25,7 @@ Public Class DefragRunner
         ' A call while running is ignored unless the running queue's first job is Level0. In that
         ' case the queue is stopped, waiting for it, and the call repeats with the new jobs.
         If isRunning Then
-            If queuedTasks Is Nothing OrElse queuedTasks(0).Mode <> SliderLevel.Level0 Then Return
+            If queuedTasks Is Nothing OrElse queuedTasks.Length = 0 OrElse queuedTasks(0).Mode <> SliderLevel.Level0 Then Return
             ' StopQueue clears isRunning, so the repeated call below takes the start branch.
             StopQueue(True)
             StartTasks(tasks)
@@ -33,8 +34,9 @@ Public Class DefragRunner
             currentPath = Nothing
             currentData = Nothing
             queuedTasks = tasks
-            ThreadPool.QueueUserWorkItem(AddressOf RunTasks)
             isRunning = True
+            queueId += 1
+            ThreadPool.QueueUserWorkItem(AddressOf RunTasks, queueId)
         End If
     End Sub
 
@@ -47,11 +49,13 @@ Public Class DefragRunner
             RaiseEvent TaskFinished(Me, New DefragTaskEventArgs(task))
             ' The stop flag is checked only after a job returns, so TaskFinished is still raised
             ' for the job that was stopped.
-            If Not isRunning Then Exit For
+            If Not isRunning OrElse CInt(state) <> queueId Then Exit For
         Next
-        isRunning = False
-        currentPath = Nothing
-        currentData = Nothing
+        If CInt(state) = queueId Then
+            isRunning = False
+            currentPath = Nothing
+            currentData = Nothing
+        End If
         ' QueueFinished and the task events are raised on the thread-pool thread, so Windows Forms
         ' handlers must marshal to the UI thread.
         RaiseEvent QueueFinished(Me, EventArgs.Empty)
