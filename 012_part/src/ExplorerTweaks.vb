@@ -98,14 +98,14 @@ Public Class RemoveShortcutArrowsTweak
                 0, True)
         End Get
         Set(ByVal Value As Boolean)
-            ' The source is "empty.ico" in the current working directory. The copy succeeds only
-            ' when the process runs where that file is.
+            ' The source is "empty.ico" in the application's base directory, whatever the current
+            ' working directory is.
             Dim IconFile As String = Environment.SystemDirectory + "\empty.ico"
             If Value Then
                 ' File.Copy without overwrite throws on an existing target, so an existing
                 ' empty.ico in the system directory is kept as it is.
                 If Not IO.File.Exists(IconFile) Then
-                    IO.File.Copy("empty.ico", IconFile)
+                    IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "empty.ico"), IconFile)
                 End If
                 ' This is written only after the copy, so a failed copy leaves the value
                 ' unchanged. The data is a bare file name with icon index 0.
