@@ -150,6 +150,8 @@ Public Class RegistryBase
                 CurrentKey = RootKey.OpenSubKey(keyPath)
                 result = CInt(CurrentKey.GetValue(name, -1))
             Catch ex As Exception
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
             Return result
         End Function
@@ -159,6 +161,8 @@ Public Class RegistryBase
                 CurrentKey = RootKey.CreateSubKey(keyPath)
                 CurrentKey.SetValue(name, value, RegistryValueKind.DWord)
             Catch ex As Exception
+            Finally
+                If CurrentKey IsNot Nothing Then CurrentKey.Close()
             End Try
         End Sub
     End Class
