@@ -11,8 +11,9 @@ Class RegistryHelper
     ''' keys.
     ''' </summary>
     Private Shared Sub Copy(ByVal from As RegistryKey, ByVal name As String, ByVal newkeyname As String)
-        Dim newkey As RegistryKey = from.CreateSubKey(newkeyname)
-        RestoreRegistryBackup(from.OpenSubKey(name), newkey)
+        Using newkey As RegistryKey = from.CreateSubKey(newkeyname), source As RegistryKey = from.OpenSubKey(name)
+            RestoreRegistryBackup(source, newkey)
+        End Using
     End Sub
 
     ' Deletes registry value
@@ -20,12 +21,13 @@ Class RegistryHelper
         ' A missing key and a missing value both return True. OpenSubKey returning Nothing skips
         ' the delete, and the ArgumentException for an absent value is swallowed.
         Try
-            Dim dw As RegistryKey = key.OpenSubKey(path, True)
-            If dw IsNot Nothing Then
-                dw.DeleteValue(name)
-            Else
-                Return True
-            End If
+            Using dw As RegistryKey = key.OpenSubKey(path, True)
+                If dw IsNot Nothing Then
+                    dw.DeleteValue(name)
+                Else
+                    Return True
+                End If
+            End Using
         Catch argEx As ArgumentException
         Catch ex As Exception
             ErrorLogger.LogError(ex)
@@ -62,8 +64,9 @@ Class RegistryHelper
                 .UseShellExecute = False,
                 .CreateNoWindow = True
             }
-            Dim proc As Process = New Process() With {.StartInfo = startInfo}
-            proc.Start()
+            Using proc As Process = New Process() With {.StartInfo = startInfo}
+                proc.Start()
+            End Using
         Catch ex As Exception
             ErrorLogger.LogError(ex)
         End Try
@@ -89,11 +92,12 @@ Class RegistryHelper
         Try
             ' The key is opened read-only. A missing key returns defaultval, and GetValue does the
             ' same for a missing value.
-            Dim reg As RegistryKey = key.OpenSubKey(path, False)
-            If reg Is Nothing Then
-                Return defaultval
-            End If
-            Return reg.GetValue(name, defaultval)
+            Using reg As RegistryKey = key.OpenSubKey(path, False)
+                If reg Is Nothing Then
+                    Return defaultval
+                End If
+                Return reg.GetValue(name, defaultval)
+            End Using
         Catch ex As Exception
             ErrorLogger.LogError(ex)
             Throw
@@ -113,7 +117,9 @@ Class RegistryHelper
 
             ' Recurses into every subkey, so the whole tree under from is reproduced under to.
             For Each s As String In from.GetSubKeyNames()
-                RestoreRegistryBackup(from.OpenSubKey(s), [to].CreateSubKey(s))
+                Using fromSub As RegistryKey = from.OpenSubKey(s), toSub As RegistryKey = [to].CreateSubKey(s)
+                    RestoreRegistryBackup(fromSub, toSub)
+                End Using
             Next
         Catch nullArgEx As ArgumentNullException
         Catch nullRefEx As NullReferenceException
@@ -125,19 +131,20 @@ Class RegistryHelper
     Public Shared Function WriteValue(ByVal key As RegistryKey, ByVal path As String, ByVal name As String, ByVal val As [Object], ByVal kind As RegistryValueKind) As Boolean
         Try
             ' Opened writable because SetValue needs a writable handle.
-            Dim reg As RegistryKey = key.OpenSubKey(path, True)
+            Using reg As RegistryKey = key.OpenSubKey(path, True)
 
-            ' Если такой вообще нет, то надо его создать.
-            If reg Is Nothing Then
-                key.CreateSubKey(path)
-                WriteValue(key, path, name, val, kind)
-                ' Returns False when the key had to be created first, and True when it already
-                ' existed.
-                Return False
-            End If
+                ' Если такой вообще нет, то надо его создать.
+                If reg Is Nothing Then
+                    key.CreateSubKey(path).Close()
+                    WriteValue(key, path, name, val, kind)
+                    ' Returns False when the key had to be created first, and True when it already
+                    ' existed.
+                    Return False
+                End If
 
-            reg.SetValue(name, val, kind)
-            Return True
+                reg.SetValue(name, val, kind)
+                Return True
+            End Using
         Catch e As Exception
             ErrorLogger.LogError(e)
             Throw
