@@ -31,23 +31,25 @@ Public Class RegistryRestoreLauncher : Implements Interfaces.IProgramsLauncher
     Public Sub Launch() Implements Interfaces.IProgramsLauncher.Launch
         Dim fileName As String = Nothing
         Try
-            Dim dialog As New OpenFileDialog()
-            dialog.CheckFileExists = True
-            dialog.Filter = String.Format(SG.Get(2247, "Registry Backup File *.{0}|*.{0}"), backupExtension)
-            dialog.InitialDirectory = backupFolder
-            ' Cancelling the dialog returns without error and without touching the registry.
-            If dialog.ShowDialog() = DialogResult.OK Then
-                fileName = dialog.FileName
-                ' Checked again although CheckFileExists is set, because the file may be removed
-                ' between selection and import.
-                If File.Exists(fileName) Then
-                    ' regedit /s imports without a confirmation prompt. The quotes keep paths with
-                    ' spaces intact, and the final True makes Launch wait until regedit exits.
-                    Shell("regedit.exe /s """ & fileName & """", AppWinStyle.NormalFocus, True)
-                Else
-                    Throw New Exception(String.Format(SG.Get(2248, "Backup file {0} does't exist"), fileName))
+            Using dialog As New OpenFileDialog()
+                dialog.CheckFileExists = True
+                dialog.Filter = String.Format(SG.Get(2247, "Registry Backup File *.{0}|*.{0}"), backupExtension)
+                dialog.InitialDirectory = backupFolder
+                ' Cancelling the dialog returns without error and without touching the registry.
+                If dialog.ShowDialog() = DialogResult.OK Then
+                    fileName = dialog.FileName
+                    ' Checked again although CheckFileExists is set, because the file may be removed
+                    ' between selection and import.
+                    If File.Exists(fileName) Then
+                        ' regedit /s imports without a confirmation prompt. The quotes keep paths
+                        ' with spaces intact, and the final True makes Launch wait until regedit
+                        ' exits.
+                        Shell("regedit.exe /s """ & fileName & """", AppWinStyle.NormalFocus, True)
+                    Else
+                        Throw New Exception(String.Format(SG.Get(2248, "Backup file {0} does't exist"), fileName))
+                    End If
                 End If
-            End If
+            End Using
         Catch ex As Exception
             ' Every failure, including the missing-file case above, is rethrown with a localized
             ' prefix. Only the message survives, not the inner exception.
