@@ -9,6 +9,8 @@ Public Module ShellIcons
          ByVal lpszExeFileName As String, _
          ByVal nIconIndex As Integer) As IntPtr
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     <DllImport("shell32.dll", EntryPoint:="#62", ExactSpelling:=True, CharSet:=CharSet.Unicode, SetLastError:=True)> _
     Public Function ResolveIconLocation(ByVal Owner As IntPtr, _
                                         ByVal IconPath As StringBuilder, _
@@ -37,7 +39,11 @@ Public Module ShellIcons
             ElseIf hIcon.ToInt32 = 1 Then
                 Return Nothing
             Else
-                Return Icon.FromHandle(hIcon)
+                Dim tmpIcon As Icon = Icon.FromHandle(hIcon)
+                Dim ownIcon As Icon = CType(tmpIcon.Clone(), Icon)
+                tmpIcon.Dispose()
+                DestroyIcon(hIcon)
+                Return ownIcon
             End If
         Catch ex As TypeLoadException
             ' Where shell32 is not here, a blank placeholder stands for the icon.
@@ -103,9 +109,10 @@ Public Module ShellIcons
         If Asd Then
             sParam(0) = sParam(0).Split(CChar(""""))(1)
         End If
-        ' Any path without ":\", including a relative name, gets the system directory put in
-        ' front.
-        If InStr(sParam(0), ":\") = 0 Then
+        ' Environment variables are expanded first. Any path without ":\" that is not a network
+        ' path, including a relative name, gets the system directory put in front.
+        sParam(0) = Environment.ExpandEnvironmentVariables(sParam(0))
+        If InStr(sParam(0), ":\") = 0 AndAlso Not sParam(0).StartsWith("\\") Then
             sParam(0) = Environment.SystemDirectory & "\" & sParam(0)
         End If
         Return sParam
@@ -113,13 +120,14 @@ Public Module ShellIcons
 
     Private DisposedIcons As New List(Of Icon)
 
+    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)> _
     Private Structure ShellFileInfo
         Public IconHandle As IntPtr
         Public IconIndex As Integer
         Public Attributes As Integer
-        <MarshalAs(UnmanagedType.LPStr)> _
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> _
         Public DisplayName As String
-        <MarshalAs(UnmanagedType.LPStr)> _
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> _
         Public TypeName As String
 
         ''' <summary>
