@@ -250,6 +250,7 @@ Public Class AppPathScanner
 
                 If subKey IsNot Nothing Then
                     subKeyNames = subKey.GetSubKeyNames()
+                    subKey.Close()
                     i = 0
 
                     Do While i < subKeyNames.Length
@@ -303,6 +304,7 @@ Public Class AppPathScanner
 
                 If subKey IsNot Nothing Then
                     subKeyNames = subKey.GetSubKeyNames()
+                    subKey.Close()
                     i = 0
 
                     Do While i < subKeyNames.Length
@@ -341,6 +343,7 @@ Public Class AppPathScanner
             k(String.Concat("Path: ", path))
             ' ae is shared state and is replaced on every call. ScanSubKeys enumerates through its
             ' own local key, so this reassignment does not disturb its loop.
+            If ae IsNot Nothing Then ae.Close()
             ae = key.OpenSubKey(path, False)
 
             If ae IsNot Nothing Then
@@ -399,12 +402,12 @@ Public Class AppPathScanner
         Dim i As Integer = 0
 
         Try
-            ' The key is opened writable. If that open throws, the error is logged and this
-            ' subtree is left unscanned.
-            Dim subKey As RegistryKey = key.OpenSubKey(path, True)
+            ' The key is opened read-only, as only its subkey names are read.
+            Dim subKey As RegistryKey = key.OpenSubKey(path, False)
 
             If subKey IsNot Nothing Then
                 subKeyNames = subKey.GetSubKeyNames()
+                subKey.Close()
                 i = 0
 
                 Do While i < subKeyNames.Length
