@@ -178,6 +178,7 @@ Public Class FileAssociationValidator
 		Try
 			Dim defaultValue As String
 			Dim key As RegistryKey
+			Dim defaultRead As Boolean = True
 
 			defaultValue = ""
 
@@ -189,25 +190,26 @@ Public Class FileAssociationValidator
 				End If
 			Catch ex As Exception
 				ErrorLogger.c(ex)
+				defaultRead = False
 			End Try
 
 			Try
 				' Matching on the lowercased tail with its leading backslash means only a final
 				' segment named exactly "DefaultIcon" counts. A key such as "mycommand" does not
 				' match "\command", and "\print" does not match a path ending in "\printto".
-				If keyPath.ToLower().EndsWith("\defaulticon") Then
+				If defaultRead AndAlso keyPath.ToLower().EndsWith("\defaulticon") Then
 					If defaultValue = "" Then
 						ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2210, "Null DefaultIcon"))
 					End If
 				End If
 
-				If keyPath.ToLower().EndsWith("\command") Then
+				If defaultRead AndAlso keyPath.ToLower().EndsWith("\command") Then
 					If defaultValue = "" Then
 						ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2230, "Null Command"))
 					End If
 				End If
 
-				If keyPath.ToLower().EndsWith("\clsid") Then
+				If defaultRead AndAlso keyPath.ToLower().EndsWith("\clsid") Then
 					If defaultValue = "" Then
 						ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2231, "Null FileType CLSID"))
 					ElseIf defaultValue.StartsWith("{") AndAlso defaultValue.EndsWith("}") Then
@@ -217,7 +219,7 @@ Public Class FileAssociationValidator
 					End If
 				End If
 
-				If keyPath.ToLower().EndsWith("\curver") Then
+				If defaultRead AndAlso keyPath.ToLower().EndsWith("\curver") Then
 					If defaultValue = "" Then
 						ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2233, "Null CurVer"))
 					ElseIf Not SubKeyExists(Registry.ClassesRoot, defaultValue) Then
