@@ -129,7 +129,10 @@ Public Class TempCleaner
                 LocalTemp &= "\Temp"
             End If
 
-            Me.ScanFolder(LocalTemp, SG.Get(2199, "Local Temp"))
+            ' The folder TEMP names has been scanned above, so it is not listed twice.
+            If Not String.Equals(LocalTemp.TrimEnd("\"c), ("" & System.Environment.GetEnvironmentVariable("TEMP")).TrimEnd("\"c), StringComparison.OrdinalIgnoreCase) Then
+                Me.ScanFolder(LocalTemp, SG.Get(2199, "Local Temp"))
+            End If
         End If
 
         '
