@@ -511,7 +511,7 @@ SkipChecked:
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2209, SG.Get(2209, "Null TypeLib")), "key")
                     ElseIf ClsID.StartsWith("{") AndAlso ClsID.EndsWith("}") Then
                         Try
-                            If Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("TypeLib\" & ClsID, False) Is Nothing Then
+                            If Not ClassesKeyExists("TypeLib\" & ClsID) Then
                                 ApplyTweak("HKEY_CLASSES_ROOT", Route, "", ClsID, SG.Get(2219, "Invalid TypeLib"), "key")
                             End If
                         Catch ex As AbortException

@@ -14,7 +14,7 @@ Public Class FileAssociationValidator
 	''' </summary>
 	Private Shared Function IsClassExist(ByVal classId As String) As Boolean
 		Try
-			If Registry.ClassesRoot.OpenSubKey("CLSID\" & classId) Is Nothing Then
+			If Not SubKeyExists(Registry.ClassesRoot, "CLSID\" & classId) Then
 				Return False
 			Else
 				Return True
@@ -400,7 +400,7 @@ Public Class FileAssociationValidator
 
 							If Not ae Is Nothing Then
 								If ae.GetValue("", "") <> "" Then
-									If Registry.ClassesRoot.OpenSubKey(CStr(ae.GetValue("", ""))) Is Nothing Then
+									If Not SubKeyExists(Registry.ClassesRoot, CStr(ae.GetValue("", ""))) Then
 										ApplyTweak("HKEY_CLASSES_ROOT", ac, "", CStr(ae.GetValue("", "")), "Invalid File Extension")
 									End If
 								Else
