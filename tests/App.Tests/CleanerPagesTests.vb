@@ -32,6 +32,22 @@ Public Class CleanerPagesTests
     End Sub
 
     <Fact>
+    Public Sub EmptySoftwareKeysAreFoundAndThe32BitBranchIsLeftAlone()
+        Using software As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE")
+            software.CreateSubKey("EmptyVendor").Close()
+            software.CreateSubKey("Wow6432Node\EmptyVendor").Close()
+        End Using
+        Using window As Form = Show(New RegistryCleanupPage())
+            Dim page As RegistryCleanupPage = DirectCast(window.Tag, RegistryCleanupPage)
+            TickOnly(page, "Empty software keys")
+            Dim list As ListView = Scan(page)
+            ' Mono's registry keeps key names in lower case.
+            Assert.Equal({"emptyvendor"}, Names(list, "vendor"))
+            Assert.Empty(Names(list, "wow6432node"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DiskCleanerListsOldTempFilesWithSizesAndDeletesTheTickedOnes()
         Dim temp As String = NewFolder()
         File.WriteAllBytes(Path.Combine(temp, "old.tmp"), New Byte(2047) {})
@@ -50,6 +66,26 @@ Public Class CleanerPagesTests
             Row(list, "kept.tmp").Checked = False
             page.ApplyButton.PerformClick()
             Assert.Equal({"kept.tmp", "young.tmp"}, Directory.GetFiles(temp).Select(Function(name) Path.GetFileName(name)).OrderBy(Function(name) name).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheTempFolderIsListedOnceWhenTempNamesLocalAppDataTemp()
+        Dim localAppData As String = NewFolder()
+        Directory.CreateDirectory(Path.Combine(localAppData, "Temp"))
+        File.WriteAllText(Path.Combine(localAppData, "Temp", "a.tmp"), "temp")
+        MakeOld(Path.Combine(localAppData, "Temp", "a.tmp"))
+        ' As on Windows, TEMP names the Temp folder under Local AppData, written the same way.
+        Environment.SetEnvironmentVariable("TEMP", localAppData & "\Temp")
+        Using folders As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
+            folders.SetValue("Local AppData", localAppData)
+            Using window As Form = Show(New CacheCleanupForm())
+                Dim page As CacheCleanupForm = DirectCast(window.Tag, CacheCleanupForm)
+                TickOnly(page, "Temporary files")
+                Scan(page)
+                Assert.StartsWith("Delete (1 Files", page.ApplyButton.Text)
+            End Using
+            folders.DeleteValue("Local AppData")
         End Using
     End Sub
 
