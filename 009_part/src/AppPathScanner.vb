@@ -224,7 +224,7 @@ Public Class AppPathScanner
     ''' </summary>
     Private Sub CheckAppKey(ByVal key As RegistryKey, ByVal path As String)
         Try
-            If KeyHasValues(key, path) Then
+            If IsRegistryKeyEmpty(key, path) Then
                 ApplyTweak("HKEY_LOCAL_MACHINE", path, "", "", Localizator.SG.Get(2226, "Invalid AppPath"), "key")
             End If
         Catch ex As AbortException
@@ -279,12 +279,12 @@ Public Class AppPathScanner
     End Sub
 
     ''' <summary>
-    ''' bx is combined with And, so across one App Paths subtree it stays True only if IsValueSet is
-    ''' True for every key visited.
+    ''' bx is combined with And, so across one App Paths subtree it stays True only if HasNoValues
+    ''' is True for every key visited.
     ''' </summary>
     Private Sub UpdateValueSet(ByVal key As RegistryKey, ByVal path As String)
         Try
-            bx = bx And IsValueSet(key, path)
+            bx = bx And HasNoValues(key, path)
         Catch ex As AbortException
             Throw
         Catch ex As Exception

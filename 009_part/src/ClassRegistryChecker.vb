@@ -182,7 +182,7 @@ Public Class ClassRegistryChecker
             'InprocServer32
             '(Default) - REG_SZ - Path (filename extension .dll)
             If Route.ToLower.EndsWith("\inprocserver32") Then
-                If KeyHasValues(Microsoft.Win32.Registry.ClassesRoot, Route) Then
+                If IsRegistryKeyEmpty(Microsoft.Win32.Registry.ClassesRoot, Route) Then
                     ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", "Null InprocServer32", "key")
                 End If
 

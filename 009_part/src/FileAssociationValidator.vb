@@ -117,11 +117,11 @@ Public Class FileAssociationValidator
 	End Sub
 
 	''' <summary>
-	''' Stores the IsValueSet result for one subkey in bb. ProcessCurrentUserRegKeys2 reads it to
+	''' Stores the HasNoValues result for one subkey in bb. ProcessCurrentUserRegKeys2 reads it to
 	''' decide whether to continue.
 	''' </summary>
 	Private Sub curuser_filetypes(ByVal keyPath As String)
-		bb = IsValueSet(Registry.CurrentUser, keyPath)
+		bb = HasNoValues(Registry.CurrentUser, keyPath)
 	End Sub
 
 	Private Sub ProcessCurrentUserRegKeys2(ByVal keyPath As String)
@@ -227,19 +227,19 @@ Public Class FileAssociationValidator
 					End If
 				End If
 
-				If keyPath.ToLower().EndsWith("\shellnew") AndAlso KeyHasValues(Registry.ClassesRoot, keyPath) Then
+				If keyPath.ToLower().EndsWith("\shellnew") AndAlso IsRegistryKeyEmpty(Registry.ClassesRoot, keyPath) Then
 					ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2235, "Null ShellNew"))
 				End If
 
-				If keyPath.ToLower().EndsWith("\open") AndAlso KeyHasValues(Registry.ClassesRoot, keyPath) Then
+				If keyPath.ToLower().EndsWith("\open") AndAlso IsRegistryKeyEmpty(Registry.ClassesRoot, keyPath) Then
 					ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2236, "Null Open"))
 				End If
 
-				If keyPath.ToLower().EndsWith("\print") AndAlso KeyHasValues(Registry.ClassesRoot, keyPath) Then
+				If keyPath.ToLower().EndsWith("\print") AndAlso IsRegistryKeyEmpty(Registry.ClassesRoot, keyPath) Then
 					ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2237, "Null Print"))
 				End If
 
-				If keyPath.ToLower().EndsWith("\printto") AndAlso KeyHasValues(Registry.ClassesRoot, keyPath) Then
+				If keyPath.ToLower().EndsWith("\printto") AndAlso IsRegistryKeyEmpty(Registry.ClassesRoot, keyPath) Then
 					ApplyTweak("HKEY_CLASSES_ROOT", keyPath, "", "", Localizator.SG.Get(2238, "Null PrintTo"))
 				End If
 
@@ -393,7 +393,7 @@ Public Class FileAssociationValidator
 						k(String.Concat("File Type: ClassesRoot\", ac))
 						g()
 
-						If KeyHasValues(Registry.ClassesRoot, ac) Then
+						If IsRegistryKeyEmpty(Registry.ClassesRoot, ac) Then
 							ApplyTweak("HKEY_CLASSES_ROOT", ac, "", "", "Null FileType")
 						ElseIf ac.StartsWith(".") Then
 							ae = Registry.ClassesRoot.OpenSubKey(ac)
@@ -458,9 +458,9 @@ Public Class FileAssociationValidator
 						k(String.Concat("File Type: HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac))
 						g()
 
-						If KeyHasValues(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac)) Then
+						If IsRegistryKeyEmpty(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac)) Then
 							ApplyTweak("HKEY_CURRENT_USER", String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac), "", "", "Invalid FileExt")
-						ElseIf IsValueSet(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac)) Then
+						ElseIf HasNoValues(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac)) Then
 							ProcessCurrentUserRegKeys2(String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac))
 
 							If bb Then
@@ -533,7 +533,7 @@ Public Class FileAssociationValidator
 						openWithList = Registry.CurrentUser.OpenSubKey(String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithList"))
 
 						If Not openWithList Is Nothing Then
-							If Not IsValueSet(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithList")) Then
+							If Not HasNoValues(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithList")) Then
 								openWithList_found = True
 								values = openWithList.GetValueNames()
 								i2 = 0
@@ -576,7 +576,7 @@ Public Class FileAssociationValidator
 						openWithProgids = Registry.CurrentUser.OpenSubKey(String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithProgids"))
 
 						If Not openWithProgids Is Nothing Then
-							If Not IsValueSet(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithProgids")) Then
+							If Not HasNoValues(Registry.CurrentUser, String.Concat("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\", ac, "\OpenWithProgids")) Then
 								openWithProgids_found = True
 								openWithProgids_values = openWithProgids.GetValueNames()
 								i3 = 0

@@ -16,9 +16,9 @@ Public Class RegistrySoftwareScanner : Inherits RegistryTweakBase
 			Try
 				CheckStop()
 				ReportWork("Software: " & KeyPath)
-				' The flag is ANDed across the branch, so once any key in it fails IsValueSet it
+				' The flag is ANDed across the branch, so once any key in it fails HasNoValues it
 				' stays False until ScanAllHives resets it.
-				_doSoftware = _doSoftware And IsValueSet(Key, KeyPath)
+				_doSoftware = _doSoftware And HasNoValues(Key, KeyPath)
 			Catch ex As AbortException
 				' A stop request must escape the general catch below, which would otherwise log it
 				' and keep scanning.

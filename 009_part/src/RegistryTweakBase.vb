@@ -21,7 +21,7 @@ Public MustInherit Class RegistryTweakBase
         Return _percentPerPlugin
     End Function
 
-    Protected Function KeyHasValues(ByVal root As RegistryKey, ByVal path As String) As Boolean
+    Protected Function IsRegistryKeyEmpty(ByVal root As RegistryKey, ByVal path As String) As Boolean
         ' Locks on the shared type, so probes from every subclass and instance run one at a time.
         SyncLock GetType(RegistryTweakBase)
             Try
@@ -67,7 +67,7 @@ Public MustInherit Class RegistryTweakBase
         End SyncLock
     End Function
 
-    Protected Function IsValueSet(ByVal root As RegistryKey, ByVal path As String) As Boolean
+    Protected Function HasNoValues(ByVal root As RegistryKey, ByVal path As String) As Boolean
         SyncLock GetType(RegistryTweakBase)
             Try
                 Using key As RegistryKey = root.OpenSubKey(path, False)
