@@ -293,7 +293,7 @@ Public Class AppPathScanner : Inherits TweakBase
 
         Try
 
-            bv = bv And HasNonDefaultValue(A_0, A_1)
+            bv = bv And HasNoValues(A_0, A_1)
 
         Catch ex As AbortSignal
             Throw

@@ -140,7 +140,7 @@ Public Class RegistryFileAssociationChecker
 
 
     Private Sub CheckCurrentUserValue(ByVal sPath As String)
-        bb = HasNonDefaultValue(Registry.CurrentUser, sPath)
+        bb = HasNoValues(Registry.CurrentUser, sPath)
     End Sub
 
 
@@ -518,14 +518,14 @@ Public Class RegistryFileAssociationChecker
                     g()
 
                     ' A deletable FileExts entry is queued whole. Otherwise its subkeys are walked
-                    ' only when HasNonDefaultValue is True for the entry itself.
+                    ' only when HasNoValues is True for the entry itself.
                     If CanDeleteKey(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac) Then
                         QueueTweak("HKEY_CURRENT_USER", "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac, "", "", "Invalid FileExt")
 
-                    ElseIf HasNonDefaultValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac) Then
+                    ElseIf HasNoValues(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac) Then
                         CheckCurrentUserKeys("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac)
                         ' bb is still True only if every subkey visited returned True from
-                        ' HasNonDefaultValue. Then the whole entry is queued.
+                        ' HasNoValues. Then the whole entry is queued.
                         If bb Then
                             QueueTweak("HKEY_CURRENT_USER", "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac, "", "", "Invalid FileExt")
                         End If
@@ -593,10 +593,10 @@ Public Class RegistryFileAssociationChecker
                     g_reg_subkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithList")
 
                     If g_reg_subkey IsNot Nothing Then
-                        ' The list is scanned only when HasNonDefaultValue is False for it. Only
+                        ' The list is scanned only when HasNoValues is False for it. Only
                         ' then is bOpenWithListFound set, and that flag feeds the decision at the
                         ' end of the loop.
-                        If Not HasNonDefaultValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithList") Then
+                        If Not HasNoValues(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithList") Then
 
                             bOpenWithListFound = True
                             g_sValueNames = g_reg_subkey.GetValueNames
@@ -642,7 +642,7 @@ Public Class RegistryFileAssociationChecker
                     g_reg_subkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithProgids")
 
                     If g_reg_subkey IsNot Nothing Then
-                        If Not HasNonDefaultValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithProgids") Then
+                        If Not HasNoValues(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\" & ac & "\OpenWithProgids") Then
 
                             bOpenWithProgidsFound = True
                             ' In OpenWithProgids the ProgIDs are the value names and the value

@@ -67,7 +67,7 @@ Public MustInherit Class TweakBase
     ''' Returns True only when the key exists, has no default value and has no named values. Subkeys
     ''' are not checked.
     ''' </summary>
-    Protected Function HasNonDefaultValue(root As RegistryKey, subKey As String) As Boolean
+    Protected Function HasNoValues(root As RegistryKey, subKey As String) As Boolean
         Dim ev As String
         Dim _key As RegistryKey = Nothing, names() As String, ind As Integer
         SyncLock GetType(TweakBase)

@@ -13,7 +13,7 @@ Public Class RegistryScanner : Inherits ErrorReporterBase
         Try
             k()
             q(REG_SEPARATOR & keyName)
-            bc = bc And HasRegistryValues(rootKey, keyName)
+            bc = bc And HasNoValues(rootKey, keyName)
         Catch ex As StopScanException
             Throw
         Catch ex As Exception

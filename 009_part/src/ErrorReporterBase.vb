@@ -60,7 +60,7 @@ Public MustInherit Class ErrorReporterBase
         End SyncLock
     End Function
 
-    Protected Function HasRegistryValues(ByVal baseKey As Microsoft.Win32.RegistryKey, ByVal key As String) As Boolean
+    Protected Function HasNoValues(ByVal baseKey As Microsoft.Win32.RegistryKey, ByVal key As String) As Boolean
         SyncLock GetType(ErrorReporterBase)
             Try
                 Using rkey As Microsoft.Win32.RegistryKey = baseKey.OpenSubKey(key, False)

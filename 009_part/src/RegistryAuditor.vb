@@ -158,7 +158,7 @@ Public Class RegistryAuditor
 
     Private Sub CheckKeyValues(ByVal root As RegistryKey, ByVal path As String)
         Try
-            aw = aw And HasRegistryValues(root, path)
+            aw = aw And HasNoValues(root, path)
         Catch ex As StopScanException
             Throw
         Catch ex As Exception

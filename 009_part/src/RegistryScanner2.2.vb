@@ -82,7 +82,7 @@ Public Class RegistryScanner2
     End Sub
 
     Private Sub CheckUserKeyValues(ByVal keyName As String)
-        Me.ct = Me.HasRegistryValues(Registry.CurrentUser, keyName)
+        Me.ct = Me.HasNoValues(Registry.CurrentUser, keyName)
     End Sub
 
     Private Sub ScanUserSubKeys(ByVal keyName As String)
@@ -320,7 +320,7 @@ Public Class RegistryScanner2
 
                         If Me.IsRegistryKeyEmpty(Registry.CurrentUser, Module1.a("", 16) + Me.af) Then
                             Me.SendReport(Module1.a("", 16), Module1.a("", 16) + Me.af, "", "", Module1.a("", 16))
-                        ElseIf Me.HasRegistryValues(Registry.CurrentUser, Module1.a("", 16) + Me.af) Then
+                        ElseIf Me.HasNoValues(Registry.CurrentUser, Module1.a("", 16) + Me.af) Then
                             Me.ScanUserSubKeys(Module1.a("", 16) + Me.af)
 
                             If Me.ct Then
@@ -365,7 +365,7 @@ Public Class RegistryScanner2
                 Try
                     registryKey = Registry.CurrentUser.OpenSubKey(Module1.a("", 13) + Me.af + Module1.a("", 13))
 
-                    If registryKey IsNot Nothing AndAlso Not Me.HasRegistryValues(Registry.CurrentUser, Module1.a("", 13) + Me.af + Module1.a("", 13)) Then
+                    If registryKey IsNot Nothing AndAlso Not Me.HasNoValues(Registry.CurrentUser, Module1.a("", 13) + Me.af + Module1.a("", 13)) Then
                         flag = True
 
                         For Each text As String In registryKey.GetValueNames()
@@ -395,7 +395,7 @@ Public Class RegistryScanner2
                 Try
                     registryKey = Registry.CurrentUser.OpenSubKey(Module1.a("", 13) + Me.af + Module1.a("", 13))
 
-                    If registryKey IsNot Nothing AndAlso Not Me.HasRegistryValues(Registry.CurrentUser, Module1.a("", 13) + Me.af + Module1.a("", 13)) Then
+                    If registryKey IsNot Nothing AndAlso Not Me.HasNoValues(Registry.CurrentUser, Module1.a("", 13) + Me.af + Module1.a("", 13)) Then
                         flag2 = True
 
                         For Each text2 As String In registryKey.GetValueNames()
