@@ -30,8 +30,8 @@ Public Module ShellIcons
         Try
             Dim mods As [Module]() = Assembly.GetExecutingAssembly().GetModules
             Dim m As [Module] = mods(0)
-            Dim Dst As IntPtr = Marshal.GetHINSTANCE(m)
-            Dim hIcon As IntPtr = ExtractIcon(Dst, file, number)
+            Dim hInstance As IntPtr = Marshal.GetHINSTANCE(m)
+            Dim hIcon As IntPtr = ExtractIcon(hInstance, file, number)
             ' ExtractIcon returns 0 when there is no icon at that index. It returns 1 when the
             ' file is not an executable, DLL or icon file. Both cases give Nothing.
             If hIcon.ToInt32() = 0 Then
@@ -105,8 +105,8 @@ Public Module ShellIcons
             sParam(0) = Param
             sParam(1) = "0"
         End If
-        Dim Asd As Boolean = sParam(0).StartsWith("""") AndAlso sParam(0).EndsWith("""")
-        If Asd Then
+        Dim isQuoted As Boolean = sParam(0).StartsWith("""") AndAlso sParam(0).EndsWith("""")
+        If isQuoted Then
             sParam(0) = sParam(0).Split(CChar(""""))(1)
         End If
         ' Environment variables are expanded first. Any path without ":\" that is not a network
