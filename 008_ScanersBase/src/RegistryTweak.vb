@@ -55,8 +55,7 @@ Public Class RegistryTweak
     End Property
 
     Public Sub ApplyTweak() Implements IDeletableItem.ApplyTweak
-        Dim _r As String = Root(), _v As String = SubKey(), _n As String = ValueName()
-        RegistryHelper.DeleteValueAndKey(_r, _v, _n)
+        RegistryHelper.DeleteValueAndKey(Root(), SubKey(), ValueName())
         ' Waits 50 ms after each deletion.
         Thread.Sleep(50)
     End Sub
