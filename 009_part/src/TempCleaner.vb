@@ -180,8 +180,8 @@ Public Class TempCleaner
                     Next
                 End If
             End If
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
     End Sub
@@ -217,10 +217,10 @@ Public Class TempCleaner
                     Me.k(Fil.FullName)
                     Me.g()
                     Me.AddToList(True, Fil.FullName, Fil.Length.ToString, String.Concat(Formater, SG.Get(2202, " File")))
-                Catch nqae As AbortException
+                Catch ex As AbortException
                     Throw
-                Catch nqae As Exception
-                    ErrorLogger.c(nqae)
+                Catch ex As Exception
+                    ErrorLogger.c(ex)
                 End Try
             Next
 
@@ -236,8 +236,8 @@ Public Class TempCleaner
                 Me.AddToList(False, subDir.FullName, GetDirectorySize(subDir).ToString, String.Concat(Formater, SG.Get(2203, " Directory")))
             Next
 
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
     End Sub
@@ -303,10 +303,10 @@ Public Class TempCleaner
             Me.cq += 1
 
             Me.g()
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
         ' Runs after an add, an early-free logged error or a skipped item. A rethrown
@@ -361,10 +361,10 @@ Public Class TempCleaner
 
             DeleteIt = False
 
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
         Return DeleteIt
@@ -387,10 +387,10 @@ Public Class TempCleaner
              AndAlso InStr(Path.ToLower, "microsoft office") = 0 Then
                 Deleteit = True
             End If
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
         Return Deleteit
@@ -422,10 +422,10 @@ Public Class TempCleaner
                     Deleteit = True
                 End If
             End If
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
         Return Deleteit
@@ -449,16 +449,16 @@ Public Class TempCleaner
                     If Path.GetFileName(filePath).ToLower Like FileWild.ToLower Then
                         Return True
                     End If
-                Catch nqae As AbortException
+                Catch ex As AbortException
                     Throw
-                Catch nqae As Exception
-                    ErrorLogger.c(nqae)
+                Catch ex As Exception
+                    ErrorLogger.c(ex)
                 End Try
             Next
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
         Return del
@@ -478,16 +478,16 @@ Public Class TempCleaner
                     If InStr(folderPath.ToLower, Excluded.ToLower) > 0 Then
                         Return True
                     End If
-                Catch nqae As AbortException
+                Catch ex As AbortException
                     Throw
-                Catch nqae As Exception
-                    ErrorLogger.c(nqae)
+                Catch ex As Exception
+                    ErrorLogger.c(ex)
                 End Try
             Next
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
         ' With l set, folders under the user temp path and under the system temp folder next to
@@ -498,10 +498,10 @@ Public Class TempCleaner
                  OrElse InStr(folderPath.ToLower, String.Concat(Directory.GetParent(System.Environment.SystemDirectory), "\temp").ToLower) > 0 Then
                     Deleteit = True
                 End If
-            Catch nqae As AbortException
+            Catch ex As AbortException
                 Throw
-            Catch nqae As Exception
-                ErrorLogger.c(nqae)
+            Catch ex As Exception
+                ErrorLogger.c(ex)
             End Try
         End If
 
@@ -524,18 +524,18 @@ Public Class TempCleaner
                     If Path.GetFileName(folderPath).ToLower Like FileWild.ToLower Then
                         Return True
                     End If
-                Catch nqae As AbortException
+                Catch ex As AbortException
                     Throw
-                Catch nqae As Exception
-                    ErrorLogger.c(nqae)
+                Catch ex As Exception
+                    ErrorLogger.c(ex)
                 End Try
             Next
 
             Return del
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
         Return del
     End Function
@@ -590,16 +590,16 @@ Public Class TempCleaner
 
                         Me.g()
                     End If
-                Catch nqae As AbortException
+                Catch ex As AbortException
                     Throw
-                Catch nqae As Exception
-                    ErrorLogger.c(nqae)
+                Catch ex As Exception
+                    ErrorLogger.c(ex)
                 End Try
             Next
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
     End Sub
@@ -633,10 +633,10 @@ Public Class TempCleaner
                                 Me.AddToList(False, SubFolder, Scaners.Base.ScanSetup.FileSystemHelper.GetFolderSizeText(SubFolder), "Invalid folder")
                                 IsInvalid = True
                             End If
-                        Catch nqae As AbortException
+                        Catch ex As AbortException
                             Throw
-                        Catch nqae As Exception
-                            ErrorLogger.c(nqae)
+                        Catch ex As Exception
+                            ErrorLogger.c(ex)
                         End Try
 
                         If Not IsInvalid Then
@@ -650,10 +650,10 @@ Public Class TempCleaner
                                         Me.AddToList(False, SubFolder, SG.Get(2204, SG.Get(2204, SG.Get(2204, SG.Get(2204, "0")))), SG.Get(2207, "Empty folder"))
                                         IsEmpty = True
                                     End If
-                                Catch nqae As AbortException
+                                Catch ex As AbortException
                                     Throw
-                                Catch nqae As Exception
-                                    ErrorLogger.c(nqae)
+                                Catch ex As Exception
+                                    ErrorLogger.c(ex)
                                 End Try
                             End If
 
@@ -664,18 +664,18 @@ Public Class TempCleaner
                             End If
                         End If
                     End If
-                Catch nqae As AbortException
+                Catch ex As AbortException
                     Throw
-                Catch nqae As Exception
-                    ErrorLogger.c(nqae)
+                Catch ex As Exception
+                    ErrorLogger.c(ex)
                 End Try
 
                 Me.g()
             Next
-        Catch nqae As AbortException
+        Catch ex As AbortException
             Throw
-        Catch nqae As Exception
-            ErrorLogger.c(nqae)
+        Catch ex As Exception
+            ErrorLogger.c(ex)
         End Try
 
     End Sub
