@@ -12,7 +12,7 @@ Public Class ClassRegistryChecker
     Protected Overrides Sub Execute()
         ' The three passes share one method so that the CLSID pass always runs before the TypeLib
         ' and Interface passes.
-        SearchRooT()
+        SearchRoot()
     End Sub
 
 
@@ -49,7 +49,7 @@ Public Class ClassRegistryChecker
 
 
     '---------------------------------------------------------------------------
-    Private Sub SearchRooT()
+    Private Sub SearchRoot()
         Dim Interf As String
 
         Key("CLSID:ClassesRoot")
