@@ -23,9 +23,9 @@ Public Class ClassRegistryChecker
         Try
             ' This one ID is always accepted without looking it up in the registry.
             If TypeLib = "{A96E3DAD-4BF3-47D5-AA31-33A2B66F9CC0}" Then Return True
-            If ClassesKeyExists("CLSID\" & TypeLib) Then Return True
-            If ClassesKeyExists("Interface\" & TypeLib) Then Return True
-            If Not ClassesKeyExists("TypeLib\" & TypeLib) Then Return False
+            If SubKeyExists(Microsoft.Win32.Registry.ClassesRoot, "CLSID\" & TypeLib) Then Return True
+            If SubKeyExists(Microsoft.Win32.Registry.ClassesRoot, "Interface\" & TypeLib) Then Return True
+            If Not SubKeyExists(Microsoft.Win32.Registry.ClassesRoot, "TypeLib\" & TypeLib) Then Return False
             Return True
         Catch ex As AbortException
             ' AbortException is rethrown here and in every other handler so that a cancel stops
@@ -38,13 +38,6 @@ Public Class ClassRegistryChecker
         ' Reached only after a logged registry error, so an ID that could not be read is treated
         ' as unregistered.
         Return False
-    End Function
-
-    Private Shared Function ClassesKeyExists(ByVal Path As String) As Boolean
-        Dim K As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(Path)
-        If K Is Nothing Then Return False
-        K.Close()
-        Return True
     End Function
 
 
@@ -511,7 +504,7 @@ SkipChecked:
                         ApplyTweak("HKEY_CLASSES_ROOT", Route, "", "", SG.Get(2209, SG.Get(2209, "Null TypeLib")), "key")
                     ElseIf ClsID.StartsWith("{") AndAlso ClsID.EndsWith("}") Then
                         Try
-                            If Not ClassesKeyExists("TypeLib\" & ClsID) Then
+                            If Not SubKeyExists(Microsoft.Win32.Registry.ClassesRoot, "TypeLib\" & ClsID) Then
                                 ApplyTweak("HKEY_CLASSES_ROOT", Route, "", ClsID, SG.Get(2219, "Invalid TypeLib"), "key")
                             End If
                         Catch ex As AbortException

@@ -29,15 +29,6 @@ Public Class FileAssociationValidator
 		End Try
 	End Function
 
-	Private Shared Function SubKeyExists(ByVal root As RegistryKey, ByVal path As String) As Boolean
-		Dim probe As RegistryKey = root.OpenSubKey(path)
-		If probe Is Nothing Then
-			Return False
-		End If
-		probe.Close()
-		Return True
-	End Function
-
 	Private Sub ProcessRegKeys3(ByVal keyPath As String)
 		Dim value As String
 		Dim names As String()

@@ -99,6 +99,18 @@ Public MustInherit Class RegistryTweakBase
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' True when the key exists. The key is opened only to test that and is closed at once.
+    ''' </summary>
+    Protected Shared Function SubKeyExists(ByVal root As RegistryKey, ByVal path As String) As Boolean
+        Dim probe As RegistryKey = root.OpenSubKey(path)
+        If probe Is Nothing Then
+            Return False
+        End If
+        probe.Close()
+        Return True
+    End Function
+
     Protected Overloads Sub ApplyTweak(ByVal hive As String, ByVal subKey As String, ByVal valueName As String, ByVal subKey2 As String, ByVal label As String)
         ApplyTweak(hive, subKey, valueName, subKey2, label, Nothing)
     End Sub
