@@ -1,5 +1,7 @@
 Imports Localizator
 Imports Microsoft.Win32
+Imports System.Security.Cryptography
+Imports System.Text
 
 Public Class RegistryCredentialPanel
 
@@ -35,8 +37,8 @@ Public Class RegistryCredentialPanel
             End Try
 
             Try
-                _txtPwd.Text = Registry.LocalMachine.CreateSubKey(RegKeys.KEY_UIN_PWD) _
-                .GetValue(RegKeys.KEY_UIN_PWD, String.Empty).ToString()
+                _txtPwd.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(DirectCast(Registry.LocalMachine.CreateSubKey(RegKeys.KEY_UIN_PWD) _
+                .GetValue(RegKeys.KEY_UIN_PWD, String.Empty), Byte()), Nothing, DataProtectionScope.CurrentUser))
 
             Catch
                 _txtPwd.Text = String.Empty
@@ -47,7 +49,7 @@ Public Class RegistryCredentialPanel
     Private Sub _txtPwd_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Registry.LocalMachine.CreateSubKey(RegKeys.KEY_UIN_PWD).SetValue _
-                (RegKeys.KEY_UIN_PWD, _txtPwd.Text)
+                (RegKeys.KEY_UIN_PWD, ProtectedData.Protect(Encoding.UTF8.GetBytes(_txtPwd.Text), Nothing, DataProtectionScope.CurrentUser))
         Catch
         End Try
     End Sub

@@ -34,9 +34,13 @@ Public Class SavedCredentialsTests
             Assert.Equal(1, CInt(agent.GetValue("AutoSavePassword")))
         End Using
 
+        Using saved As RegistryKey = Registry.LocalMachine.OpenSubKey(RegKeys.KEY_UIN_PWD)
+            Assert.NotEqual("secret", TryCast(saved.GetValue(RegKeys.KEY_UIN_PWD), String))
+        End Using
+
         Dim reopened As RegistryCredentialPanel = NewPanel()
         Assert.True(Find(Of BooleanTweakEdit)(reopened).Checked)
-        Assert.Equal("alice", reopened.Controls.OfType(Of DevExpress.XtraEditors.TextEdit)().OrderBy(Function(box) box.Top).First().Text)
+        Assert.Equal({"alice", "secret"}, reopened.Controls.OfType(Of DevExpress.XtraEditors.TextEdit)().OrderBy(Function(box) box.Top).Select(Function(box) box.Text).ToArray())
 
         check.Checked = False
         Assert.False(boxes(0).Enabled)
