@@ -88,7 +88,7 @@ Public Class EntryCollector
 
         If ConfigReader.a(Decrypt("", 8)) Then
             strType = DirectCast(Microsoft.Win32.Registry.GetValue(Decrypt("", 8), Decrypt("", 8), Decrypt("", 8)), String)
-            If strType.Length > 1 Then
+            If strType IsNot Nothing AndAlso strType.Length > 1 Then
                 strType &= Decrypt("", 8)
             End If
             Me.InsertFoundFolders(strType, Localizator.SG.Get(2199, Decrypt("", 8), New Object() {}))

@@ -80,7 +80,7 @@ Public Class CleanupWorker
 
         If Gate.a("") Then
             Dim autoRun As String = CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Command Processor", "AutoRun", ""))
-            If autoRun.Length > 1 Then
+            If autoRun IsNot Nothing AndAlso autoRun.Length > 1 Then
                 autoRun += ""
             End If
             Me.Add(autoRun, Localizator.SG.Tr("", 2199))
@@ -294,6 +294,7 @@ Public Class CleanupWorker
                     End If
 
                     SearchSubfolders(subFolder)
+                    If foundFiles Then Exit For
                 Catch ex As ControlFlowException
                     Throw
                 Catch exception As System.Exception

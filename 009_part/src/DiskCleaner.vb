@@ -74,7 +74,7 @@ Public Class DiskCleaner
 
         If Gate.a(Module1.a("", 16)) Then
             Dim regValue5 As String = DirectCast(Registry.GetValue(Module1.a("", 16), Module1.a("", 16), Module1.a("", 16)), String)
-            If regValue5.Length > 1 Then
+            If regValue5 IsNot Nothing AndAlso regValue5.Length > 1 Then
                 regValue5 &= Module1.a("", 16)
             End If
             AddFolder(regValue5, SG.Get(2199, Module1.a("", 16)))
@@ -293,6 +293,7 @@ Public Class DiskCleaner
                 Try
                     If HasFiles(subFolder) Then Exit Sub
                     ScanNestedFolders(subFolder)
+                    If cl Then Exit Sub
                 Catch ex As FatalException
                     Throw
                 Catch ex As Exception

@@ -65,7 +65,7 @@ Partial Public Class StartupScanner
 
         If FeatureFlags.a("") Then
             Dim s As String = DirectCast(Microsoft.Win32.Registry.GetValue("", "", ""), String)
-            If s.Length > 1 Then
+            If s IsNot Nothing AndAlso s.Length > 1 Then
                 s += ""
             End If
             ScanFolder(s, Localizator.SG.Tr("", 2199))
@@ -287,6 +287,7 @@ Partial Public Class StartupScanner
                         Exit For
                     End If
                     ScanSubfolders(d)
+                    If hasOnlyFile Then Exit For
                 Catch ex As StopException
                     Throw
                 Catch ex As Exception

@@ -121,10 +121,10 @@ Public Class TempCleaner
         ' Local Temp
         '
         If Scaners.Base.ConfigReader.GetKey("LocalTemp") Then
-            Dim LocalTemp As String = DirectCast(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Local AppData", " "), String)
+            Dim LocalTemp As String = If(DirectCast(Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Local AppData", " "), String), " ")
 
-            ' The default " " has length 1, so "\Temp" is not appended, and the drive check in
-            ' ScanFolder then drops the value.
+            ' The default " ", also taken when the key is missing, has length 1, so "\Temp" is not
+            ' appended, and the drive check in ScanFolder then drops the value.
             If LocalTemp.Length > 1 Then
                 LocalTemp &= "\Temp"
             End If

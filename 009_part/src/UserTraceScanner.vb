@@ -73,7 +73,7 @@ Public Class UserTraceScanner
 
         If PathChecker.a(Module1.a("", key)) Then
             Dim settingsFolder As String = DirectCast(Registry.GetValue(Module1.a("", key), Module1.a("", key), Module1.a("", key)), String)
-            If settingsFolder.Length > 1 Then
+            If settingsFolder IsNot Nothing AndAlso settingsFolder.Length > 1 Then
                 settingsFolder &= Module1.a("", key)
             End If
             Me.AddFolderContents(settingsFolder, Translator.Tr(Module1.a("", key), 2199, New Object() {}))
@@ -261,6 +261,7 @@ Public Class UserTraceScanner
                         Exit For
                     End If
                     Me.WalkSubfolders(subFolder)
+                    If Me.cn Then Exit For
                 Catch ex As RetryableException
                     Throw
                 Catch ex As Exception
