@@ -62,10 +62,11 @@ Module ExecutablePathResolver
             End If
             If InStr(CheckPath.ToLower, [Module].DecodeString("", 1)) > 0 Then
                 Try
-                    CheckPath = GeneratePath(CheckPath)
-                    If CheckPath = "" Then
-                        Return Not IsInEnvironmentPaths(CheckPath)
+                    Dim generated As String = GeneratePath(CheckPath)
+                    If generated = "" Then
+                        Return Not IsInEnvironmentPaths(Trim(CheckPath.Split(","c)(0)))
                     End If
+                    CheckPath = generated
                     If Trim(System.Text.RegularExpressions.Regex.Match(CheckPath, mExp).ToString) <> "" Then
                         Return Not FileOrDirectoryExists(CheckPath)
                     End If

@@ -58,10 +58,11 @@ Partial Module CommandPathResolver
             End If
             If InStr(commandLine.ToLower, ".exe,") > 0 Then
                 Try
-                    commandLine = ExtractTargetPath(commandLine)
-                    If commandLine = "" Then
-                        Return Not MatchesEnvironmentPath(commandLine)
+                    Dim extracted As String = ExtractTargetPath(commandLine)
+                    If extracted = "" Then
+                        Return Not MatchesEnvironmentPath(Trim(commandLine.Split(","c)(0)))
                     End If
+                    commandLine = extracted
                     If Trim(Regex.Match(commandLine, TargetPathPattern).ToString) <> "" Then
                         Return Not TargetExists(commandLine)
                     End If
@@ -131,13 +132,13 @@ Partial Module CommandPathResolver
         Dim variableValue As String
         variableValue = ""
         For Each entry As DictionaryEntry In Environment.GetEnvironmentVariables()
-            If entry.Key.ToString.ToLower = "appdata" Then
+            If entry.Key.ToString.ToLower = "path" Then
                 variableValue = CStr(entry.Value)
             End If
         Next
         For Each folder As String In variableValue.Split(";"c)
-            If Not folder.EndsWith("""") Then
-                candidate = folder & Chr(34) & fileName
+            If Not folder.EndsWith("\") Then
+                candidate = folder & "\" & fileName
             Else
                 candidate = folder & fileName
             End If
