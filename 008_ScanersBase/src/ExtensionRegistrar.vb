@@ -384,8 +384,8 @@ Public Class ExtensionRegistrar
 
                     subName = subNames(index)
                     Try
-                        CheckShellEntry(name, keyPath + ChrW(47) + subName)
-                        ScanShellSubKeys(name, keyPath + ChrW(47) + subName)
+                        CheckShellEntry(name, keyPath + ChrW(92) + subName)
+                        ScanShellSubKeys(name, keyPath + ChrW(92) + subName)
                         CheckRunning()
                     Catch abort As AbortSignal
                         Throw
@@ -492,9 +492,9 @@ Public Class ExtensionRegistrar
 
                     subName = subNames(index)
 
-                    CheckHandlerEntry(keyPath + ChrW(47) + subName)
+                    CheckHandlerEntry(keyPath + ChrW(92) + subName)
 
-                    ScanHandlerSubKeys(keyPath + ChrW(47) + subName)
+                    ScanHandlerSubKeys(keyPath + ChrW(92) + subName)
 
                     CheckRunning()
 
@@ -594,8 +594,8 @@ Public Class ExtensionRegistrar
                 index = 0
                 While index < subNames.Length
                     subName = subNames(index)
-                    CheckExtensionEntry(keyPath + ChrW(47) + subName)
-                    ScanExtensionSubKeys(keyPath + ChrW(47) + subName)
+                    CheckExtensionEntry(keyPath + ChrW(92) + subName)
+                    ScanExtensionSubKeys(keyPath + ChrW(92) + subName)
                     CheckRunning()
                     index += 1
                 End While
