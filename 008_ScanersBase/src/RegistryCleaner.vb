@@ -31,6 +31,7 @@ Public Class RegistryCleaner
             If RootKey IsNot Nothing Then
                 valueNames = RootKey.GetValueNames()
                 For Each entryName As String In valueNames
+                    ValueName = ""
                     Try
                         If RootKey.GetValueKind(entryName) = RegistryValueKind.String Then
                             ValueName = CStr(RootKey.GetValue(entryName, ""))
@@ -205,6 +206,7 @@ Public Class RegistryCleaner
             If RootKey IsNot Nothing Then
                 valueNames = RootKey.GetValueNames()
                 For Each entryName As String In valueNames
+                    ValueName = ""
                     Try
                         If RootKey.GetValueKind(entryName) = RegistryValueKind.String Then
                             ValueName = CStr(RootKey.GetValue(entryName, ""))

@@ -47,6 +47,7 @@ Public Class RegistryScanner5
             SubKeys = main_key.GetValueNames
             For i = 0 To SubKeys.Length - 1
                 SubKeyItem = SubKeys(i)
+                main_value = ""
                 Try
                     If main_key.GetValueKind(SubKeyItem) = RegistryValueKind.String Then main_value = CStr(main_key.GetValue(SubKeyItem, ""))
                 Catch my_e As AbortException
@@ -209,6 +210,7 @@ Public Class RegistryScanner5
             ValueNames = main_key.GetValueNames
             For i = 0 To ValueNames.Length - 1
                 ValueName = ValueNames(i)
+                main_value = ""
                 Try
                     If main_key.GetValueKind(ValueName) = RegistryValueKind.String Then main_value = CStr(main_key.GetValue(ValueName, ""))
                 Catch my_e As AbortException

@@ -28,6 +28,7 @@ Public Class RegistryScanner
                 Dim i As Integer = 0
                 While i < array.Length
                     Dim text As String = array(i)
+                    ag = ""
                     Try
                         If ah.GetValueKind(text) = RegistryValueKind.String Then
                             ag = CStr(ah.GetValue(text, ""))
@@ -199,6 +200,7 @@ Public Class RegistryScanner
                 Dim valueIndex As Integer = 0
                 While valueIndex < valueNames.Length
                     Dim valueName As String = valueNames(valueIndex)
+                    ag = ""
                     Try
                         If ah.GetValueKind(valueName) = RegistryValueKind.String Then
                             ag = CStr(ah.GetValue(valueName, ""))

@@ -30,6 +30,7 @@ Public Class RegistryScanner
             ah = Registry.ClassesRoot.OpenSubKey(keyPath)
             If ah IsNot Nothing Then
                 For Each valueName As String In ah.GetValueNames()
+                    ag = ""
                     Try
                         If ah.GetValueKind(valueName) = RegistryValueKind.String Then
                             ag = CStr(ah.GetValue(valueName, ""))
@@ -196,6 +197,7 @@ Public Class RegistryScanner
             ah = Registry.ClassesRoot.OpenSubKey(keyPath)
             If ah IsNot Nothing Then
                 For Each valueName As String In ah.GetValueNames()
+                    ag = ""
                     Try
                         If ah.GetValueKind(valueName) = RegistryValueKind.String Then
                             ag = CStr(ah.GetValue(valueName, ""))
