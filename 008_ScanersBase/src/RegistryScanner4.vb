@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class RegistryScanner4
 	Inherits ScanBase
 
-	Private canDelete As Boolean
+	Private canDelete As Boolean = True
 
 	Private Sub StartCleaner(ByVal key As RegistryKey, ByVal newkey As String)
 		Try
