@@ -11,7 +11,7 @@ Public Class ShellLink : Implements IDisposable
         m_FilePath = filePath
 
         If IO.File.Exists(filePath) Then
-            CType(m_FileOperation, ShellNativeMethods.IShortcutPersist).SaveAs(filePath, 0)
+            CType(m_FileOperation, ShellNativeMethods.IShortcutPersist).Load(filePath, 0)
         End If
 
     End Sub

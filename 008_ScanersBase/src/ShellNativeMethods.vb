@@ -18,24 +18,26 @@ Friend Module ShellNativeMethods
 
 	<ComImport(), Guid("0000010B-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
 	Public Interface IShortcutPersist
-		Sub SaveAs(<MarshalAs(UnmanagedType.LPWStr)> ByVal fileName As String, ByVal mode As Integer)
+		Sub GetClassID(<Out()> ByRef classId As Guid)
+		<PreserveSig()> Function IsDirty() As Integer
+		Sub Load(<MarshalAs(UnmanagedType.LPWStr)> ByVal fileName As String, ByVal mode As Integer)
 		Sub SaveAs(<MarshalAs(UnmanagedType.LPWStr)> ByVal fileName As String, <MarshalAs(UnmanagedType.Bool)> ByVal remember As Boolean)
 	End Interface
 
 	Public Structure FindFileData
 		Private Const MaxPath As Integer = 260
-		<MarshalAs(UnmanagedType.ByValTStr, SizeConst:=14)> _
-		Public AlternateFileName As String
-		<MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> _
-		Public FileName As String
 		Public Attributes As Integer
-		Public Reserved0 As Integer
-		Public Reserved1 As Integer
 		Public CreationTime As System.Runtime.InteropServices.ComTypes.FILETIME
 		Public LastAccessTime As System.Runtime.InteropServices.ComTypes.FILETIME
 		Public LastWriteTime As System.Runtime.InteropServices.ComTypes.FILETIME
 		Public SizeHigh As Integer
 		Public SizeLow As Integer
+		Public Reserved0 As Integer
+		Public Reserved1 As Integer
+		<MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> _
+		Public FileName As String
+		<MarshalAs(UnmanagedType.ByValTStr, SizeConst:=14)> _
+		Public AlternateFileName As String
 	End Structure
 
 End Module

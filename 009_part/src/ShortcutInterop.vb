@@ -5,16 +5,16 @@ Friend Module ShortcutInterop
     <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Unicode)> _
     Public Structure FindDataWide
         Private Const MaxPath = 260
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=14)> Public AlternateFileName As String
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public FileName As String
         Public Attributes As Integer
-        Public SizeHigh As Integer
-        Public SizeLow As Integer
         Public CreatedTime As ComTypes.FILETIME
         Public AccessedTime As ComTypes.FILETIME
         Public WrittenTime As ComTypes.FILETIME
+        Public SizeHigh As Integer
+        Public SizeLow As Integer
         Public Reserved0 As Integer
         Public Reserved1 As Integer
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public FileName As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=14)> Public AlternateFileName As String
     End Structure
     <ComImportAttribute(), _
     Guid("000214EE-0000-0000-C000-000000000046"), _
@@ -93,15 +93,15 @@ Friend Module ShortcutInterop
     End Enum
     Public Structure FindDataAnsi
         Private Const MaxPath = 260
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=14)> Public AlternateFileName As String
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public FileName As String
         Public Attributes As Integer
-        Public SizeHigh As Integer
-        Public SizeLow As Integer
         Public CreatedTime As ComTypes.FILETIME
         Public AccessedTime As ComTypes.FILETIME
         Public WrittenTime As ComTypes.FILETIME
+        Public SizeHigh As Integer
+        Public SizeLow As Integer
         Public Reserved0 As Integer
         Public Reserved1 As Integer
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public FileName As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=14)> Public AlternateFileName As String
     End Structure
 End Module
