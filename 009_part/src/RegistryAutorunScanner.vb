@@ -333,7 +333,7 @@ Public Class RegistryAutorunScanner
         Dim subKey As RegistryKey
 
         Try
-            subKey = key.OpenSubKey(subPath, True)
+            subKey = key.OpenSubKey(subPath, False)
             If Not subKey Is Nothing Then
                 subKeyNames = subKey.GetSubKeyNames()
                 index = 0
@@ -390,7 +390,7 @@ Public Class RegistryAutorunScanner
         q(Module1.a("", 10))
         k()
         Try
-            ah = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Module1.a("", 10), True)
+            ah = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Module1.a("", 10), False)
             If Not ah Is Nothing Then
                 defaultNames = ah.GetSubKeyNames()
                 defaultIndex = 0
@@ -416,7 +416,7 @@ Public Class RegistryAutorunScanner
         q(Module1.a("", 10))
         k()
         Try
-            ah = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Module1.a("", 10), True)
+            ah = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Module1.a("", 10), False)
             If Not ah Is Nothing Then
                 namedNames = ah.GetSubKeyNames()
                 namedIndex = 0
@@ -439,7 +439,7 @@ Public Class RegistryAutorunScanner
         Dim valueNames As String()
         Dim index As Integer
         Try
-            ah = key.OpenSubKey(subPath, True)
+            ah = key.OpenSubKey(subPath, False)
             If Not ah Is Nothing Then
                 valueNames = ah.GetValueNames()
                 index = 0
