@@ -526,7 +526,7 @@ public class Report
 			for (int item = 0; item < dataSource.j(table, group); item++)
 			{
 				float rate = 0f;
-				float extra = second = DataSource.f4;
+				float extra = DataSource.f4;
 				dataSource.a(table, group, item, ref rate, ref extra);
 				if (!dataSource.a(rate))
 				{
