@@ -110,8 +110,8 @@ Inherits DefragWrapper
             _lastPath = Nothing
             _currentData = Nothing
             _jobs = items
-            ThreadPool.QueueUserWorkItem(AddressOf Run)
             _isRunning = True
+            ThreadPool.QueueUserWorkItem(AddressOf Run)
         ElseIf _jobs IsNot Nothing AndAlso _jobs(0).Strategy = RunMode.Option0 Then
             StopRunning(True)
 
