@@ -47,7 +47,7 @@ Public Class ProfileRegistryStore
     ''' Очистка от информации
     ''' </summary>
     Public Sub ClearRegistryEntries()
-        RegistryHelper2.b("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
+        RegistryHelper2.b("SOFTWARE\Microsoft\Windows\CurrentVersion\OEMInformation")
     End Sub
 
     Public Sub New()
