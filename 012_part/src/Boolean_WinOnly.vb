@@ -362,11 +362,12 @@ Class IdeAutoDetectTweak
 
     ''' <summary>
     ''' Reads key 0001. Returns True only when a device type there is 0 and its matching User
-    ''' override is 3. When both device types are nonzero it sets Administrated_Master and reaches
-    ''' End Function, which returns False, the Boolean default. If the key is missing, OpenSubKey
+    ''' override is 3. Administrated_Master is cleared first and set when both device types are
+    ''' nonzero; that case reaches End Function, which returns False, the Boolean default. If the key is missing, OpenSubKey
     ''' returns Nothing, the next access throws, and the empty Catch also yields False.
     ''' </summary>
     Private Function Disable_Master() As Boolean
+        Administrated_Master = False
         Try
             CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4D36E96A-E325-11CE-BFC1-08002BE10318}\0001")
 
@@ -388,6 +389,7 @@ Class IdeAutoDetectTweak
     ''' Same check as Disable_Master, made against key 0002 and Administrated_Secondary.
     ''' </summary>
     Private Function Disable_Secondary() As Boolean
+        Administrated_Secondary = False
         Try
             CurrentKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4D36E96A-E325-11CE-BFC1-08002BE10318}\0002")
 

@@ -26,7 +26,7 @@ Public Class ProgramLauncherIcon
 	Public Sub Launch() Implements IProgramsLauncherIcon.Launch
 		Try
 			If m_IsMetro Then
-				System.Diagnostics.Process.Start("explorer.exe", m_Args)
+				System.Diagnostics.Process.Start("explorer.exe", If(m_Args = "", m_Path, m_Args))
 			Else
 				Process.Start(m_Path, m_Args)
 			End If

@@ -203,15 +203,15 @@ Public Class MachineDwordTweaker : Implements Interfaces.IBooleanTweaker
 	Private Property Value As Boolean Implements Interfaces.IBooleanTweaker.Value
 		Get
 			Return RegistryHelper2.ReadBoolean(Registry.LocalMachine,
-				"SYSTEM\CurrentControlSet\Services\Tcpip\Parameters", "EnableICMPRedirect", 0, True)
+				"SYSTEM\CurrentControlSet\Services\Tcpip\Parameters", "EnableICMPRedirect", 1, False)
 		End Get
 		Set(value As Boolean)
 			If (value = True) Then
 				RegistryHelper2.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Services\Tcpip\Parameters",
-					"EnableICMPRedirect", 1, RegistryValueKind.DWord)
+					"EnableICMPRedirect", 0, RegistryValueKind.DWord)
 			Else
 				RegistryHelper2.WriteValue(Registry.LocalMachine, "SYSTEM\CurrentControlSet\Services\Tcpip\Parameters",
-					"EnableICMPRedirect", 0, RegistryValueKind.DWord)
+					"EnableICMPRedirect", 1, RegistryValueKind.DWord)
 			End If
 		End Set
 	End Property

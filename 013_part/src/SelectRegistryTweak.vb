@@ -40,7 +40,7 @@ Public Class SelectRegistryTweak : Implements ISelectTweaker
         Private Property Value As Boolean Implements IBooleanTweaker.Value
             Get
                 Using rk = Registry.LocalMachine.CreateSubKey(key)
-                    Return Convert.ToInt32(rk.GetValue(key, key)) = 2
+                    Return Convert.ToInt32(rk.GetValue(key, 0)) = 2
                 End Using
             End Get
             Set(ByVal value As Boolean)
@@ -69,7 +69,7 @@ Public Class SelectRegistryTweak : Implements ISelectTweaker
         Private Property Value As Boolean Implements IBooleanTweaker.Value
             Get
                 Using rk = Registry.LocalMachine.CreateSubKey(key)
-                    Dim val = rk.GetValue(key, key)
+                    Dim val = rk.GetValue(key, 0)
                     Return Convert.ToInt32(val) = 1
                 End Using
             End Get
@@ -99,7 +99,7 @@ Public Class SelectRegistryTweak : Implements ISelectTweaker
         Private Property Value As Boolean Implements IBooleanTweaker.Value
             Get
                 Using rk = Registry.LocalMachine.CreateSubKey(key)
-                    Return Convert.ToInt32(rk.GetValue(key, key)) = 0
+                    Return Convert.ToInt32(rk.GetValue(key, 0)) = 0
                 End Using
             End Get
             Set(ByVal value As Boolean)

@@ -73,6 +73,7 @@ Public Class WindowsRegistryTweak
 
 	Private Function GetTweakedMode() As Boolean
 		Dim ReadConfiguration As Boolean
+		_mode1 = False
 		Try
 			CurrentKey = Registry.LocalMachine.OpenSubKey(Module1.a("", 7))
 			If CurrentKey.GetValue(Module1.a("", 7)) <> 0 And CurrentKey.GetValue(Module1.a("", 7)) <> 0 Then
@@ -92,6 +93,7 @@ Public Class WindowsRegistryTweak
 
 	Private Function GetStdMode() As Boolean
 		Dim ReadConfiguration As Boolean
+		_mode2 = False
 		Try
 			CurrentKey = Registry.LocalMachine.OpenSubKey(Module1.a("", 5))
 			If CurrentKey.GetValue(Module1.a("", 5)) <> 0 And CurrentKey.GetValue(Module1.a("", 5)) <> 0 Then

@@ -87,4 +87,29 @@ Public Class TweakPagesTests
         Assert.True(Box("Desktop", "Inverse windows 3D effect").Checked)
     End Sub
 
+    ''' <summary>A choice with no value stored yet shows its zero step; a box read again shows the registry as it is now.</summary>
+    <Fact>
+    Public Sub TweaksReadTheRegistryAsItIsNow()
+        Const IdeClass As String = "SYSTEM\CurrentControlSet\Control\Class\{4D36E96A-E325-11CE-BFC1-08002BE10318}\"
+        Dim security As ItemStackPanel = View("System, boot, file system and security")
+        Dim showWindow As SelectTweakerPanel = Controls(Of SelectTweakerPanel)(security)(1)
+        Assert.Equal({False, False, True}, Controls(Of DevExpress.XtraEditors.CheckEdit)(showWindow).Select(Function(c) c.Checked).ToArray())
+
+        For Each channel As String In {"0001", "0002"}
+            Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(IdeClass & channel)
+                key.SetValue("MasterDeviceType", 1) : key.SetValue("SlaveDeviceType", 1)
+            End Using
+        Next
+        Dim ide As BooleanTweakEdit = Controls(Of BooleanTweakEdit)(security).Single(Function(b) b.Text = "Disable IDE auto-detection during startup.")
+        ide.RefreshValue()
+        Assert.False(ide.Checked)
+        For Each channel As String In {"0001", "0002"}
+            Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(IdeClass & channel)
+                key.SetValue("MasterDeviceType", 0) : key.SetValue("UserMasterDeviceType", 3)
+            End Using
+        Next
+        ide.RefreshValue()
+        Assert.True(ide.Checked)
+    End Sub
+
 End Class
