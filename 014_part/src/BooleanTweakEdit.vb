@@ -175,7 +175,11 @@ Public Class BooleanTweakEdit
     End Sub
 
     Private Sub LoadInitialValue(ByVal state As Object)
-        Me.LoadValue()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf Me.LoadValue))
+        Else
+            Me.LoadValue()
+        End If
     End Sub
 
 #End Region

@@ -4,7 +4,7 @@ Public Class ChartControl
     Dim imageWidth As Integer
     Dim imageHeight As Integer
     Dim gauge As Hardware
-    Dim scaleMax As Single
+    Dim scaleMax As Single = 500
 
     Public Sub New()
         InitializeComponent()

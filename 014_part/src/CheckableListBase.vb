@@ -171,6 +171,11 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
 
     Private Sub UpdateButtons()
 
+        If InvokeRequired Then
+            BeginInvoke(New MethodInvoker(AddressOf UpdateButtons))
+            Return
+        End If
+
         Dim count As Integer = 0
 
         For Each group As CheckGroup(Of T) In Entries
@@ -226,9 +231,11 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
     Private Sub Execute(ByVal state As Object)
 
         If Not CanRun() Then
-            For Each group As CheckGroup(Of T) In Entries
-                group.GetEditor().Enabled = False
-            Next
+            BeginInvoke(New MethodInvoker(Sub()
+                                              For Each group As CheckGroup(Of T) In Entries
+                                                  group.GetEditor().Enabled = False
+                                              Next
+                                          End Sub))
         End If
 
         For Each group As CheckGroup(Of T) In Entries
@@ -245,9 +252,11 @@ Public MustInherit Class CheckableListBase(Of T As {EventArgs, IEntryEventArgs})
         Next
 
         If Not CanRun() Then
-            For Each group As CheckGroup(Of T) In Entries
-                group.GetEditor().Enabled = True
-            Next
+            BeginInvoke(New MethodInvoker(Sub()
+                                              For Each group As CheckGroup(Of T) In Entries
+                                                  group.GetEditor().Enabled = True
+                                              Next
+                                          End Sub))
         End If
 
         UpdateButtons()

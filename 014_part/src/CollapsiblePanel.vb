@@ -206,10 +206,9 @@ Public Class CollapsiblePanel
         Dim msSleeping As Integer
 
         If _animating Then Exit Sub
+        If Not IsExpanded() Then Exit Sub
 
         _animating = True
-
-        If Not IsExpanded() Then Exit Sub
 
         SetExpanded(False)
 

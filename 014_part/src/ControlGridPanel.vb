@@ -79,11 +79,11 @@ Public Class ControlGridPanel
         Next
 
         For row As Integer = 0 To Me.pv_oTable.RowCount - 1
-            Dim firstHeight As Integer = children(row * 2).Height
+            Dim firstHeight As Integer = children(row * Me.pv_iColumns).Height
             Dim secondHeight As Integer = 0
 
-            If children.Length > row * 2 + 1 Then
-                secondHeight = children(row * 2 + 1).Height
+            If children.Length > row * Me.pv_iColumns + 1 Then
+                secondHeight = children(row * Me.pv_iColumns + 1).Height
             End If
 
             Dim rowHeight As Integer = If(firstHeight > secondHeight, firstHeight, secondHeight)

@@ -48,7 +48,7 @@ Partial Public Class InfoBanner
             btnExpand.Visible = m_ci.ExpandBtnVisible
 
             If Not m_ci.ExpandBtnVisible Then
-                btn1.Location = btnExpand.Location
+                btn1.Location = New Point(btnExpand.Right - btn1.Width, btnExpand.Top)
             End If
             btn1.Text = m_ci.CmdText
 

@@ -4,7 +4,7 @@ Public Class ItemStackPanel
     Implements IArrangeable
 
     Private Shared ReadOnly CornerImage As Image
-    Private _items As List(Of CollapsiblePanel)
+    Private _items As New List(Of CollapsiblePanel)
     Public _note As String
     Private Shared ReadOnly CornerImageHeight As Integer
     Private Shared ReadOnly CornerImageWidth As Integer

@@ -22,7 +22,7 @@ Friend Class ProgramsLauncher
             oProgram.Launcher.Launch()
             Application.DoEvents()
         Next
-        Notifier.c(Localizator.SG.Get(1848, "There are no programs available to launch"))
+        If oPrograms.Length = 0 Then Notifier.c(Localizator.SG.Get(1848, "There are no programs available to launch"))
     End Sub
 
     Private ReadOnly Property Description() As String Implements Interfaces.IProgramsLauncher.Description

@@ -132,7 +132,7 @@ Public Class ProgressIndicator
                         If d Is Nothing Then
                             d = New MethodInvoker(AddressOf timer_Elapsed)
                         End If
-                        Me.Invoke(d)
+                        Me.BeginInvoke(d)
                     End If
                 End If
             Catch

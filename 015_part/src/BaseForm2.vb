@@ -265,8 +265,8 @@ Partial Public Class BaseForm2
     'How many pixels we move control down or up
     Dim changeTopInPixels As Integer
 
-    FBusy = True
     If Not ShowBorder Then Return
+    FBusy = True
     ShowBorder = False
 
     Do

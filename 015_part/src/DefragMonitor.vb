@@ -55,9 +55,8 @@ Public Class DefragMonitor
         Me.df = Nothing
 
         Me.opPaths = ops
-        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Me.StartDefrag)
-
         Me.isWorking = True
+        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Me.StartDefrag)
     End Sub
 
     Private Sub StartDefrag(ByVal op As Object)

@@ -147,7 +147,7 @@ Public Class EmbeddedControlListView
     Public Function FindEmbeddedControl(ByVal columnIndex As Integer, ByVal rowIndex As Integer) As Control
         Dim control2 As Control = Nothing
         For Each lot1 As EmbeddedControlInfo In Me._controls
-            If lot1.Row = rowIndex AndAlso lot1.Column = columnIndex Then
+            If lot1.Item.Index = rowIndex AndAlso lot1.Column = columnIndex Then
                 Return lot1.HostedControl
             End If
         Next

@@ -60,4 +60,17 @@ Public Class DefragTests
         Directory.Delete(folder, True)
     End Sub
 
+    ''' <summary>The list finds a row's progress control at the row's index now, after a row above it has gone.</summary>
+    <Fact>
+    Public Sub AHostedControlIsFoundAtItsRowsNewIndex()
+        Dim list As New EmbeddedControlListView()
+        list.Columns.Add("Path")
+        list.Items.Add("first")
+        list.Items.Add("second")
+        Dim bar As New Label()
+        list.AddEmbeddedControl(bar, 0, 1)
+        list.RemoveItem(0)
+        Assert.Same(bar, list.FindEmbeddedControl(0, 0))
+    End Sub
+
 End Class

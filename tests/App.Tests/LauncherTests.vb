@@ -104,6 +104,37 @@ Public Class LauncherTests
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU")
             Assert.Empty(key.GetValueNames())
         End Using
+
+        ' Clean all runs each cleaner and, as it has cleaners, says nothing of there being none.
+        Dim temp As String = NewFolder()
+        File.WriteAllText(Path.Combine(temp, "a.tmp"), "")
+        Dim oldTemp As String = Environment.GetEnvironmentVariable("TEMP")
+        Dim boxes As Integer = 0
+        Dim timer As New Timer() With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.AcceptButton IsNot Nothing).ToArray()
+                                       boxes += 1
+                                       box.AcceptButton.PerformClick()
+                                   Next
+                               End Sub
+        Try
+            Environment.SetEnvironmentVariable("TEMP", temp)
+            timer.Start()
+            ClickButton(New CleanerPanel(), "Multiple programs launcher")
+        Finally
+            timer.Stop()
+            Environment.SetEnvironmentVariable("TEMP", oldTemp)
+        End Try
+        Assert.Empty(Directory.GetFiles(temp))
+        Assert.Equal(0, boxes)
+    End Sub
+
+    ''' <summary>A grid of four columns sizes each row by its own children.</summary>
+    <Fact>
+    Public Sub GridRowsTakeTheHeightOfTheirOwnChildren()
+        Dim children As Control() = Enumerable.Range(0, 6).Select(Function(i) New Control() With {.Height = If(i < 4, 10, 30)}).ToArray()
+        Dim table As TableLayoutPanel = New ControlGridPanel("Computer", children).Controls.OfType(Of TableLayoutPanel)().Single()
+        Assert.Equal({0.25F, 0.75F}, table.RowStyles.Cast(Of RowStyle)().Select(Function(r) r.Height).ToArray())
     End Sub
 
     <Fact>
