@@ -11,6 +11,7 @@ Public Class EditEntryDialog
     Private createTarget As Boolean
     Private targetDir As String
     Private sourceDir As String
+    Private copyFailed As Boolean
 
     Public Sub New()
 
@@ -387,12 +388,13 @@ Public Class EditEntryDialog
         operation = ""
         CopyDirectory()
         Try
-            IO.Directory.Delete(sourceDir, True)
+            If Not copyFailed Then IO.Directory.Delete(sourceDir, True)
         Catch
         End Try
     End Sub
 
     Private Sub CopyDirectory()
+        copyFailed = False
         Try
             If Not IO.Directory.Exists(targetDir) Then
                 IO.Directory.CreateDirectory(targetDir)
@@ -401,6 +403,7 @@ Public Class EditEntryDialog
             CopyFiles(sourceDir, targetDir)
             CopySubdirectories(sourceDir)
         Catch ex As Exception
+            copyFailed = True
             ErrorLogger.b(ex)
         End Try
     End Sub
@@ -415,6 +418,7 @@ Public Class EditEntryDialog
                 CopyFiles(dir, newDir)
                 CopySubdirectories(dir)
             Catch ex As Exception
+                copyFailed = True
                 ErrorLogger.b(ex)
             End Try
             Application.DoEvents()
@@ -427,6 +431,7 @@ Public Class EditEntryDialog
             Try
                 IO.File.Copy(file, target & "\" & IO.Path.GetFileName(file), True)
             Catch ex As Exception
+                copyFailed = True
                 ErrorLogger.b(ex)
             End Try
             Application.DoEvents()

@@ -275,6 +275,7 @@ Partial Class ItemListForm
     End Sub
 
     Private Sub bRestore_ItemClick(sender As Object, e As ItemClickEventArgs) Handles bRestore.ItemClick
+        If Me.lv.SelectedItems.Count = 0 Then Return
         Me.RestoreItem(Me.lv.SelectedItems(0), Icons)
     End Sub
 

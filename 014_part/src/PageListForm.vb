@@ -129,7 +129,7 @@ Partial Public Class PageListForm
             cp = Me.gridView.GetRowCellDisplayText(DirectCast(Me.gridView.GetSelectedRows.GetValue(0), Integer), Me.gridView.Columns(Localizator.SG.Get(1239, Module1.DecodeString("", 3))))
             fts.SetDisplayName(cp)
             fts.ItemRemover = Me._startupManager
-            fts.ListItem = Me._startupManager._listItems(DirectCast(Me.gridView.GetSelectedRows.GetValue(0), Integer))
+            fts.ListItem = Me._startupManager._listItems(CInt(DirectCast(Me.gridView.GetRow(DirectCast(Me.gridView.GetSelectedRows.GetValue(0), Integer)), DataRowView)(0)))
 
             fts.DeleteItem(sender, e)
             Me.RefreshGrid()
@@ -190,7 +190,7 @@ Partial Public Class PageListForm
 
         Try
             Me.Cursor = Cursors.WaitCursor
-            item = Me._startupManager._listItems(DirectCast(Me.gridView.GetSelectedRows.GetValue(0), Integer))
+            item = Me._startupManager._listItems(CInt(DirectCast(Me.gridView.GetRow(DirectCast(Me.gridView.GetSelectedRows.GetValue(0), Integer)), DataRowView)(0)))
             val = Me.gridView.GetRowCellDisplayText(DirectCast(Me.gridView.GetSelectedRows.GetValue(0), Integer), Me.gridView.Columns(Localizator.SG.Get(1242, Localizator.SG.Get(1242, Module1.DecodeString("", 6)))))
             isEnabled = (val = Localizator.SG.Get(1249, Module1.DecodeString("", 6)))
             Me._startupManager.ToggleItemFile(item, isEnabled)

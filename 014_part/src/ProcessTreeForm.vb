@@ -163,7 +163,12 @@ Public Class ProcessTreeForm
         Dim target As System.Diagnostics.Process
 
         processName = CStr(_processTree.FocusedNode.GetValue("Tahoma"))
-        target = System.Diagnostics.Process.GetProcessById(CInt(CStr(_processTree.FocusedNode.GetValue("Tahoma"))))
+        Try
+            target = System.Diagnostics.Process.GetProcessById(CInt(CStr(_processTree.FocusedNode.GetValue("Tahoma"))))
+        Catch ex As Exception
+            ErrorLogger.b(ex)
+            Return
+        End Try
 
         _processTree.BeginUpdate()
 

@@ -21,17 +21,17 @@ Public Class ShellExecuteInfo
     End Sub
     Public CbSize As Integer
     Public Mask As Integer
-    Public Hwnd As Integer
+    Public Hwnd As IntPtr
     <Microsoft.VisualBasic.VBFixedString(255), MarshalAs(UnmanagedType.LPWStr)> Public Verb As String = ""
     <Microsoft.VisualBasic.VBFixedString(255), MarshalAs(UnmanagedType.LPWStr)> Public File As String = ""
     <Microsoft.VisualBasic.VBFixedString(255), MarshalAs(UnmanagedType.LPWStr)> Public Parameters As String = ""
     <Microsoft.VisualBasic.VBFixedString(255), MarshalAs(UnmanagedType.LPWStr)> Public Directory As String = ""
     Public Show As Integer
-    Public InstApp As Integer
-    Public IdList As Integer
+    Public InstApp As IntPtr
+    Public IdList As IntPtr
     Public [Class] As String
-    Public HkeyClass As Integer
+    Public HkeyClass As IntPtr
     Public HotKey As Integer
-    Public Monitor As Integer
-    Public Process As Integer
+    Public Monitor As IntPtr
+    Public Process As IntPtr
 End Class

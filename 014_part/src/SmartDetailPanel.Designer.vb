@@ -1071,7 +1071,7 @@ Partial Class SmartDetailPanel
         Me.columnAttributeStatus.AppearanceHeader.Options.UseBorderColor = True
         Me.columnAttributeStatus.AppearanceHeader.Options.UseForeColor = True
         Me.columnAttributeStatus.Caption = Localizator.SG.Get(1320, "Status")
-        Me.columnAttributeStatus.FieldName = Localizator.SG.Get(1320, "StateOfHealth")
+        Me.columnAttributeStatus.FieldName = "Status"
         Me.columnAttributeStatus.Name = Localizator.SG.Get(1320, "columnAttributeStatus")
         Me.columnAttributeStatus.OptionsColumn.AllowEdit = False
         Me.columnAttributeStatus.OptionsColumn.FixedWidth = True

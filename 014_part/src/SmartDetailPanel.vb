@@ -32,9 +32,9 @@ Public Class SmartDetailPanel
         DataTableSmartAttributes.Columns.Add(Localizator.SG.Get(1319, "ID"), GetType(Integer))
         DataTableSmartAttributes.Columns.Add("Name", GetType(String))
         DataTableSmartAttributes.Columns.Add("CurrentValue", GetType(Integer))
+        DataTableSmartAttributes.Columns.Add("ValueisMaximum", GetType(Integer))
         DataTableSmartAttributes.Columns.Add("WorstValue", GetType(Integer))
         DataTableSmartAttributes.Columns.Add("Threshold", GetType(Integer))
-        DataTableSmartAttributes.Columns.Add(Localizator.SG.Get(1320, "StateOfHealth"), GetType(Integer))
         DataTableSmartAttributes.Columns.Add("Status", GetType(String))
 
         If Not _smart.SupportsSmart(driveIndex) Then

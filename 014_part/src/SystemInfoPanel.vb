@@ -85,7 +85,7 @@ Partial Public Class SystemInfoPanel
             Dim memoryTotal As ULong = 0
             For Each memItem As System.Management.ManagementObject In results
                 Try
-                    Dim size As UInteger = System.Convert.ToUInt32(memItem(""))
+                    Dim size As ULong = System.Convert.ToUInt64(memItem(""))
                     memoryTotal += size
                 Catch ex As Exception
                     ErrorLogger.c(ex)

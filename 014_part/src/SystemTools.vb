@@ -112,6 +112,7 @@ Module SystemTools
             Catch
                 imageIndex = 1
             End Try
+            lastAddedName = Nothing
             If treeList.Nodes.Count = 0 Then
                 treeList.AppendNode(hr, -1, imageIndex, imageIndex, imageIndex)
             ElseIf AppendToParent(treeList.Nodes, hr(10), hr, imageIndex) <> hr(0) Then

@@ -28,7 +28,7 @@ Public Class ShellExecuteInfo
         Next
     End Sub
 
-    Public Size As Integer, Mask As Integer, WindowHandle As Integer
+    Public Size As Integer, Mask As Integer, WindowHandle As IntPtr
     <MarshalAs(UnmanagedType.LPWStr), VBFixedString(255)>
     Public Verb As String = ""
     <MarshalAs(UnmanagedType.LPWStr), VBFixedString(255)>
@@ -38,6 +38,6 @@ Public Class ShellExecuteInfo
     <MarshalAs(UnmanagedType.LPWStr), VBFixedString(255)>
     Public Directory As String = ""
     Public Show As Integer,
-            InstanceApp As Integer, IdList As Integer, ClassName As String, ClassKey As Integer, HotKey As Integer,
-            Icon As Integer, Process As Integer
+            InstanceApp As IntPtr, IdList As IntPtr, ClassName As String, ClassKey As IntPtr, HotKey As Integer,
+            Icon As IntPtr, Process As IntPtr
 End Class

@@ -126,11 +126,11 @@ Partial Public Class SystemInfoForm
             search = New ManagementObjectSearcher(scope, query)
             queryCollection = search.Get()
             Dim mem As ULong = 0
-            Dim size As UInteger
+            Dim size As ULong
 
             For Each item As ManagementObject In queryCollection
                 Try
-                    size = Convert.ToUInt32(item(""))
+                    size = Convert.ToUInt64(item(""))
                     mem += size
                 Catch ex As Exception
                     ErrorLogger.c(ex)

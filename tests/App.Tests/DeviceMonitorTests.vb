@@ -50,4 +50,23 @@ Public Class DeviceMonitorTests
         End Try
     End Sub
 
+    ''' <summary>The disk's SMART table shows each reading of an attribute under its own column.</summary>
+    <Fact>
+    Public Sub SmartAttributesShowEachReadingInItsColumn()
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
+        For Each disk As String In IO.Directory.GetDirectories("/sys/block")
+            IO.File.WriteAllText(IO.Path.Combine(folder, IO.Path.GetFileName(disk) & ".txt"), "5 100 90 36 0 Reallocated Sectors")
+        Next
+        Environment.SetEnvironmentVariable("HDDOBSERVER_SMART_DIR", folder)
+        Try
+            Dim reader As New SmartReader()
+            reader.Init()
+            Dim grid As DevExpress.XtraGrid.GridControl = CleanerPagesTests.Find(Of DevExpress.XtraGrid.GridControl)(New SmartDetailPanel(reader, 0)).Single()
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = DirectCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal({"5", "Reallocated Sectors", "100", "90", "36"}, Enumerable.Range(0, 5).Select(Function(c) view.GetRowCellDisplayText(0, view.Columns(c))).ToArray())
+        Finally
+            Environment.SetEnvironmentVariable("HDDOBSERVER_SMART_DIR", Nothing)
+        End Try
+    End Sub
+
 End Class

@@ -26,7 +26,7 @@ Public Class ProcessManagerTests
 
     <Fact>
     Public Sub ListsAStartedProcessUnderItsParentAndEndsIt()
-        Using child As Diagnostics.Process = Diagnostics.Process.Start("sleep", "60")
+        Using child As Diagnostics.Process = Diagnostics.Process.Start("sleep", "60"), gone As Diagnostics.Process = Diagnostics.Process.Start("sleep", "60")
             Dim item As New Item(New ValueProvider(Function() New ItemStackPanel(New CollapsiblePanel() {New ProcessTreeForm()})), "Tools", "", "")
             Using host As New Form()
                 host.Controls.Add(item.GetView())
@@ -43,6 +43,12 @@ Public Class ProcessManagerTests
                 tree.ContextMenuStrip.Items(3).PerformClick()
                 Assert.True(child.HasExited)
                 Assert.Null(FindNode(tree.Nodes, child.Id))
+
+                ' A process that ended after the list was read is passed over.
+                tree.FocusedNode = FindNode(tree.Nodes, gone.Id)
+                gone.Kill()
+                gone.WaitForExit()
+                tree.ContextMenuStrip.Items(3).PerformClick()
             End Using
         End Using
     End Sub

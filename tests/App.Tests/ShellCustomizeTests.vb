@@ -73,13 +73,17 @@ Public Class ShellCustomizeTests
         Assert.Equal(newIcon & ",0", Registry.ClassesRoot.OpenSubKey("i12tfile").GetValue(""))
     End Sub
 
-    ''' <summary>Moving a listed folder moves its files and rewrites its entry to the new place.</summary>
-    <Fact>
-    Public Sub MovingAFolderMovesItsFilesAndRewritesItsEntry()
+    ''' <summary>Moving a listed folder moves its files and rewrites its entry to the new place; a file that
+    ''' can't be copied (a file stands where its folder goes) keeps the old folder.</summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub MovingAFolderMovesItsFilesAndRewritesItsEntry(ByVal blocked As Boolean)
         Dim root As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
         Dim oldPath As String = Path.Combine(root, "docs")
         Dim newPath As String = Path.Combine(root, "moved")
         File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(oldPath, "sub")).FullName, "a.txt"), "a")
+        If blocked Then File.WriteAllText(Path.Combine(Directory.CreateDirectory(newPath).FullName, "sub"), "")
         Registry.CurrentUser.CreateSubKey(LocationsKey).SetValue("i12docs", oldPath)
 
         Using host As New Form()
@@ -95,9 +99,21 @@ Public Class ShellCustomizeTests
             End Using
         End Using
 
-        Assert.True(File.Exists(Path.Combine(newPath, "sub", "a.txt")))
-        Assert.False(Directory.Exists(oldPath))
+        Assert.Equal(Not blocked, File.Exists(Path.Combine(newPath, "sub", "a.txt")))
+        Assert.Equal(blocked, File.Exists(Path.Combine(oldPath, "sub", "a.txt")))
         Assert.Equal(newPath, Registry.CurrentUser.OpenSubKey(LocationsKey).GetValue("i12docs"))
+    End Sub
+
+    ''' <summary>Restore on the toolbar with no item chosen leaves the list as it is.</summary>
+    <Fact>
+    Public Sub RestoringWithNothingChosenChangesNothing()
+        Using host As New Form()
+            Dim view As ItemStackPanel = Show(host, New ItemListForm())
+            Dim list As ListView = Find(Of ListView)(view).Single()
+            Dim before As String() = list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+            Find(Of ToolStrip)(view).First().Items.OfType(Of ToolStripButton)().ElementAt(2).PerformClick()
+            Assert.Equal(before, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        End Using
     End Sub
 
 End Class
