@@ -363,8 +363,9 @@ Class IdeAutoDetectTweak
     ''' <summary>
     ''' Reads key 0001. Returns True only when a device type there is 0 and its matching User
     ''' override is 3. Administrated_Master is cleared first and set when both device types are
-    ''' nonzero; that case reaches End Function, which returns False, the Boolean default. If the key is missing, OpenSubKey
-    ''' returns Nothing, the next access throws, and the empty Catch also yields False.
+    ''' nonzero; that case reaches End Function, which returns False, the Boolean default. If the key
+    ''' is missing, OpenSubKey returns Nothing, the next access throws, and the empty Catch also
+    ''' yields False.
     ''' </summary>
     Private Function Disable_Master() As Boolean
         Administrated_Master = False
