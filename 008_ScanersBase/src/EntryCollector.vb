@@ -353,7 +353,7 @@ Public Class EntryCollector
 
     Private Function MatchesFileMask(ByVal A_0 As String) As Boolean
         Dim flag As Boolean = False
-        If ScanSetup.Options.e.Count = 0 Then
+        If ScanSetup.Options.e Is Nothing OrElse ScanSetup.Options.e.Count = 0 Then
             Return False
         End If
 

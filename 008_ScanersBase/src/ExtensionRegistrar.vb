@@ -10,9 +10,9 @@ Public Class ExtensionRegistrar
                 Return True
             End If
 
-            If Registry.ClassesRoot.OpenSubKey("*shell" & verb) Is Nothing AndAlso _
-                Registry.ClassesRoot.OpenSubKey("Folder\shell" & verb) Is Nothing AndAlso _
-                Registry.ClassesRoot.OpenSubKey("Directory\shell" & verb) Is Nothing Then
+            If Registry.ClassesRoot.OpenSubKey("*\shell\" & verb) Is Nothing AndAlso _
+                Registry.ClassesRoot.OpenSubKey("Folder\shell\" & verb) Is Nothing AndAlso _
+                Registry.ClassesRoot.OpenSubKey("Directory\shell\" & verb) Is Nothing Then
                 Return False
             Else
                 Return True
@@ -39,7 +39,7 @@ Public Class ExtensionRegistrar
         Dim allFilesIndex As Integer
 
         Try
-            allFilesKey = Registry.ClassesRoot.OpenSubKey("*shell")
+            allFilesKey = Registry.ClassesRoot.OpenSubKey("*\shell")
             If allFilesKey Is Nothing Then Exit Sub
             allFilesNames = allFilesKey.GetSubKeyNames()
             allFilesIndex = 0
@@ -48,7 +48,7 @@ Public Class ExtensionRegistrar
                 SetStatus("*shell" + BaseKeyPath)
                 CheckRunning()
                 Try
-                    ScanShellSubKeys(BaseKeyPath, "*shell" + BaseKeyPath)
+                    ScanShellSubKeys(BaseKeyPath, "*\shell\" + BaseKeyPath)
                     CheckRunning()
                 Catch ex As AbortSignal
                     Throw
@@ -73,7 +73,7 @@ Public Class ExtensionRegistrar
                 SetStatus("Folder\shell" + BaseKeyPath)
                 CheckRunning()
                 Try
-                    ScanExtensionSubKeys("Folder\shell" + BaseKeyPath)
+                    ScanExtensionSubKeys("Folder\shell\" + BaseKeyPath)
                     CheckRunning()
                 Catch ex As AbortSignal
                     Throw
@@ -102,7 +102,7 @@ Public Class ExtensionRegistrar
                 SetStatus("Directory\shell" + BaseKeyPath)
                 CheckRunning()
                 Try
-                    ScanHandlerSubKeys("Directory\shell" + BaseKeyPath)
+                    ScanHandlerSubKeys("Directory\shell\" + BaseKeyPath)
                     CheckRunning()
                 Catch ex As AbortSignal
                     Throw

@@ -52,14 +52,14 @@ Public Class CleanupWorker
             Me.Add(appData, Localizator.SG.Tr("", 2194))
 
             If appData(0) <> rootPath(0) Then
-                Me.Add(String.Concat(rootPath(0), "\Windows\Updates\"), Localizator.SG.Tr("", 2194))
-                Me.Add(String.Concat(rootPath(0), "\Temp\"), Localizator.SG.Tr("", 2194))
-                Me.Add(String.Concat(rootPath(0), "\Updates\"), Localizator.SG.Tr("", 2194))
+                Me.Add(String.Concat(rootPath(0), ":\Windows\Updates\"), Localizator.SG.Tr("", 2194))
+                Me.Add(String.Concat(rootPath(0), ":\Temp\"), Localizator.SG.Tr("", 2194))
+                Me.Add(String.Concat(rootPath(0), ":\Updates\"), Localizator.SG.Tr("", 2194))
             End If
         End If
 
         If Gate.a("") Then
-            Dim bootFile As String = String.Concat(rootPath(0), "AUTOEXEC.BAT")
+            Dim bootFile As String = String.Concat(rootPath(0), ":\AUTOEXEC.BAT")
             Me.Add(bootFile, Localizator.SG.Tr("", 2195))
         End If
 
@@ -384,7 +384,7 @@ Public Class CleanupWorker
     Private Function MatchesCustomPattern(ByVal filePath As String) As Boolean
         Dim result As Boolean = False
 
-        If AppContext.Options.e.Count = 0 Then
+        If AppContext.Options.e Is Nothing OrElse AppContext.Options.e.Count = 0 Then
             Return False
         End If
 

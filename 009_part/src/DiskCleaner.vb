@@ -399,7 +399,7 @@ Public Class DiskCleaner
 
         Dim result As Boolean = False
 
-        If Settings.e.Count = 0 Then Return False
+        If Settings.e Is Nothing OrElse Settings.e.Count = 0 Then Return False
 
         Try
             Dim masks As IEnumerator = Settings.e.GetEnumerator()

@@ -37,7 +37,7 @@ Friend Module ShortcutInterop
         Sub SetIconLocation(<MarshalAs(UnmanagedType.LPStr)> ByVal iconPath As String, ByVal iconIndex As Integer)
         Sub SetRelativePath(<MarshalAs(UnmanagedType.LPStr)> ByVal relativePath As String, ByVal reserved As Integer)
         Sub Resolve(ByVal window As IntPtr, ByVal flags As FileAttributeFlags)
-        Sub Save(<MarshalAs(UnmanagedType.LPStr)> ByVal file As String)
+        Sub SetPath(<MarshalAs(UnmanagedType.LPStr)> ByVal file As String)
     End Interface
     <ComImportAttribute(), _
     InterfaceTypeAttribute(ComInterfaceType.InterfaceIsIUnknown), _
@@ -58,9 +58,9 @@ Friend Module ShortcutInterop
         Sub SetShowCommand(ByVal showCommand As Integer)
         Sub GetIconLocation(<Out(), MarshalAs(UnmanagedType.LPWStr)> ByVal iconPath As StringBuilder, ByVal maxPath As Integer, ByRef iconIndex As Integer)
         Sub SetIconLocation(<MarshalAs(UnmanagedType.LPWStr)> ByVal iconPath As String, ByVal iconIndex As Integer)
-        Sub SetPath(<MarshalAs(UnmanagedType.LPWStr)> ByVal relativePath As String, ByVal reserved As Integer)
+        Sub SetRelativePath(<MarshalAs(UnmanagedType.LPWStr)> ByVal relativePath As String, ByVal reserved As Integer)
         Sub Resolve(ByVal window As IntPtr, ByVal flags As FileAttributeFlags)
-        Sub Save(<MarshalAs(UnmanagedType.LPWStr)> ByVal file As String)
+        Sub SetPath(<MarshalAs(UnmanagedType.LPWStr)> ByVal file As String)
     End Interface
     <ComImportAttribute(), GuidAttribute("0000010B-0000-0000-C000-000000000046"), _
     InterfaceTypeAttribute(ComInterfaceType.InterfaceIsIUnknown)> _

@@ -382,7 +382,7 @@ Partial Public Class StartupScanner
         Dim f As Boolean = False
         Dim fe As Boolean
 
-        If Globals.ScanOptions.e.Count = 0 Then
+        If Globals.ScanOptions.e Is Nothing OrElse Globals.ScanOptions.e.Count = 0 Then
             Return False
         End If
 

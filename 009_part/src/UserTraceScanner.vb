@@ -350,7 +350,7 @@ Public Class UserTraceScanner
 
     Private Function MatchesUserPattern(ByVal filePath As String) As Boolean
         Dim result As Boolean = False
-        If AppContext.o.e.Count = 0 Then
+        If AppContext.o.e Is Nothing OrElse AppContext.o.e.Count = 0 Then
             Return False
         End If
 

@@ -537,9 +537,9 @@ public class Report
 				box.c(item);
 				box.a((int)Math.Ceiling(first * factor / 1000f));
 				box.b((int)Math.Ceiling(second * factor / 1000f));
-				box.b((int)Math.Ceiling(third * factor / 1000f));
 				box.g((int)Math.Ceiling(third * factor / 1000f));
-				box.a(fourth);
+				box.e((int)Math.Ceiling(fourth * factor / 1000f));
+				box.a(value);
 				list.Add(box);
 			}
 		}

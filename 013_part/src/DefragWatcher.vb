@@ -10,6 +10,7 @@ Inherits DefragWrapper
     Private _currentData As DefragData
     Private _lastPath As String
     Private _isRunning As Boolean
+    Private _runId As Integer
 
     ''' <summary>
     ''' List of items to defragment
@@ -111,7 +112,8 @@ Inherits DefragWrapper
             _currentData = Nothing
             _jobs = items
             _isRunning = True
-            ThreadPool.QueueUserWorkItem(AddressOf Run)
+            _runId += 1
+            ThreadPool.QueueUserWorkItem(AddressOf Run, _runId)
         ElseIf _jobs IsNot Nothing AndAlso _jobs(0).Strategy = RunMode.Option0 Then
             StopRunning(True)
 
@@ -131,15 +133,17 @@ Inherits DefragWrapper
 
             RaiseEvent JobStarted(Me, New DefragJobEventArgs(i))
 
-            If Not _isRunning Then
+            If Not _isRunning OrElse CInt(obj) <> _runId Then
                 Exit For
             End If
         Next
 
-        _isRunning = False
-        _lastPath = Nothing
-        _currentData = Nothing
-        RaiseEvent Complete(Me, EventArgs.Empty)
+        If CInt(obj) = _runId Then
+            _isRunning = False
+            _lastPath = Nothing
+            _currentData = Nothing
+            RaiseEvent Complete(Me, EventArgs.Empty)
+        End If
     End Sub
 
     ''' <summary>
