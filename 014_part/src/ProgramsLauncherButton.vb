@@ -119,6 +119,10 @@ Public Class ProgramsLauncherButton
             If ehh.Y >= Me.programsLauncherIcon.Height Then
                 Return
             End If
+            ' The button itself raises Click for a left click, on the icon too.
+            If ehh.Button = System.Windows.Forms.MouseButtons.Left Then
+                Return
+            End If
             Me.OnClick(New System.EventArgs)
         End If
     End Sub

@@ -11,6 +11,7 @@ Public Class DefragMonitor
     Private cPath As String
 
     Private isWorking As Boolean
+    Private runId As Integer
 
     Private Shared instance As DefragMonitor
 
@@ -56,7 +57,8 @@ Public Class DefragMonitor
 
         Me.opPaths = ops
         Me.isWorking = True
-        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Me.StartDefrag)
+        Me.runId += 1
+        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Me.StartDefrag, Me.runId)
     End Sub
 
     Private Sub StartDefrag(ByVal op As Object)
@@ -65,19 +67,22 @@ Public Class DefragMonitor
             MyBase.Start(cur.Path, CInt(cur.Priority), cur.Limit, cur.Rate)
             RaiseEvent JobStarted(Me, New JobEventArgs(cur))
 
-            ' StopJobs clears isWorking, so the jobs after the current one are skipped.
-            If Not Me.isWorking Then
+            ' StopJobs clears isWorking, and a new queue changes runId, so the jobs after the current
+            ' one are skipped.
+            If Not Me.isWorking OrElse CInt(op) <> Me.runId Then
                 Exit For
             End If
         Next
 
         ' This reset runs both when the queue finishes and when it is stopped, and Stopped follows
-        ' in both cases.
-        Me.isWorking = False
-        Me.cPath = Nothing
-        Me.df = Nothing
+        ' in both cases; a queue replaced by a newer one leaves both to that one.
+        If CInt(op) = Me.runId Then
+            Me.isWorking = False
+            Me.cPath = Nothing
+            Me.df = Nothing
 
-        RaiseEvent Stopped(Me, EventArgs.Empty)
+            RaiseEvent Stopped(Me, EventArgs.Empty)
+        End If
     End Sub
 
     Public Sub StopJobs(ByVal WaitForStop As Boolean)

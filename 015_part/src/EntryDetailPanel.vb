@@ -169,7 +169,9 @@ Public Class EntryDetailPanel
     End Sub
 
     Private Sub FillAdaptersInfo(ByVal data As DataSource)
-        FillControlWithInfoAdapter(data, 0, lblSensor1, txtHdd2Partitions2, Hdd3Partitions4)
+        If data.Computers(mComputerIndex).Adapters().Length > 0 Then
+            FillControlWithInfoAdapter(data, 0, lblSensor1, txtHdd2Partitions2, Hdd3Partitions4)
+        End If
         If data.Computers(mComputerIndex).Adapters().Length > 1 Then
             FillControlWithInfoAdapter(data, 1, lblSensor2, txtHdd3Partitions2, Hdd2Partitions4)
         End If

@@ -73,6 +73,8 @@ Public Class EntryEditorForm
 
         If InvokeRequired Then
             Invoke(New MethodInvoker(Sub() modelCollection_updateChanges(source.SyncRoot, source.images(indexOfCurrentImage))))
+        Else
+            modelCollection_updateChanges(source.SyncRoot, source.images(indexOfCurrentImage))
         End If
     End Sub
 

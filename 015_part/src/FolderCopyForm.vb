@@ -10,6 +10,7 @@ Public Class FolderCopyForm
     Private Shared _registryKey As RegistryKey
     Private _mode As String
     Private _createTarget As Boolean
+    Private _copyFailed As Boolean
     Private _fileCount As Long
     Private _targetPath As String
     Private _sourcePath As String
@@ -431,12 +432,13 @@ Public Class FolderCopyForm
         Me.RunCopy()
 
         Try
-            Directory.Delete(_sourcePath, True)
+            If Not _copyFailed Then Directory.Delete(_sourcePath, True)
         Catch
         End Try
     End Sub
 
     Private Sub RunCopy()
+        _copyFailed = False
         Try
             If Not Directory.Exists(_targetPath) Then
                 Directory.CreateDirectory(_targetPath)
@@ -446,6 +448,7 @@ Public Class FolderCopyForm
             Me.CopyFiles(_sourcePath, _targetPath)
             Me.CopyDirectories(_sourcePath)
         Catch ex As Exception
+            _copyFailed = True
             ErrorLogger.b(ex)
         End Try
     End Sub
@@ -485,6 +488,7 @@ Public Class FolderCopyForm
                 Me.CopyFiles(subDir, targetDir)
                 Me.CopyDirectories(subDir)
             Catch ex As Exception
+                _copyFailed = True
                 ErrorLogger.b(ex)
             End Try
 
@@ -499,6 +503,7 @@ Public Class FolderCopyForm
             Try
                 File.Copy(filePath, targetDir & Decode("", key) & Path.GetFileName(filePath), True)
             Catch ex As Exception
+                _copyFailed = True
                 ErrorLogger.b(ex)
             End Try
 

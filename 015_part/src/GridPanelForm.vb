@@ -88,8 +88,8 @@ Public Class GridPanelForm
 
             'In the loop below we try to achieve the same effect. Containers in the same row will have the same height.
             For i = 0 To _table.RowCount - 1
-                Dim elementHeight As Int32 = args(i * 2).Height
-                Dim siblingHeight As Integer = If(args.Length > (i * 2) + 1, args((i * 2) + 1).Height, 0)
+                Dim elementHeight As Int32 = args(i * _expandablesColumnsCount).Height
+                Dim siblingHeight As Integer = If(args.Length > (i * _expandablesColumnsCount) + 1, args((i * _expandablesColumnsCount) + 1).Height, 0)
                 Dim targetHeight As Integer = siblingHeight
 
                 If elementHeight > siblingHeight Then

@@ -7,6 +7,7 @@ Friend NotInheritable Class ShellRegistry
             Registry.ClassesRoot.OpenSubKey(keyName & Decode("", 15), True).SetValue(Decode("", 15), newValue, RegistryValueKind.ExpandString)
         Catch ex As System.Exception
             ErrorLogger.b(ex)
+            Return False
         End Try
         Return True
     End Function

@@ -367,10 +367,10 @@ Public Class ItemBrowserPanel
                     listviewDefrag.SelectedItems(0).Text = editDialog.c.Text
                 ElseIf listviewDefrag.SelectedItems(0).SubItems(7).Text = Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1602), 1602), 1602) Then
                     listviewDefrag.SelectedItems(0).Text = editDialog.c.Text & Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1603), 1603), 1603), 1603), 1603)
-                    m_ilDefragmentator.Items(4).Text = editDialog.c.Text & Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1605), 1605), 1605), 1605), 1605)
+                    m_ilDefragmentator.Items(6).Text = editDialog.c.Text & Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1605), 1605), 1605), 1605), 1605)
                 ElseIf listviewDefrag.SelectedItems(0).SubItems(7).Text = Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1604), 1604), 1604) Then
                     listviewDefrag.SelectedItems(0).Text = editDialog.c.Text & Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1605), 1605), 1605), 1605), 1605)
-                    m_ilDefragmentator.Items(3).Text = editDialog.c.Text & Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1603), 1603), 1603), 1603), 1603)
+                    m_ilDefragmentator.Items(5).Text = editDialog.c.Text & Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(Translations.Tr(ksg.gw.cv, 1603), 1603), 1603), 1603), 1603)
                 End If
 
                 listviewDefrag.SelectedItems(0).SubItems(8).Text = al.c5()

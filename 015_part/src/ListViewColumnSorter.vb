@@ -311,7 +311,7 @@ Public Class ColumnSorter
 		Singleton.SortEnabled = False
 		Singleton.ToggleDirection()
 
-		If listView.ListViewItemSorter Is Nothing Then
+		If listView.ListViewItemSorter IsNot Singleton Then
 			listView.ListViewItemSorter = Singleton
 		Else
 			listView.Sort()
@@ -336,7 +336,7 @@ Public Class ColumnSorter
 		Sorter.SortEnabled = False
 		Sorter.SortDirection = SortOrder.Descending
 
-		If listView.ListViewItemSorter Is Nothing Then
+		If listView.ListViewItemSorter IsNot Sorter Then
 			listView.ListViewItemSorter = Sorter
 		Else
 			listView.Sort()

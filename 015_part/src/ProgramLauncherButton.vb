@@ -101,6 +101,8 @@ Partial Public Class ProgramLauncherButton
         If mIcon Is Nothing Then Exit Sub
         If e.X >= mIcon.Width Then Exit Sub
         If e.Y >= mIcon.Height Then Exit Sub
+        ' The button itself raises Click for a left click, on the icon too.
+        If e.Button = MouseButtons.Left Then Exit Sub
         Me.OnClick(New EventArgs)
     End Sub
 

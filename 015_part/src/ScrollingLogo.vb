@@ -207,7 +207,7 @@ Public Class ScrollingLogo
                         action = AddressOf Me.PerformProgress
                     End If
 
-                    Me.Invoke(action)
+                    Me.BeginInvoke(action)
                 End If
             Catch
                 Return

@@ -23,7 +23,7 @@ Public Class PathRewriter
 
     Public Function Rewrite(ByVal path As String) As String
         Dim str As String = path.ToLower
-        If (str.Length >= _prefix.Length) Then
+        If (str.Length > _prefix.Length) Then
             If _prefix = str.Substring(0, _prefix.Length) Then
                 Return Source & Decode("", 3) & path.Substring(_prefix.Length + 1, path.Length - (_prefix.Length + 1))
             End If

@@ -80,7 +80,7 @@ Partial Public Class SystemInfoForm
                 ramAvailablePageFile.Text = Convert.ToString(mo(""))
                 ramAvailablePhysical.Text = Convert.ToString(mo("TotalVisibleMemorySize"))
                 ramAvailableVirtual.Text = Convert.ToString(mo("MaxNumberOfProcesses"))
-                Dim s As String = DirectCast(mo("FreePhysicalMemory"), String)
+                Dim s As String = DirectCast(mo("InstallDate"), String)
                 s = s.Substring(0, 4) & "-" & s.Substring(4, 2) & "-" & s.Substring(6, 2)
                 txtDate.Text = s
                 ramTotalPageFileSpace.Text = Convert.ToString(mo("OSArchitecture"))

@@ -34,8 +34,10 @@ Public Class LauncherTests
         Return File.ReadAllLines(log)
     End Function
 
-    ''' <summary>Shows the launchers' buttons in a window, as a page does, and clicks the one named.</summary>
-    Private Shared Sub ClickButton(ByVal view As Control, ByVal caption As String)
+    ''' <summary>Shows the launchers' buttons in a window, as a page does, and clicks the one named; given an icon
+    ''' (the shell gives none here), the button shows it and is clicked on it: the left button pressed and let go
+    ''' at (1, 1), as the window gets it.</summary>
+    Private Shared Sub ClickButton(ByVal view As Control, ByVal caption As String, Optional ByVal icon As Drawing.Icon = Nothing)
         Dim form As New Form()
         form.Controls.Add(view)
         form.Show()
@@ -49,7 +51,15 @@ Public Class LauncherTests
                 pending.Enqueue(child)
             Next
         Loop
-        buttons.Single(Function(b) b.Text = caption).PerformClick()
+        Dim button As ProgramsLauncherButton = buttons.Single(Function(b) b.Text = caption)
+        If icon IsNot Nothing Then
+            button.Icon = icon
+            Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            wndProc.Invoke(button, New Object() {Message.Create(button.Handle, &H201, New IntPtr(1), New IntPtr(&H10001))})
+            wndProc.Invoke(button, New Object() {Message.Create(button.Handle, &H202, IntPtr.Zero, New IntPtr(&H10001))})
+        Else
+            button.PerformClick()
+        End If
         form.Close()
     End Sub
 
@@ -64,6 +74,7 @@ Public Class LauncherTests
         Assert.Equal(New String() {"shutdown.exe /s /t 0"}, LoggedLines(log))
     End Sub
 
+    ''' <summary>A console tool starts once in a command prompt when its icon is clicked; a missing one gets no button.</summary>
     <Fact>
     Public Sub ConsoleToolRunsInCommandPromptAndAbsentToolIsLeftOut()
         Dim log As String = UseStubs()
@@ -72,7 +83,7 @@ Public Class LauncherTests
 
         Assert.Null(SystemToolLauncherIcon.CreateIfExists(system & "\route.exe", "Route", "/k route.exe", "", True))
         Dim ping As IProgramsLauncherIcon = SystemToolLauncherIcon.CreateIfExists(system & "\ping.exe", "ping", "/k ping.exe", "", True)
-        ClickButton(New ControlGridPanel("Network", TweakControlFactory.CreateLauncherButtons(New IProgramsLauncher() {ping})), "ping")
+        ClickButton(New ControlGridPanel("Network", TweakControlFactory.CreateLauncherButtons(New IProgramsLauncher() {ping})), "ping", Drawing.SystemIcons.Application)
 
         Assert.Equal(New String() {"cmd.exe /k ping.exe"}, LoggedLines(log))
     End Sub
