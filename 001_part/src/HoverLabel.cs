@@ -92,8 +92,9 @@ public class HoverLabel : Label, System.ComponentModel.ISupportInitialize
                 }
                 else
                 {
-                    // With no source, the base image is used as it is and shown at once.
-                    hoverImage = hoverBase;
+                    // With no source, a copy of the base image is used and shown at once, so the
+                    // border is not drawn into the caller's image.
+                    hoverImage = hoverBase == null ? null : new Bitmap(hoverBase);
                     ShowHoverImage();
                     return;
                 }
@@ -130,7 +131,7 @@ public class HoverLabel : Label, System.ComponentModel.ISupportInitialize
                 {
                     // Unlike the hover version, this does not show the image; it appears on the
                     // next mouse event.
-                    normalImage = normalBase;
+                    normalImage = normalBase == null ? null : new Bitmap(normalBase);
                     return;
                 }
 

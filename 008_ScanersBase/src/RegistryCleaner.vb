@@ -348,11 +348,11 @@ Public Class RegistryCleaner
                         If ScanKeyEmptyValue(Registry.CurrentUser, [Module].DecodeString("", 17) & BaseKeyPath) Then
                             EnqueueProbe([Module].DecodeString("", 17), [Module].DecodeString("", 17) & BaseKeyPath, "", "", [Module].DecodeString("", 17))
                         ElseIf ScanKeyNullValue(Registry.CurrentUser, [Module].DecodeString("", 17) & BaseKeyPath) Then
+                            nullValueFound = True
                             ScanUserTree([Module].DecodeString("", 17) & BaseKeyPath)
                             If nullValueFound Then
                                 EnqueueProbe([Module].DecodeString("", 17), [Module].DecodeString("", 17) & BaseKeyPath, "", "", [Module].DecodeString("", 17))
                             End If
-                            nullValueFound = True
                         End If
                     Catch ex As AbortSignal
                         Throw

@@ -340,11 +340,11 @@ Public Class RegistryScanner5
                     If IsKeyEmpty(Registry.CurrentUser, [Module].Decrypt("", 13) & CurrentKeyName) Then
                         AddItem([Module].Decrypt("", 13), [Module].Decrypt("", 13) & CurrentKeyName, "", "", [Module].Decrypt("", 13))
                     ElseIf HasSubKeys(Registry.CurrentUser, [Module].Decrypt("", 13) & CurrentKeyName) Then
+                        SubKeysFound = True
                         CheckCurrentUserSubKeys([Module].Decrypt("", 13) & CurrentKeyName)
                         If SubKeysFound Then
                             AddItem([Module].Decrypt("", 13), [Module].Decrypt("", 13) & CurrentKeyName, "", "", [Module].Decrypt("", 13))
                         End If
-                        SubKeysFound = True
                     End If
                 Catch my_e As AbortException
                     Throw

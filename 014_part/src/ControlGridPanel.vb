@@ -70,9 +70,9 @@ Public Class ControlGridPanel
                 Dim firstHeight As Integer = children(n).Height
                 Dim secondHeight As Integer = 0
 
-                If children.Length > n + 1 AndAlso children(n + 1) IsNot Nothing Then
-                    secondHeight = children(n + 1).Height
-                End If
+                For m As Integer = n + 1 To Math.Min(n + Me.pv_iColumns, children.Length) - 1
+                    If children(m) IsNot Nothing AndAlso children(m).Height > secondHeight Then secondHeight = children(m).Height
+                Next
 
                 totalHeight += If(firstHeight > secondHeight, firstHeight, secondHeight)
             End If
@@ -82,9 +82,9 @@ Public Class ControlGridPanel
             Dim firstHeight As Integer = children(row * Me.pv_iColumns).Height
             Dim secondHeight As Integer = 0
 
-            If children.Length > row * Me.pv_iColumns + 1 Then
-                secondHeight = children(row * Me.pv_iColumns + 1).Height
-            End If
+            For m As Integer = row * Me.pv_iColumns + 1 To Math.Min((row + 1) * Me.pv_iColumns, children.Length) - 1
+                If children(m).Height > secondHeight Then secondHeight = children(m).Height
+            Next
 
             Dim rowHeight As Integer = If(firstHeight > secondHeight, firstHeight, secondHeight)
             Me.pv_oTable.RowStyles.Add(New RowStyle(SizeType.Percent, CSng(rowHeight) / CSng(totalHeight)))

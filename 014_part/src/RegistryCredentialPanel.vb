@@ -100,7 +100,7 @@ Public Class RegistryCredentialPanel
 
                 If Not value Then
                     Registry.LocalMachine.CreateSubKey _
-                            ("SOFTWARE\Mail.Ru\Agent").SetValue("AutoSavePassword", String.Empty)
+                            (RegKeys.KEY_UIN_PWD).SetValue(RegKeys.KEY_UIN_PWD, String.Empty)
                 End If
             End Set
         End Property

@@ -89,6 +89,7 @@ Public Class SmartDetailPanel
 
     Private Sub SetExplanationTextboxTextAttributes()
         Dim selectedRowName As String
+        If smartAttributeGridView.GetSelectedRows().Length = 0 Then Return
         label29.Text = Localizator.SG.Get(1321, "Value: ") + smartAttributeGridView.GetRowCellDisplayText(smartAttributeGridView.GetSelectedRows()(0), smartAttributeGridView.Columns("CurrentValue"))
         label29.Text += " - "
         selectedRowName = smartAttributeGridView.GetRowCellDisplayText(smartAttributeGridView.GetSelectedRows()(0), smartAttributeGridView.Columns("Name"))

@@ -78,9 +78,9 @@ Public Class GridPanelForm
                     Dim firstElementHeight As Integer = args(j).Height
                     Dim lastElementHeight As Integer = 0
 
-                    If args.Length > j + 1 AndAlso args(j + 1) IsNot Nothing Then
-                        lastElementHeight = args(j + 1).Height
-                    End If
+                    For k As Integer = j + 1 To Math.Min(j + _expandablesColumnsCount, args.Length) - 1
+                        If args(k) IsNot Nothing AndAlso args(k).Height > lastElementHeight Then lastElementHeight = args(k).Height
+                    Next
 
                     tableHeight += If(firstElementHeight > lastElementHeight, firstElementHeight, lastElementHeight)
                 End If
@@ -89,7 +89,10 @@ Public Class GridPanelForm
             'In the loop below we try to achieve the same effect. Containers in the same row will have the same height.
             For i = 0 To _table.RowCount - 1
                 Dim elementHeight As Int32 = args(i * _expandablesColumnsCount).Height
-                Dim siblingHeight As Integer = If(args.Length > (i * _expandablesColumnsCount) + 1, args((i * _expandablesColumnsCount) + 1).Height, 0)
+                Dim siblingHeight As Integer = 0
+                For k As Integer = (i * _expandablesColumnsCount) + 1 To Math.Min((i + 1) * _expandablesColumnsCount, args.Length) - 1
+                    If args(k).Height > siblingHeight Then siblingHeight = args(k).Height
+                Next
                 Dim targetHeight As Integer = siblingHeight
 
                 If elementHeight > siblingHeight Then

@@ -174,7 +174,7 @@ Public Class RegistryHiveBackup
         If RegSaveKey(reg_handle, BackupPath, Nothing) = 0 Then
             IsTempRegFileCreated = True
         End If
-        BackupLength = New IO.FileInfo(BackupPath).Length
+        BackupLength = If(IO.File.Exists(BackupPath), New IO.FileInfo(BackupPath).Length, SourceLength)
         If BackupLength < 1024 Then
             BackupLength = 1024
         End If

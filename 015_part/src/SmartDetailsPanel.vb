@@ -115,6 +115,7 @@ Partial Public Class SmartDetailsPanel
     End Sub
 
     Private Sub setCurrentVersionNullLabel()
+        If dataGrid_dataView.GetSelectedRows().Length = 0 Then Return
         texbox_DataNotAvail.Text = Translations.Tr("3089", 1321) + _
         dataGrid_dataView.GetRowCellDisplayText((dataGrid_dataView.GetSelectedRows)(0), dataGrid_dataView.Columns(""))
 

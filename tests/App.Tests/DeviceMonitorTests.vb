@@ -50,9 +50,14 @@ Public Class DeviceMonitorTests
         End Try
     End Sub
 
-    ''' <summary>The disk's SMART table shows each reading of an attribute under its own column.</summary>
+    ''' <summary>The disk's SMART table shows each reading of an attribute under its own column; a click on an empty table does nothing.</summary>
     <Fact>
     Public Sub SmartAttributesShowEachReadingInItsColumn()
+        Dim bare As New SmartReader()
+        bare.Init()
+        Dim empty As DevExpress.XtraGrid.GridControl = CleanerPagesTests.Find(Of DevExpress.XtraGrid.GridControl)(New SmartDetailPanel(bare, 0)).Single()
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(empty, {EventArgs.Empty})
+
         Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
         For Each disk As String In IO.Directory.GetDirectories("/sys/block")
             IO.File.WriteAllText(IO.Path.Combine(folder, IO.Path.GetFileName(disk) & ".txt"), "5 100 90 36 0 Reallocated Sectors")

@@ -140,12 +140,14 @@ Public Class LauncherTests
         Assert.Equal(0, boxes)
     End Sub
 
-    ''' <summary>A grid of four columns sizes each row by its own children.</summary>
+    ''' <summary>A grid sizes each row by the tallest of its own children, in four columns or in one.</summary>
     <Fact>
     Public Sub GridRowsTakeTheHeightOfTheirOwnChildren()
-        Dim children As Control() = Enumerable.Range(0, 6).Select(Function(i) New Control() With {.Height = If(i < 4, 10, 30)}).ToArray()
+        Dim children As Control() = Enumerable.Range(0, 6).Select(Function(i) New Control() With {.Height = If(i < 4, If(i = 2, 10, 5), 30)}).ToArray()
         Dim table As TableLayoutPanel = New ControlGridPanel("Computer", children).Controls.OfType(Of TableLayoutPanel)().Single()
         Assert.Equal({0.25F, 0.75F}, table.RowStyles.Cast(Of RowStyle)().Select(Function(r) r.Height).ToArray())
+        Dim column As TableLayoutPanel = New ControlGridPanel("Computer", 1, New Control() With {.Height = 10}, New Control() With {.Height = 30}).Controls.OfType(Of TableLayoutPanel)().Single()
+        Assert.Equal({0.25F, 0.75F}, column.RowStyles.Cast(Of RowStyle)().Select(Function(r) r.Height).ToArray())
     End Sub
 
     <Fact>

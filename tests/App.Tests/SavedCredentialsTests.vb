@@ -17,7 +17,7 @@ Public Class SavedCredentialsTests
         Return Find(Of RegistryCredentialPanel)(item.GetView())
     End Function
 
-    ''' <summary>Ticking lets the agent save its login; the login typed is kept and shown again by the next panel; unticking stops it.</summary>
+    ''' <summary>Ticking lets the agent save its login; the login typed is kept and shown again by the next panel; unticking stops it and clears the saved password.</summary>
     <Fact>
     Public Sub TickedPanelKeepsTheLoginAndShowsItAgain()
         Dim panel As RegistryCredentialPanel = NewPanel()
@@ -45,6 +45,9 @@ Public Class SavedCredentialsTests
         check.Checked = False
         Assert.False(boxes(0).Enabled)
         Assert.False(Find(Of BooleanTweakEdit)(NewPanel()).Checked)
+        Using saved As RegistryKey = Registry.LocalMachine.OpenSubKey(RegKeys.KEY_UIN_PWD)
+            Assert.Equal("", TryCast(saved.GetValue(RegKeys.KEY_UIN_PWD), String))
+        End Using
     End Sub
 
 End Class
