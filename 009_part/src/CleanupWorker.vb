@@ -60,7 +60,7 @@ Public Class CleanupWorker
 
         If Gate.a("") Then
             Dim bootFile As String = String.Concat(rootPath(0), ":\AUTOEXEC.BAT")
-            Me.Add(bootFile, Localizator.SG.Tr("", 2195))
+            If File.Exists(bootFile) Then Me.Add(True, bootFile, New FileInfo(bootFile).Length.ToString(), Localizator.SG.Tr("", 2195))
         End If
 
         If Gate.a("") Then

@@ -20,6 +20,8 @@ Public Class ProfileRegistryStore
                 Return
             End If
         Catch ex As ArgumentException
+        Catch ex As IO.FileNotFoundException
+        Catch ex As OutOfMemoryException
         Catch ex As Exception
             ErrorLog.b(ex)
             Throw

@@ -60,13 +60,13 @@ Public Class ProgramLauncherIcon
 		'dfrgui.exe
 		ILs(1) = CreateIcon(system32 & "\dfrgui.exe", Localizator.SG.[Get](2431, ""), "", Localizator.SG.[Get](2432, ""), False)
 		'SystemPropertiesAdvanced.exe
-		ILs(2) = CreateIcon(system_drive & "\SystemPropertiesAdvanced.exe", Localizator.SG.[Get](2433, ""), "", Localizator.SG.[Get](2434, ""), False)
+		ILs(2) = CreateIcon(system32 & "\SystemPropertiesAdvanced.exe", Localizator.SG.[Get](2433, ""), "", Localizator.SG.[Get](2434, ""), False)
 		'compexp.msc
 		ILs(3) = CreateIcon(system32 & "\mmc.exe", Localizator.SG.[Get](2172, ""), "", Localizator.SG.[Get](2435, ""), False)
 		'cleanmgr.exe
 		ILs(4) = CreateIcon(system32 & "\cleanmgr.exe", Localizator.SG.[Get](2171, ""), "", Localizator.SG.[Get](2436, ""), False)
 		'sysdm.cpl
-		ILs(5) = CreateIcon(system_drive & "\SystemPropertiesProtection.exe", Localizator.SG.[Get](2132, ""), "", Localizator.SG.[Get](2437, ""), False)
+		ILs(5) = CreateIcon(system32 & "\SystemPropertiesProtection.exe", Localizator.SG.[Get](2132, ""), "", Localizator.SG.[Get](2437, ""), False)
 		'Msinfo32.exe
 		ILs(6) = CreateIcon(system32 & "\Msinfo32.exe", Localizator.SG.[Get](2438, ""), "", Localizator.SG.[Get](2439, ""), False)
 		'control_schedtasks.exe

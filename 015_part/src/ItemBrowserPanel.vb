@@ -403,6 +403,7 @@ Public Class ItemBrowserPanel
     End Sub
 
     Private Sub m_bbiBack_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+        m_ilDefragmentator.Items.Clear()
         Me._Fill()
     End Sub
 

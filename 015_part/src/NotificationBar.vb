@@ -9,7 +9,7 @@ Public Class NotificationBar
 			lblDescription.Text = _info.m_Description
 			btnClose.Visible = _info.m_Closeable
 			If Not _info.m_Closeable Then
-				btnAction.Location = btnClose.Location
+				btnAction.Location = New Point(btnClose.Right - btnAction.Width, btnClose.Top)
 			End If
 			btnAction.Text = _info.m_LinkContent
 			If _info.m_LinkFunction Is Nothing AndAlso _info.m_LinkText Is Nothing Then

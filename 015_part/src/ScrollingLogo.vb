@@ -124,7 +124,7 @@ Public Class ScrollingLogo
     ''' </summary>
     Public Property ScrollPercent() As Integer
         Get
-            Return _currentValue * Me.Width \ 100
+            Return _currentValue * 100 \ Me.Width
         End Get
 
         Set(ByVal value As Integer)
